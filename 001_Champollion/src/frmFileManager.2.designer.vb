@@ -1,0 +1,5 @@
+Partial Class frmFileManager
+
+    Inherits System.Windows.Forms.Form
+
+End Class

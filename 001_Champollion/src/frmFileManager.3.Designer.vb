@@ -1,0 +1,4 @@
+Partial Class frmFileManager
+    Inherits System.Windows.Forms.Form
+
+End Class

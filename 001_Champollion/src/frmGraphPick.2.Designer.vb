@@ -1,0 +1,50 @@
+Partial Class frmGraphPick
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grpExtract As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlExtractView As Champollion.mediaView
+    Friend WithEvents hScrZoomRatio As Champollion.extSlider
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabInfo As System.Windows.Forms.TabControl
+    Friend WithEvents rtbNotes As System.Windows.Forms.RichTextBox
+    Friend WithEvents lvFields As System.Windows.Forms.ListView
+    Friend WithEvents clhTitle As System.Windows.Forms.ColumnHeader
+    Friend WithEvents clhContent As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnRecord As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents tStripDoc As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnFontSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnTextBackgroundColor As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuHighlightYellow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightCyan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightLightGreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightDeepGreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightOrange As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightPink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightRed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHighlightBlue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHighlightCancel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator38 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHighlightOther As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnTextColor As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuSetForeColorBlack As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSetForeColorRed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSetForeColorGreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSetForeColorBlue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator41 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSetForeColorOther As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnBold As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnItalic As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUnderline As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnStrike As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnIndex As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnJustifyLeft As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyCenter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyRight As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmbFontName As System.Windows.Forms.ToolStripComboBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmGraphPick
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnSettings As ToolStripButton
+    Friend WithEvents mnuInkRestoreThin As ToolStripMenuItem
+    Friend WithEvents mnuInkRestoreMedium As ToolStripMenuItem
+    Friend WithEvents mnuInkRestoreWide As ToolStripMenuItem
+    Friend WithEvents tmrUpdate As Timer
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents mnuInkFadeThin As ToolStripMenuItem
+    Friend WithEvents mnuInkFadeMedium As ToolStripMenuItem
+    Friend WithEvents mnuInkFadeWide As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents mnuInkSetThin As ToolStripMenuItem
+    Friend WithEvents mnuInkSetMedium As ToolStripMenuItem
+    Friend WithEvents mnuInkSetWide As ToolStripMenuItem
+    Friend WithEvents pnlSettings As Panel
+    Friend WithEvents lblTitleInkEdgeColor As Label
+    Friend WithEvents lblTitlePaperColor As Label
+    Friend WithEvents lblEdgeColor As Label
+    Friend WithEvents lblInnerColor As Label
+    Friend WithEvents lblBoundaryColor As Label
+    Friend WithEvents lblPaperColor As Label
+    Friend WithEvents lblTitleInnerInkColor As Label
+    Friend WithEvents lblTitleInkBoundaryColor As Label
+    Friend WithEvents btnCrop As ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents btnInkTrajectory As ToolStripButton
+    Friend WithEvents mnuInkEraseAll As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents btnHelp As ToolStripButton
+    Friend WithEvents chkShowInkSkeleton As CheckBox
+    Friend WithEvents mnuInkTrajectory As ContextMenuStrip
+    Friend WithEvents mnuNodeUnselect As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents mnuNodeCenter As ToolStripMenuItem
+    Friend WithEvents mnuStrokeCut As ToolStripMenuItem
+    Friend WithEvents mnuStrokeLink As ToolStripMenuItem
+    Friend WithEvents mnuNodeErase As ToolStripMenuItem
+    Friend WithEvents mnuNodeAdd As ToolStripMenuItem
+    Friend WithEvents mnuStrokeDelete As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents mnuPointModify As ToolStripMenuItem
+    Friend WithEvents chkInkTrajectory As CheckBox
+    Friend WithEvents chkCalculatedInk As CheckBox
+    Friend WithEvents grpDisplay As GroupBox
+    Friend WithEvents pnlEllipse As Panel
+    Friend WithEvents btnEllipseCancel As Button
+End Class

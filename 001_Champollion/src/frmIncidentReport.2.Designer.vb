@@ -1,0 +1,52 @@
+Partial Class frmIncidentReport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtUserComments As TextBox
+    Friend WithEvents lblReportIncidentWarning As Label
+    Friend WithEvents lblReportIncidentQuestion As Label
+    Friend WithEvents lblReportIncidentInfo As Label
+    Friend WithEvents lblReportIncidentInvite2 As Label
+    Friend WithEvents lblReportIncidentInvite1 As Label
+    Friend WithEvents btnYes As Button
+    Friend WithEvents btnNo As Button
+    Friend WithEvents pctWarning As PictureBox
+    Friend WithEvents tabMain As TabControl
+    Friend WithEvents tabSetLanguage As TabPage
+    Friend WithEvents tabUserSupport As TabPage
+    Friend WithEvents tabChooseIcons As TabPage
+    Friend WithEvents tabLicence As TabPage
+    Friend WithEvents ApplicationTitle As Label
+    Friend WithEvents lblSlogan As Label
+    Friend WithEvents ubstEnglish As usrBistableLabel
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents ubstFrench As usrBistableLabel
+    Friend WithEvents btnNext As Button
+    Friend WithEvents btnPrevious As Button
+    Friend WithEvents btnApply As Button
+    Friend WithEvents lblIconsTitle As Label
+    Friend WithEvents ubsSmallGraphicIcon As usrBistableLabel
+    Friend WithEvents ubsGraphicIcon As usrBistableLabel
+    Friend WithEvents txtHDDKey As TextBox
+    Friend WithEvents pnlInfo As Panel
+    Friend WithEvents pnlKeyInput As Panel
+    Friend WithEvents btnKeyValidate As Button
+    Friend WithEvents lblLicenceCopyInvite As Label
+    Friend WithEvents txtKey5 As TextBox
+    Friend WithEvents txtKey4 As TextBox
+    Friend WithEvents txtKey3 As TextBox
+    Friend WithEvents txtKey2 As TextBox
+    Friend WithEvents txtKey1 As TextBox
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents txtLicence As RichTextBox
+    Friend WithEvents lblLicenceIndication As Label
+    Friend WithEvents lblLicenceStatus As Label
+    Friend WithEvents lblRemainingCharacters As Label
+    Friend WithEvents txtComments As TextBox
+    Friend WithEvents lblComents As Label
+    Friend WithEvents cmbCivility As ComboBox
+    Friend WithEvents lblCivility As Label
+    Friend WithEvents pnlSending As Panel
+    Friend WithEvents lblLicenceSending As Label
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents lblMailMismatch As Label
+End Class

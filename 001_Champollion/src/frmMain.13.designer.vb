@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblOriginalSize As Label
+    Friend WithEvents chkGeometryPreview As CheckBox
+    Friend WithEvents eslFineRotation As extSlider
+    Friend WithEvents btnRotateLeft As Button
+    Friend WithEvents btnRotateRight As Button
+    Friend WithEvents chkGeometryDisplayMarkers As CheckBox
+    Friend WithEvents btnGeometryUndo As Button
+    Friend WithEvents btnGeometryRedo As Button
+    Friend WithEvents chkGridRows As CheckBox
+    Friend WithEvents eslGrid As extSlider
+    Friend WithEvents ToolStripSeparator43 As ToolStripSeparator
+    Friend WithEvents mnuLanguage As ToolStripMenuItem
+    Friend WithEvents btnDiagnostics As ToolStripButton
+    Friend WithEvents btnProjectImport As ToolStripButton
+    Friend WithEvents dlgOpenProject As OpenFileDialog
+    Friend WithEvents dlgProjectDestination As FolderBrowserDialog
+    Friend WithEvents dlgPdfImport As OpenFileDialog
+    Friend WithEvents tabAdvanced As TabPage
+    Friend WithEvents tStripAdvanced As ToolStrip
+    Friend WithEvents btnDiagnostics_Advanced As ToolStripButton
+    Friend WithEvents btnProjectExport As ToolStripButton
+    Friend WithEvents dlgExportProjectAs As SaveFileDialog
+    Friend WithEvents btnProjectImport_Links As ToolStripButton
+    Friend WithEvents btnProjectExport_Links As ToolStripButton
+    Friend WithEvents btnOpenMatchingMedia As ToolStripButton
+    Friend WithEvents btnOpenMatchingMedia_Links As ToolStripButton
+    Friend WithEvents btnImplicitUnlink As ToolStripButton
+    Friend WithEvents btnImplicitUnlink_Advanced As ToolStripButton
+    Friend WithEvents btnGraphicPeek_All As ToolStripButton
+    Friend WithEvents btnCloseTools As Button
+    Friend WithEvents tabEssential As TabPage
+    Friend WithEvents lblAutoSet As Label
+    Friend WithEvents btnAutoExposure_Essential As Button
+    Friend WithEvents trbCombinedContrast As TrackBar
+    Friend WithEvents lblFilterSharpness As Label
+    Friend WithEvents lblGrain As Label
+    Friend WithEvents lblContrast As Label
+    Friend WithEvents lblTransparency As Label
+    Friend WithEvents lblFilterNeutral As Label
+    Friend WithEvents lblContrastNeutral As Label
+    Friend WithEvents trbFilter As TrackBar
+    Friend WithEvents btnSettingsDefault_Essential As Button
+    Friend WithEvents tlpDefaultSettings As ToolTip
+    Friend WithEvents lblDark As Label
+    Friend WithEvents lblLight As Label
+    Friend WithEvents lblLightNeutral As Label
+    Friend WithEvents trbLumOffset As TrackBar
+    Friend WithEvents mnuTechnicalService As ToolStripMenuItem
+End Class

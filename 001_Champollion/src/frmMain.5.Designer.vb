@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuCtrAddPoint As ToolStripMenuItem
+    Friend WithEvents mnuCtrDelPoint As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents mnuCtrSaveAs As ToolStripMenuItem
+    Friend WithEvents mnuCtrSave As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents mnuCtrLoad As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents mnuCtrReset As ToolStripMenuItem
+    Friend WithEvents tabMeasure As TabPage
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents pnlHistPost As PictureBox
+    Friend WithEvents pnlHistPre As PictureBox
+    Friend WithEvents chkPreGray As CheckBox
+    Friend WithEvents chkPreLog As CheckBox
+    Friend WithEvents chkPreBlue As CheckBox
+    Friend WithEvents chkPreGreen As CheckBox
+    Friend WithEvents chkPreRed As CheckBox
+    Friend WithEvents chkPostGray As CheckBox
+    Friend WithEvents chkPostLog As CheckBox
+    Friend WithEvents chkPostBlue As CheckBox
+    Friend WithEvents chkPostGreen As CheckBox
+    Friend WithEvents chkPostRed As CheckBox
+    Friend WithEvents txtPostMeasure As TextBox
+    Friend WithEvents txtPreMeasure As TextBox
+    Friend WithEvents mnuCtrLawManage As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents txtColor As TextBox
+    Friend WithEvents lblPixelLocation As Label
+    Friend WithEvents lblPixelColor As Label
+    Friend WithEvents tabFilters As TabPage
+    Friend WithEvents chkFilterApply As CheckBox
+    Friend WithEvents cmbFilterChoice As ComboBox
+    Friend WithEvents bGWHisto As System.ComponentModel.BackgroundWorker
+    Friend WithEvents chkFilterAdvanced As CheckBox
+    Friend WithEvents pnlAdvancedFilter As Panel
+    Friend WithEvents eSlFilterRadius As extSlider
+    Friend WithEvents eSlFilterSelectivity As extSlider
+    Friend WithEvents tmrMain As Timer
+    Friend WithEvents mainProgressBar_All As ToolStripProgressBar
+    Friend WithEvents extSlScalePeriod As extSlider
+    Friend WithEvents pctPeriodicScale As PictureBox
+    Friend WithEvents btnFirstMedia_All As ToolStripButton
+    Friend WithEvents btnLastMedia_All As ToolStripButton
+    Friend WithEvents SepFiles_All As ToolStripSeparator
+    Friend WithEvents btnSave_All As ToolStripButton
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sepProgress_All As ToolStripSeparator
+    Friend WithEvents btnSaveAs_All As ToolStripButton
+    Friend WithEvents btnFileRestore_All As ToolStripButton
+    Friend WithEvents dlgSaveMediaAs As SaveFileDialog
+    Friend WithEvents eSlTextZoom As extSlider
+    Friend WithEvents dlgFontDialog As FontDialog
+    Friend WithEvents dlgColorDialog As ColorDialog
+    Friend WithEvents dlgOpenFileText As OpenFileDialog
+    Friend WithEvents dlgSaveTextAs As SaveFileDialog
+    Friend WithEvents btnShowTools_All As ToolStripButton
+    Friend WithEvents pnlTxtZoom As Panel
+    Friend WithEvents hScrZoomRatio As extSlider
+    Friend WithEvents lblTextCoordinates As Label
+    Friend WithEvents mnuMediaSep1 As ToolStripSeparator
+    Friend WithEvents mnuFirstMedia As ToolStripMenuItem
+    Friend WithEvents mnuPreviousMedia As ToolStripMenuItem
+    Friend WithEvents mnuNextMedia As ToolStripMenuItem
+    Friend WithEvents mnuLastMedia As ToolStripMenuItem
+    Friend WithEvents mnuMediaSep2 As ToolStripSeparator
+    Friend WithEvents mnuNewMediaOpen As ToolStripMenuItem
+    Friend WithEvents mnuMediaCompare As ToolStripMenuItem
+    Friend WithEvents mnuMediaCompareHorizontal As ToolStripMenuItem
+    Friend WithEvents mnuMediaCompareVertical As ToolStripMenuItem
+    Friend WithEvents mnuMediaSingleView As ToolStripMenuItem
+    Friend WithEvents mnuMediaSep3 As ToolStripSeparator
+    Friend WithEvents mnuMediaSort As ToolStripMenuItem
+    Friend WithEvents mnuMediaSortByName As ToolStripMenuItem
+    Friend WithEvents mnuMediaSortByDate As ToolStripMenuItem
+    Friend WithEvents mnuMediaSortByType As ToolStripMenuItem
+    Friend WithEvents mnuMediaSortBySize As ToolStripMenuItem
+    Friend WithEvents mnuMediaSep4 As ToolStripSeparator
+    Friend WithEvents mnuMediaSave As ToolStripMenuItem
+    Friend WithEvents mnuMediaSaveAs As ToolStripMenuItem
+    Friend WithEvents mnuMediaRestore As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionSave As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionSaveAs As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents mnuTranscriptionFont As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionFontSelect As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionFontColor As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents mnuTranscriptionBold As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionItalic As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionUnderline As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionStrikeOut As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionExponent As ToolStripMenuItem
+    Friend WithEvents mnuTranscriptionIndex As ToolStripMenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabTextFont As System.Windows.Forms.TabPage
+    Friend WithEvents tabTextAll As System.Windows.Forms.TabPage
+    Friend WithEvents tStripTranscript_All As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnTextNew_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnTextSave_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnTextSaveAs_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnRtfExternalEditor_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPrintDialog_All As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuTranscriptPageSetup_All As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTranscriptPrintPreview_All As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTranscriptPrint_All As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnFontSelect_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBold_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnItalic_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUnderline_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnStrike_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExp_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnIndex_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnJustifyLeft_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyCenter_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyRight_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnLineCount_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmbFontName_All As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents cmbFontSize_All As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents btnSearchReplace_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnShowLinks_All As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tStripTranscript_Font As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnFontSelect_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBold_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnItalic_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUnderline_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnStrike_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExp_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnIndex_Font As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmbFontName_Font As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents cmbFontSize_Font As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents tabTextParagraph As System.Windows.Forms.TabPage
+    Friend WithEvents tStripTranscript_Paragraph As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnJustifyLeft_Paragraph As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyCenter_Pararaph As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnJustifyRight_Paragraph As System.Windows.Forms.ToolStripButton
+End Class

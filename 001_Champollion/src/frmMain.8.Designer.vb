@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tabTextLinks As System.Windows.Forms.TabPage
+    Friend WithEvents tStripTranscript_Links As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnLineCount_Links As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSearchReplace_Links As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnShowLinks_Links As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnRtfExternalEditor_Links As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSearchReplace_File As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnLineCount_Paragraph As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnInkPeek As System.Windows.Forms.Button
+    Friend WithEvents tabImageMenu As System.Windows.Forms.TabControl
+    Friend WithEvents tabMediaMenuAll As System.Windows.Forms.TabPage
+    Friend WithEvents tabMediaDisposition As System.Windows.Forms.TabPage
+    Friend WithEvents tStripDisposition As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnMainSplitHorizontal_Disposition As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMainSplitVertical_Disposition As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShowTools_Disposition As System.Windows.Forms.ToolStripButton
+    Friend WithEvents sepCompare_Disposition As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mainProgressBar_Disposition As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tabMediaList As System.Windows.Forms.TabPage
+    Friend WithEvents tStripMediaList As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnFirstMedia_mediaList As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPreviousMedia_mediaList As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnNextMedia_mediaList As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnLastMedia_mediaList As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mainProgressBar_mediaList As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tabMediaSettings As System.Windows.Forms.TabPage
+    Friend WithEvents tStripSettings As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnFileRestore_Settings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnAutoExposure_Settings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSettingsDefault_Settings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mainProgressBar_Settings As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents btnSkinChoose_Disposition As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShowTools_Settings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabMediaFiles As System.Windows.Forms.TabPage
+    Friend WithEvents tStripMediaFiles As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnSortMedia_mediaFiles As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuMediaSortByName_mediaFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMediaSortByType_mediaFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMediaSortByDate_mediaFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMediaSortBySize_mediaFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMediaList_mediaFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnImageExternalEditor_mediaFiles As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmPdfImport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents splMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlZoom As System.Windows.Forms.Panel
+    Friend WithEvents lblMediaName As System.Windows.Forms.Label
+    Friend WithEvents hScrZoomRatio As extSlider
+    Friend WithEvents cmbZoom As System.Windows.Forms.ComboBox
+    Friend WithEvents rdZoomMan As System.Windows.Forms.RadioButton
+    Friend WithEvents rdAutoZoom As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlDestinationPath As System.Windows.Forms.Panel
+    Friend WithEvents btnImport As System.Windows.Forms.Button
+    Friend WithEvents txtDestinationPath As System.Windows.Forms.TextBox
+    Friend WithEvents lblDestinationPath As System.Windows.Forms.Label
+    Friend WithEvents btnChooseDestination As System.Windows.Forms.Button
+    Friend WithEvents usrFolders As usrFolders
+    Friend WithEvents splSub As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlMedia As mediaView
+    Friend WithEvents trvFilesToBeExtracted As System.Windows.Forms.TreeView
+    Friend WithEvents tStripFiles As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lvPdfList As System.Windows.Forms.ListView
+    Friend WithEvents clnFiles As System.Windows.Forms.ColumnHeader
+    Friend WithEvents clnImageCount As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnAddDocument As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnRemoveDocument As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSelectAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnToggle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUnselect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblTotalImages As System.Windows.Forms.Label
+    Friend WithEvents lblTotalDocuments As System.Windows.Forms.Label
+    Friend WithEvents bgwImageCount As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bgwProgress As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents chkKeepDestinationPath As System.Windows.Forms.CheckBox
+    Friend WithEvents dlgChooseDestination As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents navPDFPreview As System.Windows.Forms.WebBrowser
+    Friend WithEvents splPDFSelect As System.Windows.Forms.SplitContainer
+    Friend WithEvents lblPDFPreview As System.Windows.Forms.Label
+    Friend WithEvents clnFileCreate As System.Windows.Forms.ColumnHeader
+    Friend WithEvents clnFileSize As System.Windows.Forms.ColumnHeader
+    Friend WithEvents rdDoNotOverWrite As System.Windows.Forms.RadioButton
+    Friend WithEvents rdOverWrite As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlWarning As System.Windows.Forms.PictureBox
+    Friend WithEvents tStripNodes As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnSelectAllNode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnToggleNode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUnselectNode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPdfRemove As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabPreview As System.Windows.Forms.TabControl
+    Friend WithEvents tabPDF As System.Windows.Forms.TabPage
+    Friend WithEvents tabImage As System.Windows.Forms.TabPage
+    Friend WithEvents btnPdfBatchRemove As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnContigousImages As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,51 @@
+Partial Class usrImageSettings
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents tabTools As TabControl
+    Friend WithEvents tabEssential As TabPage
+    Friend WithEvents btnHelp20 As Button
+    Friend WithEvents lblDark As Label
+    Friend WithEvents lblLight As Label
+    Friend WithEvents lblLightNeutral As Label
+    Friend WithEvents trbLumOffset As TrackBar
+    Friend WithEvents btnSettingsDefault_Essential As Button
+    Friend WithEvents lblFilterSharpness As Label
+    Friend WithEvents lblGrain As Label
+    Friend WithEvents lblContrast As Label
+    Friend WithEvents lblTransparency As Label
+    Friend WithEvents lblFilterNeutral As Label
+    Friend WithEvents lblContrastNeutral As Label
+    Friend WithEvents trbFilter As TrackBar
+    Friend WithEvents trbCombinedContrast As TrackBar
+    Friend WithEvents lblAutoSet As Label
+    Friend WithEvents btnAutoExposure_Essential As Button
+    Friend WithEvents tabPageContrast As TabPage
+    Friend WithEvents btnHelp21 As Button
+    Friend WithEvents chkAdvancedContrast As CheckBox
+    Friend WithEvents cmbStepsShape As ComboBox
+    Friend WithEvents pnlContrast As Panel
+    Friend WithEvents cmbCtrSingleLaw As ComboBox
+    Friend WithEvents rdContrastBySteps As RadioButton
+    Friend WithEvents rdContrastSimple As RadioButton
+    Friend WithEvents ExtSlBandWidth As extSlider
+    Friend WithEvents extSlContrastSimple As extSlider
+    Friend WithEvents tabPageLight As TabPage
+    Friend WithEvents btnHelp22 As Button
+    Friend WithEvents pnRdSelectMode As Panel
+    Friend WithEvents rdShadeEnlightByGray As RadioButton
+    Friend WithEvents rdShadeEnlightByColor As RadioButton
+    Friend WithEvents rdTransitionStrict As RadioButton
+    Friend WithEvents rdTransitionSmooth As RadioButton
+    Friend WithEvents btnShadeEnlightColorPeek As Button
+    Friend WithEvents lblShadeEnlightEnlightColor As Label
+    Friend WithEvents lblShadeEnlightSelectedColor As Label
+    Friend WithEvents lblShadeEnlightEnlighColorShow As Label
+    Friend WithEvents lblShadeEnlightSelectedColorShow As Label
+    Friend WithEvents chkShadeEnlight As CheckBox
+    Friend WithEvents chkChromaScaleSymetrize As CheckBox
+    Friend WithEvents chkInvert As CheckBox
+    Friend WithEvents cmbShadesValue As ComboBox
+    Friend WithEvents chkGradesValues As CheckBox
+    Friend WithEvents btnAutoExposure As Button
+    Friend WithEvents pctPeriodicScale As PictureBox
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class usrImageSettings
+    Inherits System.Windows.Forms.UserControl
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class usrImageSettings
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents lblInkPlain_Ext As System.Windows.Forms.Label
+    Friend WithEvents eslInkPlain_Ext As Champollion.extSlider
+    Friend WithEvents lblInkBorder_Ext As System.Windows.Forms.Label
+    Friend WithEvents eslInkEdge_Ext As Champollion.extSlider
+    Friend WithEvents lblInkEdge_Ext As System.Windows.Forms.Label
+    Friend WithEvents eslInkBorder_Ext As Champollion.extSlider
+    Friend WithEvents lblPaperColor_Ext As System.Windows.Forms.Label
+    Friend WithEvents eslPaperRatio As Champollion.extSlider
+    Friend WithEvents rdInkFull As System.Windows.Forms.RadioButton
+    Friend WithEvents rdInkSimple As System.Windows.Forms.RadioButton
+    Friend WithEvents btnInkUnify As System.Windows.Forms.Button
+    Friend WithEvents btnInkShade As System.Windows.Forms.Button
+    Friend WithEvents btnInkPlainColorModify As System.Windows.Forms.Button
+    Friend WithEvents btnInkBorderColorModify As System.Windows.Forms.Button
+    Friend WithEvents lblTitleInnerInk As System.Windows.Forms.Label
+    Friend WithEvents lblTitleBoundaryInk As System.Windows.Forms.Label
+    Friend WithEvents lblInkPlain As System.Windows.Forms.Label
+    Friend WithEvents lblInkBorder As System.Windows.Forms.Label
+    Friend WithEvents btnPaperColor As System.Windows.Forms.Button
+    Friend WithEvents lblPaperColor As System.Windows.Forms.Label
+    Friend WithEvents lblTitlePaperColor As System.Windows.Forms.Label
+    Friend WithEvents btnInkEdgeColorModify As System.Windows.Forms.Button
+    Friend WithEvents lblInkEdge As System.Windows.Forms.Label
+    Friend WithEvents lblTitleInkBoundary As System.Windows.Forms.Label
+    Friend WithEvents btnInkSettings As System.Windows.Forms.Button
+    Friend WithEvents btnInkPeek As System.Windows.Forms.Button
+    Friend WithEvents extSlInkPath As Champollion.extSlider
+    Friend WithEvents extSlPaperMix As Champollion.extSlider
+    Friend WithEvents extSlInkMix As Champollion.extSlider
+    Friend WithEvents tabContrastByZones As System.Windows.Forms.TabPage
+    Friend WithEvents btnHelp26 As System.Windows.Forms.Button
+    Friend WithEvents chkAutoCtrByZone As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAutoLumByZone As System.Windows.Forms.CheckBox
+    Friend WithEvents chkContrastByZones As System.Windows.Forms.CheckBox
+    Friend WithEvents extSlAutoLum As Champollion.extSlider
+    Friend WithEvents extSlAutoCtr As Champollion.extSlider
+    Friend WithEvents UsrContrastZones1 As Champollion.usrContrastZones
+    Friend WithEvents tabGeometry As System.Windows.Forms.TabPage
+    Friend WithEvents btnHelp27 As System.Windows.Forms.Button
+    Friend WithEvents chkGridRows As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGeometryUndo As System.Windows.Forms.Button
+    Friend WithEvents btnGeometryRedo As System.Windows.Forms.Button
+    Friend WithEvents chkGeometryDisplayMarkers As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRotateLeft As System.Windows.Forms.Button
+    Friend WithEvents btnRotateRight As System.Windows.Forms.Button
+    Friend WithEvents chkGeometryPreview As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDestinationSize As System.Windows.Forms.Label
+End Class
