@@ -252,7 +252,7 @@ Partial Public Class frmMain
         '
         Me.eslGrid.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.eslGrid.decimalPoint = 0
-        Me.eslGrid.displayMode = Champollion.ucEasySlider.DisplayMode.valueAtLeft
+        Me.eslGrid.displayMode = Champollion.formatMode.valueAtLeft
         Me.eslGrid.increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.eslGrid.Location = New System.Drawing.Point(6, 319)
         Me.eslGrid.maximum = 50
@@ -272,7 +272,7 @@ Partial Public Class frmMain
         '
         Me.eslFineRotation.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.eslFineRotation.decimalPoint = 1
-        Me.eslFineRotation.displayMode = Champollion.ucEasySlider.DisplayMode.valueAtLeft
+        Me.eslFineRotation.displayMode = Champollion.formatMode.valueAtLeft
         Me.eslFineRotation.increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.eslFineRotation.Location = New System.Drawing.Point(6, 245)
         Me.eslFineRotation.maximum = 5
@@ -292,7 +292,7 @@ Partial Public Class frmMain
         '
         Me.eslRotation.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.eslRotation.decimalPoint = 0
-        Me.eslRotation.displayMode = Champollion.ucEasySlider.DisplayMode.valueAtLeft
+        Me.eslRotation.displayMode = Champollion.formatMode.valueAtLeft
         Me.eslRotation.increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.eslRotation.Location = New System.Drawing.Point(6, 197)
         Me.eslRotation.maximum = 180
@@ -368,7 +368,7 @@ Partial Public Class frmMain
         '
         Me.hScrZoomRatio.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.hScrZoomRatio.decimalPoint = 0
-        Me.hScrZoomRatio.displayMode = Champollion.ucEasySlider.DisplayMode.valueAtLeft
+        Me.hScrZoomRatio.displayMode = Champollion.formatMode.valueAtLeft
         Me.hScrZoomRatio.increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.hScrZoomRatio.Location = New System.Drawing.Point(3, 2)
         Me.hScrZoomRatio.maximum = 500
