@@ -6,6 +6,36 @@ Imports System.Drawing.Drawing2D
 ''' </summary>
 Partial Public Module modMain
 
+#Region "Shared data"
+    ''' <summary>rtfFileName when no transcription is open.</summary>
+    Public Const noTranscription As String = ""
+    Public rtfFileName As String = noTranscription
+    ''' <summary>Files handed to an external editor, and the metadata to put back once it is done.</summary>
+    Public openedTextPath As String = ""
+    Public currentMetaData As String = ""
+    Public lastLoadedMedia As String = ""
+    ''' <summary>Folders changed by frmFileManager's last operation.</summary>
+    Public modifiedPaths As List(Of String)
+    ''' <summary>Help files present, as "fr-0011.pdf"; Nothing hides the help buttons.</summary>
+    Public helpList As List(Of String)
+    Public splashMustHide As Boolean = False
+    Public splashDisplayMustRefresh As Boolean = False
+    Public fieldsAreModified As Boolean = False
+
+    ''' <summary>
+    ''' Status messages of the background work, a ring: the worker writes at
+    ''' statusMessageWriteIndex and sets newStatus, the main timer shows them up to it.
+    ''' </summary>
+    Public statusMessage(63) As String
+    Public statusMessageReadIndex As Integer = 0
+    Public statusMessageWriteIndex As Integer = 0
+    Public newStatus As Boolean = False
+    Public currentPercentage As Integer = 0
+
+    ''' <summary>Start times of ChronoStart, by index.</summary>
+    Public timers(31) As Date
+#End Region
+
 #Region "Enums"
     Public Enum runModes
         release = 0
