@@ -22,16 +22,6 @@ Partial Public Module modMain
     Public splashDisplayMustRefresh As Boolean = False
     Public fieldsAreModified As Boolean = False
 
-    ''' <summary>
-    ''' Status messages of the background work, a ring: the worker writes at
-    ''' statusMessageWriteIndex and sets newStatus, the main timer shows them up to it.
-    ''' </summary>
-    Public statusMessage(63) As String
-    Public statusMessageReadIndex As Integer = 0
-    Public statusMessageWriteIndex As Integer = 0
-    Public newStatus As Boolean = False
-    Public currentPercentage As Integer = 0
-
     ''' <summary>Start times of ChronoStart, by index.</summary>
     Public timers(31) As Date
 #End Region

@@ -128,4 +128,20 @@ Public Class ModMainTests
         asGregorian.SetDateFromJulianDay(julian.ToJulianDay)
         Assert.Equal({14, 10, 1582}, {asGregorian.day, asGregorian.month, asGregorian.year})
     End Sub
+
+    <Fact>
+    Public Sub TranscriptionMetadataIsSplitFromItsTextAndDecoded()
+        Dim authorFields = Enumerable.Range(1, 22).Select(Function(i) "f" & i)
+        Dim fields As String = String.Join(Chr(8), {"1"}.Concat(authorFields).Concat({"baptême", "12 thermidor an II"}))
+        Dim rtf As String = Path.Combine(NewTempFolder(), "acte.rtf")
+        File.WriteAllText(rtf, "{\rtf1\ansi" & RichTextBoxExtended.METADATAGROUP & StringEncodeHexa(fields) & "}{\fonttbl{\f0 Arial;}}\f0 Texte transcrit\par}", System.Text.Encoding.Default)
+
+        Using box As New RichTextBoxExtended
+            box.loadFileSplitMetaData(rtf)
+            Assert.Equal("Texte transcrit", box.Text.Trim)
+            Dim info As New docInfoItem(rtf, box.metaData)
+            Assert.Equal("f22", info.authors.Single.fields(21))
+            Assert.Equal({"baptême", "12 thermidor an II"}, {info.documentType, info.documentDate})
+        End Using
+    End Sub
 End Class
