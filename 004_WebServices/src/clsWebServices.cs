@@ -91,7 +91,11 @@ namespace WebServices
             if (!String.IsNullOrEmpty(host))
                 cryptedFTPHost = host;
 
-            string urlServer = clsCryptoGraphy.StringDecode(Properties.Resources.urlSettings, clsCryptoGraphy.hexkey3, clsCryptoGraphy.hexkey4);
+            string cryptedUrlSettings = Properties.Resources.urlSettings;
+            string url = (string)Registry.GetValue(ROOTREGISTER, "urlSettings", cryptedUrlSettings);
+            if (!String.IsNullOrEmpty(url))
+                cryptedUrlSettings = url;
+            string urlServer = clsCryptoGraphy.StringDecode(cryptedUrlSettings, clsCryptoGraphy.hexkey3, clsCryptoGraphy.hexkey4);
             string param = Task.Run(() => WebGetserverAnswerAsync(urlServer)).Result;
             if (param.Length > 0)
             {

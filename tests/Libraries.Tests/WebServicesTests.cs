@@ -3,6 +3,7 @@ using System.Security.Cryptography;
 using WebServices;
 using Xunit;
 
+[Collection("clsCryptoGraphy keys")]
 public class WebServicesTests
 {
     static void MakeKeys()
