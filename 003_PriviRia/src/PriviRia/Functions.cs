@@ -330,14 +330,14 @@ namespace PriviRia
 
         public float[] calculate(float[] inputs, int inputOffset, float[] outputs, int outputOffset)
         {
-            RaltafenPdfDiagnostics.Push("functionType0.calculate", 18);
+            ChpPdfDiagnostics.Push("functionType0.calculate", 18);
             if (inputs.Length - inputOffset < getNumInputs())
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of inputs to function", 28, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of inputs to function", 28, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             if (range != null && (outputs.Length - outputOffset < getNumOutputs()))
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of outputs to function", 29, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of outputs to function", 29, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
 
             for (int i = 0; i < inputs.Length; i++)
@@ -351,7 +351,7 @@ namespace PriviRia
                 outputs[i] = Math.Max(outputs[i], getRange(2 * i));
                 outputs[i] = Math.Min(outputs[i], getRange(2 * i + 1));
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return outputs;
         }
 
@@ -387,14 +387,14 @@ namespace PriviRia
 
         public float[] calculate(float[] inputs, int inputOffset, float[] outputs, int outputOffset)
         {
-            RaltafenPdfDiagnostics.Push("functionType2.calculate", 19);
+            ChpPdfDiagnostics.Push("functionType2.calculate", 19);
             if (inputs.Length - inputOffset < getNumInputs())
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of inputs to function", 30, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of inputs to function", 30, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             if (range != null && (outputs.Length - outputOffset < getNumOutputs()))
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of outputs to function", 31, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of outputs to function", 31, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             for (int i = 0; i < inputs.Length; i++)
             {
@@ -407,7 +407,7 @@ namespace PriviRia
                 outputs[i] = Math.Max(outputs[i], getRange(2 * i));
                 outputs[i] = Math.Min(outputs[i], getRange(2 * i + 1));
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return outputs;
         }
     }
@@ -471,14 +471,14 @@ namespace PriviRia
 
         public float[] calculate(float[] inputs, int inputOffset, float[] outputs, int outputOffset)
         {
-            RaltafenPdfDiagnostics.Push("functionType3.calculate", 20);
+            ChpPdfDiagnostics.Push("functionType3.calculate", 20);
             if (inputs.Length - inputOffset < getNumInputs())
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of inputs to function", 32, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of inputs to function", 32, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             if (range != null && (outputs.Length - outputOffset < getNumOutputs()))
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of outputs to function", 33, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of outputs to function", 33, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             for (int i = 0; i < inputs.Length; i++)
             {
@@ -491,7 +491,7 @@ namespace PriviRia
                 outputs[i] = Math.Max(outputs[i], getRange(2 * i));
                 outputs[i] = Math.Min(outputs[i], getRange(2 * i + 1));
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return outputs;
         }
 
@@ -522,7 +522,7 @@ namespace PriviRia
         {
             if (vector.Length == 0)
             {
-                RaltafenPdfDiagnostics.AddEntry("Stack underflow in type 4 function", 34, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, false);
+                ChpPdfDiagnostics.AddEntry("Stack underflow in type 4 function", 34, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, false);
                 return new float[0];
             }
             float[] temp = new float[vector.Length - 1];
@@ -545,14 +545,14 @@ namespace PriviRia
 
         public float[] calculate(float[] inputs, int inputOffset, float[] outputs, int outputOffset)
         {
-            RaltafenPdfDiagnostics.Push("functionType4.calculate", 21);
+            ChpPdfDiagnostics.Push("functionType4.calculate", 21);
             if (inputs.Length - inputOffset < getNumInputs())
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of inputs to function", 35, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of inputs to function", 35, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             if (range != null && (outputs.Length - outputOffset < getNumOutputs()))
             {
-                RaltafenPdfDiagnostics.AddEntry("Wrong number of outputs to function", 36, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry("Wrong number of outputs to function", 36, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
             for (int i = 0; i < inputs.Length; i++)
             {
@@ -565,13 +565,13 @@ namespace PriviRia
                 outputs[i] = Math.Max(outputs[i], getRange(2 * i));
                 outputs[i] = Math.Min(outputs[i], getRange(2 * i + 1));
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return outputs;
         }
 
         public float[] exec(String command, float[] vector)
         {
-            RaltafenPdfDiagnostics.Push("FunctioneType4.exec", 22);
+            ChpPdfDiagnostics.Push("FunctioneType4.exec", 22);
 
             if (words == null)
             {
@@ -908,7 +908,7 @@ namespace PriviRia
                             //is it a number?
                             if (!LowLevelParser.FloatTryParse(words[i], out num))
                             {
-                                RaltafenPdfDiagnostics.AddEntry("Syntax error in type 4 function", 37, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                                ChpPdfDiagnostics.AddEntry("Syntax error in type 4 function", 37, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
                             }
                             vector = push(num, vector);
 
@@ -923,7 +923,7 @@ namespace PriviRia
             {
                 Console.WriteLine("FuctionType4:" + e.Message);   //possibly too many {} or not enough
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return vector;
         }
 

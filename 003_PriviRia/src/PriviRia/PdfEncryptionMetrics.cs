@@ -2,6 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using Org.BouncyCastle.Crypto;
+using Org.BouncyCastle.Crypto.Digests;
 
 namespace PriviRia
 {
@@ -217,7 +219,7 @@ namespace PriviRia
                                     // throwit throws, so cryptoMode is not set.
                                     if (lengthValue > 128 || lengthValue < 40 || ((lengthValue % 8) != 0))
                                     {
-                                        RaltafenPdfDiagnostics.AddEntry("Illegal crypto length value", 100, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                                        ChpPdfDiagnostics.AddEntry("Illegal crypto length value", 100, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
                                     }
                                     cryptoMode = 1;
                                     break;

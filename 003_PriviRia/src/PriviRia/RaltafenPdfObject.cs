@@ -25,7 +25,7 @@ namespace PriviRia
         }
         public RaltafenPDFObject()
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject", 26);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject", 26);
 
 
             objNumber = 0;
@@ -40,11 +40,11 @@ namespace PriviRia
             RegexOptions options = RegexOptions.None;
             regex = new Regex("[ ]{2,}", options);
 
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         public void PdfObject_ReadDictionnary()
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject.PdfObject_ReadDictionnary", 27);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject.PdfObject_ReadDictionnary", 27);
 
 
             try
@@ -187,39 +187,39 @@ namespace PriviRia
             }
             catch (Exception E)
             {
-                RaltafenPdfDiagnostics.AddEntry(E.Message, 38, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                ChpPdfDiagnostics.AddEntry(E.Message, 38, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         private void Stream_ReadDictionnary(FileStream fs)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadDictionnary", 28);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadDictionnary", 28);
             rawData = RaltafenPdfParser.Stream_NestedFieldRead("<<", ">>");
 
             PdfObject_ReadDictionnary();
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         private void Stream_ReadArray(FileStream fs)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadArray", 29);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadArray", 29);
             rawData = RaltafenPdfParser.Stream_NestedFieldRead("[", "]");
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         private void Stream_ReadString(FileStream fs)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadString", 30);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadString", 30);
             rawData = RaltafenPdfParser.Stream_NestedFieldRead("(", ")");
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         private void Stream_ReadHexaString(FileStream fs)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadHexaStream", 31);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:Stream_ReadHexaStream", 31);
             rawData = RaltafenPdfParser.Stream_NestedFieldRead("<", ">");
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         public void ReadStreamParameters()
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject.ReadStreamParameters", 32);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject.ReadStreamParameters", 32);
 
             if (streamMetrics == null)
             {
@@ -229,7 +229,7 @@ namespace PriviRia
 
             if (streamMetrics.streamStart == -1)
             {
-                RaltafenPdfDiagnostics.Pop();
+                ChpPdfDiagnostics.Pop();
                 return;
             }
 
@@ -347,18 +347,18 @@ namespace PriviRia
                         else if (filter.StartsWith("["))
                         {
                             if (filter != "[  << >>]" && filter != "[  null]" && filter != "[ null]")
-                            { RaltafenPdfDiagnostics.AddEntry("Assertion failed", 39, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_InfoNoRecovery, false); }
+                            { ChpPdfDiagnostics.AddEntry("Assertion failed", 39, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_InfoNoRecovery, false); }
                         }
-                        else { RaltafenPdfDiagnostics.AddEntry("Assertion failed", 41, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_InfoNoRecovery, false); }
+                        else { ChpPdfDiagnostics.AddEntry("Assertion failed", 41, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_InfoNoRecovery, false); }
                     }
                 }
             }
             streamMetrics.parametersRead = true;
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
         public RaltafenPDFObject(FileStream fs, bool readHeader)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject", 33);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject", 33);
 
 
             objNumber = 0;
@@ -446,12 +446,12 @@ namespace PriviRia
                         }
                         catch (Exception E)
                         {
-                            RaltafenPdfDiagnostics.AddEntry(String.Format("Header error in {0}:{1}", data, E.Message), 42, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, false);
+                            ChpPdfDiagnostics.AddEntry(String.Format("Header error in {0}:{1}", data, E.Message), 42, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, false);
                             valid = false;
                         }
                     }
                 }
-                if (!valid) { fs.Seek(fSavePos, SeekOrigin.Begin); RaltafenPdfDiagnostics.AddEntry("Object header format error", 43, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true); }
+                if (!valid) { fs.Seek(fSavePos, SeekOrigin.Begin); ChpPdfDiagnostics.AddEntry("Object header format error", 43, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true); }
             }
             else
             {
@@ -472,12 +472,12 @@ namespace PriviRia
             }
 
 
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
 
         public byte[] StreamDecode(bool strict)
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:StreamDecode", 34);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:StreamDecode", 34);
             byte[] res = null;
 
             if (streamMetrics != null)
@@ -525,7 +525,7 @@ namespace PriviRia
                                 case "JPXDecode": break;
                                 default:
                                     {
-                                        if (strict) { RaltafenPdfDiagnostics.AddEntry("Unknown filter", 44, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true); }
+                                        if (strict) { ChpPdfDiagnostics.AddEntry("Unknown filter", 44, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true); }
                                         break;
                                     }
                             }
@@ -533,7 +533,7 @@ namespace PriviRia
                     }
                     catch (Exception E)
                     {
-                        RaltafenPdfDiagnostics.AddEntry(E.Message, 45, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                        ChpPdfDiagnostics.AddEntry(E.Message, 45, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
                     }
                 }
                 if (streamMetrics.predictor > 0 && streamMetrics.columns > 0)
@@ -547,11 +547,11 @@ namespace PriviRia
                     }
                     catch (Exception E)
                     {
-                        RaltafenPdfDiagnostics.AddEntry(E.Message, 46, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
+                        ChpPdfDiagnostics.AddEntry(E.Message, 46, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Error, true);
                     }
                 }
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return res;
         }
         public string GetUserHashCode()
@@ -560,7 +560,7 @@ namespace PriviRia
         }
         public override string ToString()
         {
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:ToString (Override)", 35);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:ToString (Override)", 35);
 
 
             StringBuilder sb = new StringBuilder();
@@ -607,7 +607,7 @@ namespace PriviRia
             else { sb.Append("<no streamMetrics>"); }
 
             sb.Append(" .RAW" + Ellipsis(rawData) + ".ENDRAW" + String.Format(" Length={0}", rawData.Length));
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return sb.ToString();
         }
 
@@ -623,7 +623,7 @@ namespace PriviRia
         {
             if (keys == null) { return long.MinValue; }
             if (keys.Count == 0) { return long.MinValue; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetLonkKeyValue", 36);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetLonkKeyValue", 36);
 
             long res;
             int pos = keys.IndexOf(keyword);
@@ -631,12 +631,12 @@ namespace PriviRia
             {
                 if (long.TryParse(values[pos], out res))
                 {
-                    RaltafenPdfDiagnostics.Pop();
+                    ChpPdfDiagnostics.Pop();
                     return res;
                 }
-                else { RaltafenPdfDiagnostics.Pop(); return long.MinValue; }
+                else { ChpPdfDiagnostics.Pop(); return long.MinValue; }
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return long.MinValue;
         }
         /// <summary>
@@ -646,7 +646,7 @@ namespace PriviRia
         {
             if (keys == null) { return int.MinValue; }
             if (keys.Count == 0) { return int.MinValue; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:SolveForIntValue", 37);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:SolveForIntValue", 37);
 
             int pos, iVal;
             string sVal = "";
@@ -656,7 +656,7 @@ namespace PriviRia
                 if (values[pos].IndexOf(" ") > -1)
                 {
                     RaltafenPDFObject iRef = GetIndirectReference(values[pos], ref objList);
-                    if (iRef == null) { RaltafenPdfDiagnostics.Pop(); return int.MinValue; } // That is a reference, but no object referenced to oO  
+                    if (iRef == null) { ChpPdfDiagnostics.Pop(); return int.MinValue; } // That is a reference, but no object referenced to oO  
                     sVal = iRef.rawData;
                 }
                 else
@@ -666,11 +666,11 @@ namespace PriviRia
             }
             if (sVal.Length > 0)
             {
-                if (int.TryParse(sVal, out iVal)) { RaltafenPdfDiagnostics.Pop(); return iVal; }
-                RaltafenPdfDiagnostics.Pop();
+                if (int.TryParse(sVal, out iVal)) { ChpPdfDiagnostics.Pop(); return iVal; }
+                ChpPdfDiagnostics.Pop();
                 return int.MinValue;
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return int.MinValue;
         }
 
@@ -678,7 +678,7 @@ namespace PriviRia
         {
             if (keys == null) { return false; }
             if (keys.Count == 0) { return false; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:SolveForBooleanValue", 38);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:SolveForBooleanValue", 38);
 
             int pos;
             string sVal = "";
@@ -688,7 +688,7 @@ namespace PriviRia
                 if (values[pos].IndexOf(" ") > -1)
                 {
                     RaltafenPDFObject iRef = GetIndirectReference(values[pos], ref objList);
-                    if (iRef == null) { RaltafenPdfDiagnostics.Pop(); return false; } // That is a reference, but no object referenced to oO  
+                    if (iRef == null) { ChpPdfDiagnostics.Pop(); return false; } // That is a reference, but no object referenced to oO  
                     sVal = iRef.rawData;
                 }
                 else
@@ -697,12 +697,12 @@ namespace PriviRia
                 }
                 switch (sVal)
                 {
-                    case "true": RaltafenPdfDiagnostics.Pop(); return true;
-                    case "false": RaltafenPdfDiagnostics.Pop(); return false;
-                    default: RaltafenPdfDiagnostics.Pop(); return defaultValue;
+                    case "true": ChpPdfDiagnostics.Pop(); return true;
+                    case "false": ChpPdfDiagnostics.Pop(); return false;
+                    default: ChpPdfDiagnostics.Pop(); return defaultValue;
                 }
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return defaultValue;
         }
 
@@ -710,7 +710,7 @@ namespace PriviRia
         {
             if (keys == null) { return null; }
             if (keys.Count == 0) { return null; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:SolveForStringValue", 39);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:SolveForStringValue", 39);
 
             int pos = 0;
             string value = "";
@@ -723,7 +723,7 @@ namespace PriviRia
                         if (!values[pos].StartsWith("(") && !values[pos].StartsWith("[") && !values[pos].StartsWith("<<"))
                         {
                             RaltafenPDFObject iRef = GetIndirectReference(values[pos], ref objList);
-                            if (iRef == null) { RaltafenPdfDiagnostics.Pop(); return null; } // That is a reference, but no object referenced to oO                      
+                            if (iRef == null) { ChpPdfDiagnostics.Pop(); return null; } // That is a reference, but no object referenced to oO                      
                             value = iRef.rawData;
                             break;
                         }
@@ -733,7 +733,7 @@ namespace PriviRia
                 }
                 pos++;
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return value;
         }
 
@@ -742,7 +742,7 @@ namespace PriviRia
             iRef = null;
             if (keys == null) { return null; }
             if (keys.Count == 0) { return null; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:SolveForStringValue", 40);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:SolveForStringValue", 40);
 
             int pos = 0;
             string value = "";
@@ -755,7 +755,7 @@ namespace PriviRia
                         if (!values[pos].StartsWith("(") && !values[pos].StartsWith("[") && !values[pos].StartsWith("<<"))
                         {
                             iRef = GetIndirectReference(values[pos], ref objList);
-                            if (iRef == null) { RaltafenPdfDiagnostics.Pop(); return null; } // That is a reference, but no object referenced to oO                      
+                            if (iRef == null) { ChpPdfDiagnostics.Pop(); return null; } // That is a reference, but no object referenced to oO                      
                             value = iRef.rawData;
                             break;
                         }
@@ -765,7 +765,7 @@ namespace PriviRia
                 }
                 pos++;
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return value;
         }
 
@@ -775,25 +775,25 @@ namespace PriviRia
             if (Parts.Length != 3) { return null; }
             if (Parts[2] != "R") { return null; }
 
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetIndirectReference", 41);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetIndirectReference", 41);
 
             try
             {
                 int position;
                 if (RaltafenPdfParser.hashTable.TryGetValue(Parts[0] + " " + Parts[1], out position))
                 {
-                    RaltafenPdfDiagnostics.Pop();
+                    ChpPdfDiagnostics.Pop();
                     return RaltafenPdfParser.pdfObjects[position];
                 }
 
-                RaltafenPdfDiagnostics.Pop();
+                ChpPdfDiagnostics.Pop();
 
                 return null;
             }
             catch (Exception E)
             {
-                RaltafenPdfDiagnostics.AddEntry(E.Message, 47, -1, RaltafenPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Info, false);
-                RaltafenPdfDiagnostics.Pop();
+                ChpPdfDiagnostics.AddEntry(E.Message, 47, -1, ChpPdfDiagnostics.RaltafenDiagnosticsLevel.RaltafenDiagnosticLevel_Info, false);
+                ChpPdfDiagnostics.Pop();
                 return null;
             }
         }
@@ -804,7 +804,7 @@ namespace PriviRia
         {
             if (keys == null) { return int.MinValue; }
             if (keys.Count == 0) { return int.MinValue; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetIntValue", 42);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetIntValue", 42);
 
             int res;
             int pos = keys.IndexOf(keyword);
@@ -812,12 +812,12 @@ namespace PriviRia
             {
                 if (int.TryParse(values[pos], out res))
                 {
-                    RaltafenPdfDiagnostics.Pop();
+                    ChpPdfDiagnostics.Pop();
                     return res;
                 }
-                else { RaltafenPdfDiagnostics.Pop(); return int.MinValue; }
+                else { ChpPdfDiagnostics.Pop(); return int.MinValue; }
             }
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             return int.MinValue;
         }
         /// <summary>
@@ -827,10 +827,10 @@ namespace PriviRia
         {
             if (keys == null) { return ""; }
             if (keys.Count == 0) { return ""; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetStringValue", 43);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetStringValue", 43);
 
             int pos = keys.IndexOf(keyword);
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             if (pos > -1) { return values[pos].Trim(); }
             return "";
         }
@@ -838,21 +838,21 @@ namespace PriviRia
         {
             if (keys == null) { return ""; }
             if (keys.Count == 0) { return ""; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetExactStringValue", 44);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetExactStringValue", 44);
 
             int pos = keys.IndexOf(keyword);
-            if (pos > -1) { RaltafenPdfDiagnostics.Pop(); return RaltafenPdfParser.PDFStringToString(values[pos]); } // this removes (  )
-            RaltafenPdfDiagnostics.Pop();
+            if (pos > -1) { ChpPdfDiagnostics.Pop(); return RaltafenPdfParser.PDFStringToString(values[pos]); } // this removes (  )
+            ChpPdfDiagnostics.Pop();
             return "";
         }
         public bool GetBooleanValue(string keyword)
         {
             if (keys == null) { return false; }
             if (keys.Count == 0) { return false; }
-            RaltafenPdfDiagnostics.Push("RaltafenPdfObject:GetBooleanValue", 45);
+            ChpPdfDiagnostics.Push("RaltafenPdfObject:GetBooleanValue", 45);
 
             int pos = keys.IndexOf(keyword);
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
             if (pos > -1)
             {
                 if (values[pos] == "true") { return true; } else { return false; }

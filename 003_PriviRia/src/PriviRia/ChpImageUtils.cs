@@ -12,7 +12,7 @@ namespace PriviRia
     /// Stateless helpers for writing bitmaps as JPEG files and for building a Color from alpha,
     /// hue, saturation and brightness.
     /// </summary>
-    public class RaltafenImageUtils
+    public class ChpImageUtils
     {
 
 
@@ -25,7 +25,7 @@ namespace PriviRia
         {
             // Every Push here is paired with the Pop at the end, so an exception from drawing or
             // saving leaves this entry on the trace stack.
-            RaltafenPdfDiagnostics.Push("RaltafenImageUtils:JpgSave", 23);
+            ChpPdfDiagnostics.Push("RaltafenImageUtils:JpgSave", 23);
 
             int width = image.Width;
             int height = image.Height;
@@ -54,7 +54,7 @@ namespace PriviRia
 
             // Release resources
             newBitmap.Dispose();
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
 
         /// <summary>
@@ -66,7 +66,7 @@ namespace PriviRia
         {
             int width = image.Width;
             int height = image.Height;
-            RaltafenPdfDiagnostics.Push("RaltafenImageUtils:JpgSave", 24);
+            ChpPdfDiagnostics.Push("RaltafenImageUtils:JpgSave", 24);
 
             // Scale to fit the maximum size
             float ratioX = (float)maxWidth / width;
@@ -99,7 +99,7 @@ namespace PriviRia
 
             newBitmap.Save(filePath, jpgEncoder, myEncoderParameters);
 
-            RaltafenPdfDiagnostics.Pop();
+            ChpPdfDiagnostics.Pop();
         }
 
         private ImageCodecInfo GetEncoderInfo(ImageFormat format)

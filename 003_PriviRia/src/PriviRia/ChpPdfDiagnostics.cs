@@ -8,7 +8,7 @@ namespace PriviRia
     /// Process-wide trace stack and problem log held in static fields; Push and Pop bracket work so
     /// that new entries record where they were raised.
     /// </summary>
-    public static class RaltafenPdfDiagnostics
+    public static class ChpPdfDiagnostics
     {
         public enum RaltafenDiagnosticsLevel
         {
@@ -61,9 +61,9 @@ namespace PriviRia
             // The constructor clears errorOriginText just before calling this, so every new entry
             // takes the origin text of the most recent Push.
             if(errorOriginText == "" || errorOriginText == null)
-                    errorOriginText  = RaltafenPdfDiagnostics.currentOriginText;
+                    errorOriginText  = ChpPdfDiagnostics.currentOriginText;
                 if(errorOriginCode < 0)
-                    errorOriginCode = RaltafenPdfDiagnostics.currentOriginCode;
+                    errorOriginCode = ChpPdfDiagnostics.currentOriginCode;
             }
 
             public RaltafenDiagnosticsItem(int errC, int errO, RaltafenDiagnosticsLevel grv)
