@@ -12,7 +12,7 @@ namespace WebServices
         static string keyOne = "KEY_ONE_PLACEHOLDER";
         static string keyTwo = "01234567890" + (char)8 + "_abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ";
         static string dummy__________ = "01234567890123456789012345678901234";
-        static string cBase32Alphabet = "Z123456789ABCDEFGHIJKLMNPQRSTUVWXY0";
+        public static string cBase32Alphabet = "Z123456789ABCDEFGHIJKLMNPQRSTUVWXY0";
         static string cBase16Alphabet = "0123456789ABCDEF";
         static string cBase32Pad = "Y";
 
