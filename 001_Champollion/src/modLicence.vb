@@ -78,14 +78,21 @@ Partial Module modMain
 
         thisLicence = New LicenceInfo_V2015
         With thisLicence
-            .surname = Trim(Mid(userinfo, 1, 100))
+            .surname = StampField(userinfo, 1)
             .civility = Math.Max(0, InStr("MFD", Mid(userinfo, 101, 1)) - 1)
-            .mail = Trim(Mid(userinfo, 102, 100))
+            .mail = StampField(userinfo, 102)
             .timeStamp = Mid(userinfo, 202, 18)
-            .name = Trim(Mid(userinfo, 221, 100))
+            .name = StampField(userinfo, 221)
             .cryptedUserInfo = cryptedStamp
         End With
         Return thisLicence
+
+    End Function
+
+    ' Un champ de 100 caractères écrit par StringRefill: le texte jusqu'à sa marque Chr(8)
+    Private Function StampField(ByVal userinfo As String, ByVal start As Integer) As String
+
+        Return Mid(userinfo, start, 100).Split(Chr(8))(0).Trim
 
     End Function
 
@@ -333,6 +340,53 @@ Partial Module modMain
         Dim thisLicence As LicenceInfo_V2015 = StampParse(cryptedStamp)
         If IsNothing(thisLicence) Then Return ""
         Return Trim(thisLicence.name & " " & thisLicence.surname)
+
+    End Function
+
+#End Region
+
+#Region "Mail"
+
+    ''' <summary>
+    ''' Sends a mail through SmtpClient: the one routine the mail workers (bgwSendMail, bgwMainMail) call. Nothing
+    ''' when it is sent, else the error, for MailReport.
+    ''' </summary>
+    Public Function MailSend(ByVal thisMail As mailContainer) As Exception
+
+        Try
+            Using thisMessage As New Net.Mail.MailMessage, thisClient As New Net.Mail.SmtpClient(thisMail.mailServer, thisMail.mailPort)
+                thisMessage.From = New Net.Mail.MailAddress(thisMail.mailfromEmailAddress)
+                For Each recipient As String In thisMail.mailRecipients
+                    thisMessage.To.Add(recipient)
+                Next
+                thisMessage.Subject = thisMail.mailSubject
+                thisMessage.Body = thisMail.mailBody
+                For Each attachedFile As String In thisMail.mailAttachments
+                    thisMessage.Attachments.Add(New Net.Mail.Attachment(attachedFile))
+                Next
+                thisClient.EnableSsl = My.Settings.MailEnableSsl
+                If Len(thisMail.mailUserName) > 0 Then thisClient.Credentials = New Net.NetworkCredential(thisMail.mailUserName, thisMail.mailPassword)
+                thisClient.Send(thisMessage)
+            End Using
+        Catch ex As Exception
+            Return ex
+        End Try
+        Return Nothing
+
+    End Function
+
+    ''' <summary>
+    ''' What the user is told after MailSend (apiMessages_1464-1471): the request is received, or it was not sent,
+    ''' why, and the ways left (a mail to the support with the data put on the clipboard).
+    ''' </summary>
+    Public Function MailReport(ByVal sendError As Exception) As String
+
+        Dim reason As String
+        If IsNothing(sendError) Then Return apiMessages_1464 & vbCrLf & apiMessages_1465 & vbCrLf & apiMessages_1466
+        reason = sendError.Message
+        If Not IsNothing(sendError.InnerException) Then reason = reason & " " & sendError.InnerException.Message
+        Return apiMessages_1467 & vbCrLf & apiMessages_1400 & reason & vbCrLf & apiMessages_1468 & vbCrLf &
+               apiMessages_1469 & apiMessages_1470 & vbCrLf & apiMessages_1471
 
     End Function
 

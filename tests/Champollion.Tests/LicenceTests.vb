@@ -38,8 +38,8 @@ Public Class LicenceTests
     ' A licence request as btnRequestByMail makes it: the stamp (surname 100, civility, mail 100, time stamp, "W",
     ' name 100, version) stored as user1, then the oldest time stamp written back.
     Private Shared Function Request(requestTime As Date) As String
-        Dim userinfo As String = "Champ".PadRight(100) & "F" & "jeanne@example.org".PadRight(100) &
-            Format(requestTime, "yyyyMMddHHmmss") & Format(requestTime.Millisecond, "0000") & "W" & "Jeanne".PadRight(100) & "1.0.0.0"
+        Dim userinfo As String = StringRefill("Champ", 100) & "F" & StringRefill("jeanne@example.org", 100) &
+            Format(requestTime, "yyyyMMddHHmmss") & Format(requestTime.Millisecond, "0000") & "W" & StringRefill("Jeanne", 100) & "1.0.0.0"
         Dim cryptedStamp As String = ToBase32String(EncryptStringToBytes(userinfo, hexkey3, hexkey4), True)
         Registry.SetValue(Root, "user1", cryptedStamp)
         timeStampWrite_V2015(GetOldestTimeStamp())
