@@ -545,30 +545,7 @@ Friend NotInheritable Class imgKernels
                     Next
                 Next
             Case 5, 6
-                ' Separable max (thin) or min (thicken) over a window of size pixels
-                Dim first As Integer = -(Math.Max(1, size) - 1) \ 2, lastK As Integer = Math.Max(1, size) \ 2
-                Dim thin As Boolean = filterType = 5
-                Dim temp(w * h - 1) As Byte
-                For y = 0 To h - 1
-                    For x = 0 To w - 1
-                        Dim best As Integer = If(thin, 0, 255)
-                        For k As Integer = first To lastK
-                            Dim v As Integer = input(Index(Math.Min(w - 1, Math.Max(0, x + k)), y, stride, bpp, offset))
-                            best = If(thin, Math.Max(best, v), Math.Min(best, v))
-                        Next
-                        temp(y * w + x) = CByte(best)
-                    Next
-                Next
-                For y = 0 To h - 1
-                    For x = 0 To w - 1
-                        Dim best As Integer = If(thin, 0, 255)
-                        For k As Integer = first To lastK
-                            Dim v As Integer = temp(Math.Min(h - 1, Math.Max(0, y + k)) * w + x)
-                            best = If(thin, Math.Max(best, v), Math.Min(best, v))
-                        Next
-                        output(Index(x, y, stride, bpp, offset)) = CByte(best)
-                    Next
-                Next
+                RectMinMax(input, output, w, h, stride, bpp, offset, Math.Max(1, size), Math.Max(1, size), filterType = 5)
             Case 8
                 Dim window((2 * radius + 1) * (2 * radius + 1) - 1) As Byte
                 For y = 0 To h - 1
@@ -591,6 +568,31 @@ Friend NotInheritable Class imgKernels
                     Next
                 Next
         End Select
+    End Sub
+
+    ''' <summary>Max (dilate : thins dark ink) or min (thickens it) of a channel over a kw x kh window.</summary>
+    Public Shared Sub RectMinMax(ByVal input() As Byte, ByVal output() As Byte, ByVal w As Integer, ByVal h As Integer, ByVal stride As Integer, ByVal bpp As Integer, ByVal offset As Integer,
+                                 ByVal kw As Integer, ByVal kh As Integer, ByVal dilate As Boolean)
+        Dim temp(w * h - 1) As Byte
+        For y As Integer = 0 To h - 1
+            For x As Integer = 0 To w - 1
+                Dim best As Integer = If(dilate, 0, 255)
+                For k As Integer = Math.Max(0, x - (kw - 1) \ 2) To Math.Min(w - 1, x + kw \ 2)
+                    Dim v As Integer = input(Index(k, y, stride, bpp, offset))
+                    best = If(dilate, Math.Max(best, v), Math.Min(best, v))
+                Next
+                temp(y * w + x) = CByte(best)
+            Next
+        Next
+        For y As Integer = 0 To h - 1
+            For x As Integer = 0 To w - 1
+                Dim best As Integer = If(dilate, 0, 255)
+                For k As Integer = Math.Max(0, y - (kh - 1) \ 2) To Math.Min(h - 1, y + kh \ 2)
+                    best = If(dilate, Math.Max(best, temp(k * w + x)), Math.Min(best, temp(k * w + x)))
+                Next
+                output(Index(x, y, stride, bpp, offset)) = CByte(best)
+            Next
+        Next
     End Sub
 
     Private Shared Function Index(ByVal x As Integer, ByVal y As Integer, ByVal stride As Integer, ByVal bpp As Integer, ByVal offset As Integer) As Integer

@@ -227,8 +227,8 @@ Partial Module modMain
                 Dim swap As Integer = kw : kw = kh : kh = swap
             End If
             Dim temp(w * h - 1) As Byte
-            RectFilter(grey, temp, w, h, kw, kh, True)
-            RectFilter(temp, paper, w, h, kw, kh, False)
+            imgKernels.RectMinMax(grey, temp, w, h, w, 1, 0, kw, kh, True)
+            imgKernels.RectMinMax(temp, paper, w, h, w, 1, 0, kw, kh, False)
         Else
             Dim counts(255) As Integer
             For Each v As Byte In grey
@@ -326,29 +326,6 @@ Partial Module modMain
             Next
         Next
         If verbose Then Console.WriteLine("InkMapEstimator: done in " & chrono.ElapsedMilliseconds & " ms")
-    End Sub
-
-    ' Max (dilation) or min (erosion) over a kw x kh rectangle of a one byte plane, row pass then column pass
-    Private Sub RectFilter(ByVal input() As Byte, ByVal output() As Byte, ByVal w As Integer, ByVal h As Integer, ByVal kw As Integer, ByVal kh As Integer, ByVal dilate As Boolean)
-        Dim temp(w * h - 1) As Byte
-        For y As Integer = 0 To h - 1
-            For x As Integer = 0 To w - 1
-                Dim best As Integer = If(dilate, 0, 255)
-                For k As Integer = Math.Max(0, x - (kw - 1) \ 2) To Math.Min(w - 1, x + kw \ 2)
-                    best = If(dilate, Math.Max(best, input(y * w + k)), Math.Min(best, input(y * w + k)))
-                Next
-                temp(y * w + x) = CByte(best)
-            Next
-        Next
-        For y As Integer = 0 To h - 1
-            For x As Integer = 0 To w - 1
-                Dim best As Integer = If(dilate, 0, 255)
-                For k As Integer = Math.Max(0, y - (kh - 1) \ 2) To Math.Min(h - 1, y + kh \ 2)
-                    best = If(dilate, Math.Max(best, temp(k * w + x)), Math.Min(best, temp(k * w + x)))
-                Next
-                output(y * w + x) = CByte(best)
-            Next
-        Next
     End Sub
 
     ''' <summary>

@@ -169,6 +169,28 @@ Public Class ImageProcessingTests
     End Sub
 
     <Fact>
+    Public Sub TopHatFindsStrokesOnShadedPaper()
+        ' Paper darkening from left to right : only the local paper level tells the ink apart
+        Dim picture As New Bitmap(120, 40)
+        For x As Integer = 0 To 119
+            For y As Integer = 0 To 39
+                Dim paper As Integer = 240 - x
+                picture.SetPixel(x, y, If(y >= 18 And y < 22, Color.FromArgb(paper \ 3, paper \ 3, paper \ 3), Color.FromArgb(paper, paper, paper)))
+            Next
+        Next
+        Dim stride As Integer
+        Dim buffer() As Byte = Pixels(picture, stride)
+        Dim process As New InkLocationParameters With {.tresholdIn = 70, .tresholdOut = 85, .topHatFilter = 1, .topHatWidth = 15, .topHatHeight = 15,
+            .sourceImage = New GreyBitmap(120, 40, buffer, stride), .inkMap = New GreyBitmap(120, 40),
+            .normGradient = New GreyBitmap(120, 40), .argGradient = New GreyBitmap(120, 40)}
+        InkMapEstimator(process, False)
+        For x As Integer = 0 To 119
+            Assert.NotEqual(0, process.inkMap(x, 20) And 6)
+            Assert.Equal(0, process.inkMap(x, 5))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub PresetReadsBackTheSameSettings()
         Dim settings As New ImgProcessParameters With {
             .contrastMode = 1, .contrastStepMode = 2, .luminosityValue = -24, .videoInvert = True, .chromaScale = 2,
