@@ -40,8 +40,8 @@ Public Class ImgProcessParameters
     Public autoExposureLuminosity As Boolean = True
     Public autoExposureContrast As Boolean = True
 
-    ' Filters : type as cmbFilterChoice (0 smoothing, 1 adaptive smoothing, 2-4 sharpness 1-3,
-    ' 5 thin ink, 6 thicken ink), 8 median ; effectRatio mixes the result with the source (0..1)
+    ' Filters : type as cmbFilterChoice (0 median smoothing, 1 adaptive average, 2-4 sharpness 1-3,
+    ' 5 thin ink, 6 thicken ink), 8 gaussian smoothing ; effectRatio mixes the result with the source (0..1)
     Public filterEnable As Boolean = False
     Public filterType As Integer = 0
     Public filterPasses As Integer = 1
@@ -197,16 +197,18 @@ Public Class ImgProcessParameters
 
     ''' <summary>
     ''' Auto exposure by zones : evens out the luminosity and / or the contrast of the
-    ''' autoExposureHZones x autoExposureVZones zones, blended from zone to zone.
+    ''' autoExposureHZones x autoExposureVZones zones, blended from zone to zone. reportProgress hands
+    ''' the progress to the main window's image worker.
     ''' </summary>
     Public Sub ContrastByZones(ByVal source() As Byte, ByVal destination() As Byte, ByVal reportProgress As Boolean)
         Dim lum As Single = If(autoExposureLuminosity, autoExposureLumValue / 100.0F, 0)
         Dim ctr As Single = If(autoExposureContrast, autoExposureCtrValue / 10.0F, 0)
-        imgKernels.ZoneExposure(source, destination, imgWidth, imgHeight, stride, 3, autoExposureHZones, autoExposureVZones, lum, ctr, Me)
+        imgKernels.ZoneExposure(source, destination, imgWidth, imgHeight, stride, 3, autoExposureHZones, autoExposureVZones, lum, ctr, Me, reportProgress)
     End Sub
 
     ''' <summary>
-    ''' filterPasses passes of filterType on the three channels, then mixed with the source by effectRatio.
+    ''' filterPasses passes of filterType on the three channels, then mixed with the source by
+    ''' effectRatio. reportProgress hands the progress to the main window's image worker.
     ''' </summary>
     Public Sub FilterApply(ByVal source() As Byte, ByVal destination() As Byte, ByVal reportProgress As Boolean)
         Dim work() As Byte = DirectCast(source.Clone(), Byte())
@@ -216,6 +218,7 @@ Public Class ImgProcessParameters
                 For channel As Integer = 0 To 2
                     If aborted Then Exit Sub
                     imgKernels.PlaneFilter(work, result, imgWidth, imgHeight, stride, 3, channel, filterType, filterSize, filterSelectivity)
+                    If reportProgress Then imgKernels.Progress(100 * ((pass - 1) * 3 + channel + 1) \ (Math.Max(1, filterPasses) * 3))
                 Next
                 Dim swap() As Byte = work : work = result : result = swap
             Next

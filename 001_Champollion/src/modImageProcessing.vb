@@ -391,6 +391,15 @@ End Module
 ''' </summary>
 Friend NotInheritable Class imgKernels
 
+    ''' <summary>
+    ''' Hands a percentage to the main window's image worker (frmMain.ImgProcessProgressUpdate, reached
+    ''' by name : the settings routines run on that worker). Nothing happens without the window.
+    ''' </summary>
+    Public Shared Sub Progress(ByVal percent As Integer)
+        Dim host As Form = Application.OpenForms("frmMain")
+        If Not IsNothing(host) Then CallByName(host, "ImgProcessProgressUpdate", CallType.Method, percent)
+    End Sub
+
     Public Shared Function Clip(ByVal value As Integer) As Byte
         If value < 0 Then Return 0
         If value > 255 Then Return 255
@@ -413,7 +422,8 @@ Friend NotInheritable Class imgKernels
     ''' (0..1) and its spread toward the page spread by ctr (0..1), blended between zone centres.
     ''' </summary>
     Public Shared Sub ZoneExposure(ByVal source() As Byte, ByVal destination() As Byte, ByVal w As Integer, ByVal h As Integer, ByVal stride As Integer, ByVal bpp As Integer,
-                                   ByVal hZones As Integer, ByVal vZones As Integer, ByVal lum As Single, ByVal ctr As Single, Optional ByVal owner As ImgProcessParameters = Nothing)
+                                   ByVal hZones As Integer, ByVal vZones As Integer, ByVal lum As Single, ByVal ctr As Single,
+                                   Optional ByVal owner As ImgProcessParameters = Nothing, Optional ByVal reportProgress As Boolean = False)
         hZones = Math.Max(1, Math.Min(hZones, w))
         vZones = Math.Max(1, Math.Min(vZones, h))
         Dim sums(hZones - 1, vZones - 1) As Double, squares(hZones - 1, vZones - 1) As Double, counts(hZones - 1, vZones - 1) As Integer
@@ -449,6 +459,7 @@ Friend NotInheritable Class imgKernels
         Dim zw As Single = CSng(w / hZones), zh As Single = CSng(h / vZones)
         For y As Integer = 0 To h - 1
             If Not IsNothing(owner) AndAlso owner.aborted Then Exit Sub
+            If reportProgress AndAlso y Mod 64 = 0 Then Progress(CInt(CLng(100) * y \ h))
             Dim fy As Single = Math.Max(0, Math.Min(vZones - 1, (y + 0.5F) / zh - 0.5F))
             Dim j0 As Integer = CInt(Math.Floor(fy)), j1 As Integer = Math.Min(vZones - 1, j0 + 1)
             Dim ty As Single = fy - j0
@@ -480,9 +491,10 @@ Friend NotInheritable Class imgKernels
     End Function
 
     ''' <summary>
-    ''' One filter pass on one channel. Types : 0 gaussian smoothing, 1 adaptive smoothing (neighbours
-    ''' within selectivity levels), 2-4 sharpness of growing strength, 5 thin the ink (lightest of the
-    ''' window), 6 thicken the ink (darkest), 8 median ; any other type copies.
+    ''' One filter pass on one channel. Types : 0 median smoothing, 1 adaptive average (neighbours within
+    ''' selectivity levels), 2-4 sharpness (each level goes to the nearer of its 3x3, 5x5, 7x7 minimum
+    ''' and maximum), 5 thin the ink (lightest of the window), 6 thicken the ink (darkest), 8 gaussian
+    ''' smoothing ; any other type copies. Windows are size pixels wide, borders repeated.
     ''' </summary>
     Public Shared Sub PlaneFilter(ByVal input() As Byte, ByVal output() As Byte, ByVal w As Integer, ByVal h As Integer, ByVal stride As Integer, ByVal bpp As Integer, ByVal offset As Integer,
                                   ByVal filterType As Integer, ByVal size As Integer, ByVal selectivity As Integer)
@@ -490,6 +502,69 @@ Friend NotInheritable Class imgKernels
         Dim x As Integer, y As Integer
         Select Case filterType
             Case 0
+                ' Running histogram median (Huang) along each row
+                Dim half As Integer = ((2 * radius + 1) * (2 * radius + 1)) \ 2
+                For y = 0 To h - 1
+                    Dim histo(255) As Integer
+                    For dy As Integer = -radius To radius
+                        For dx As Integer = -radius To radius
+                            histo(At(input, dx, y + dy, w, h, stride, bpp, offset)) += 1
+                        Next
+                    Next
+                    Dim median As Integer = 0, below As Integer = 0
+                    For x = 0 To w - 1
+                        If x > 0 Then
+                            For dy As Integer = -radius To radius
+                                Dim gone As Integer = At(input, x - radius - 1, y + dy, w, h, stride, bpp, offset)
+                                Dim come As Integer = At(input, x + radius, y + dy, w, h, stride, bpp, offset)
+                                histo(gone) -= 1
+                                If gone < median Then below -= 1
+                                histo(come) += 1
+                                If come < median Then below += 1
+                            Next
+                        End If
+                        While below > half
+                            median -= 1
+                            below -= histo(median)
+                        End While
+                        While below + histo(median) <= half
+                            below += histo(median)
+                            median += 1
+                        End While
+                        output(Index(x, y, stride, bpp, offset)) = CByte(median)
+                    Next
+                Next
+            Case 1
+                For y = 0 To h - 1
+                    For x = 0 To w - 1
+                        Dim centre As Integer = input(Index(x, y, stride, bpp, offset))
+                        Dim acc As Integer = 0, count As Integer = 0
+                        For dy As Integer = -radius To radius
+                            For dx As Integer = -radius To radius
+                                Dim v As Integer = At(input, x + dx, y + dy, w, h, stride, bpp, offset)
+                                If Math.Abs(v - centre) <= selectivity Then acc += v : count += 1
+                            Next
+                        Next
+                        output(Index(x, y, stride, bpp, offset)) = CByte(acc \ count)
+                    Next
+                Next
+            Case 2, 3, 4
+                Dim window As Integer = 2 * (filterType - 1) + 1
+                Dim plane(w * h - 1) As Byte, lows(w * h - 1) As Byte, highs(w * h - 1) As Byte
+                For y = 0 To h - 1
+                    For x = 0 To w - 1
+                        plane(y * w + x) = input(Index(x, y, stride, bpp, offset))
+                    Next
+                Next
+                RectMinMax(plane, lows, w, h, w, 1, 0, window, window, False)
+                RectMinMax(plane, highs, w, h, w, 1, 0, window, window, True)
+                For k As Integer = 0 To plane.Length - 1
+                    Dim centre As Integer = plane(k)
+                    output(Index(k Mod w, k \ w, stride, bpp, offset)) = If(centre - lows(k) < highs(k) - centre, lows(k), highs(k))
+                Next
+            Case 5, 6
+                RectMinMax(input, output, w, h, stride, bpp, offset, Math.Max(1, size), Math.Max(1, size), filterType = 5)
+            Case 8
                 Dim sigma As Double = Math.Max(0.5, size / 3.0)
                 Dim kernel(2 * radius) As Single
                 Dim kernelSum As Single = 0
@@ -502,7 +577,7 @@ Friend NotInheritable Class imgKernels
                     For x = 0 To w - 1
                         Dim acc As Single = 0
                         For k As Integer = -radius To radius
-                            acc += kernel(k + radius) * input(Index(Math.Min(w - 1, Math.Max(0, x + k)), y, stride, bpp, offset))
+                            acc += kernel(k + radius) * At(input, x + k, y, w, h, stride, bpp, offset)
                         Next
                         temp(y * w + x) = acc / kernelSum
                     Next
@@ -516,51 +591,6 @@ Friend NotInheritable Class imgKernels
                         output(Index(x, y, stride, bpp, offset)) = Clip(CInt(acc / kernelSum))
                     Next
                 Next
-            Case 1
-                For y = 0 To h - 1
-                    For x = 0 To w - 1
-                        Dim centre As Integer = input(Index(x, y, stride, bpp, offset))
-                        Dim acc As Integer = 0, count As Integer = 0
-                        For dy As Integer = Math.Max(0, y - radius) To Math.Min(h - 1, y + radius)
-                            For dx As Integer = Math.Max(0, x - radius) To Math.Min(w - 1, x + radius)
-                                Dim v As Integer = input(Index(dx, dy, stride, bpp, offset))
-                                If Math.Abs(v - centre) <= selectivity Then acc += v : count += 1
-                            Next
-                        Next
-                        output(Index(x, y, stride, bpp, offset)) = CByte(acc \ count)
-                    Next
-                Next
-            Case 2, 3, 4
-                Dim strength As Integer = 1 << (filterType - 2)
-                For y = 0 To h - 1
-                    For x = 0 To w - 1
-                        Dim acc As Integer = 0
-                        For dy As Integer = -1 To 1
-                            For dx As Integer = -1 To 1
-                                acc += input(Index(Math.Min(w - 1, Math.Max(0, x + dx)), Math.Min(h - 1, Math.Max(0, y + dy)), stride, bpp, offset))
-                            Next
-                        Next
-                        Dim centre As Integer = input(Index(x, y, stride, bpp, offset))
-                        output(Index(x, y, stride, bpp, offset)) = Clip(centre + strength * (9 * centre - acc) \ 9)
-                    Next
-                Next
-            Case 5, 6
-                RectMinMax(input, output, w, h, stride, bpp, offset, Math.Max(1, size), Math.Max(1, size), filterType = 5)
-            Case 8
-                Dim window((2 * radius + 1) * (2 * radius + 1) - 1) As Byte
-                For y = 0 To h - 1
-                    For x = 0 To w - 1
-                        Dim count As Integer = 0
-                        For dy As Integer = Math.Max(0, y - radius) To Math.Min(h - 1, y + radius)
-                            For dx As Integer = Math.Max(0, x - radius) To Math.Min(w - 1, x + radius)
-                                window(count) = input(Index(dx, dy, stride, bpp, offset))
-                                count += 1
-                            Next
-                        Next
-                        Array.Sort(window, 0, count)
-                        output(Index(x, y, stride, bpp, offset)) = window(count \ 2)
-                    Next
-                Next
             Case Else
                 For y = 0 To h - 1
                     For x = 0 To w - 1
@@ -569,6 +599,11 @@ Friend NotInheritable Class imgKernels
                 Next
         End Select
     End Sub
+
+    ' Level at (x, y), the nearest border pixel outside the plane
+    Private Shared Function At(ByVal input() As Byte, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer, ByVal stride As Integer, ByVal bpp As Integer, ByVal offset As Integer) As Integer
+        Return input(Index(Math.Min(w - 1, Math.Max(0, x)), Math.Min(h - 1, Math.Max(0, y)), stride, bpp, offset))
+    End Function
 
     ''' <summary>Max (dilate : thins dark ink) or min (thickens it) of a channel over a kw x kh window.</summary>
     Public Shared Sub RectMinMax(ByVal input() As Byte, ByVal output() As Byte, ByVal w As Integer, ByVal h As Integer, ByVal stride As Integer, ByVal bpp As Integer, ByVal offset As Integer,

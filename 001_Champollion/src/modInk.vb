@@ -201,7 +201,7 @@ Partial Module modMain
             Next
         Next
 
-        ' Prefilter presets : size, type (0 smoothing, 8 median), passes
+        ' Prefilter presets : size, type (0 median, 8 gaussian), passes
         If p.preFilter >= 1 And p.preFilter <= 10 Then
             Dim sizes() As Integer = {3, 5, 3, 5, 3, 3, 5, 5, 5, 5}
             Dim types() As Integer = {0, 0, 8, 0, 8, 8, 0, 8, 0, 8}

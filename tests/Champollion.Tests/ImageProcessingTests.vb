@@ -97,18 +97,16 @@ Public Class ImageProcessingTests
     End Sub
 
     <Fact>
-    Public Sub SmoothingSpreadsADarkDot()
-        Dim levels() As Integer = {200, 200, 200, 20, 200, 200, 200}
+    Public Sub SmoothingRemovesADotAndKeepsAnEdge()
+        Dim levels() As Integer = {200, 200, 20, 200, 200, 50, 50, 50}
         Dim settings As ImgProcessParameters = Nothing
         Dim source() As Byte = GreyRow(levels, settings)
         Dim result(source.Length - 1) As Byte
+        settings.FilterApply(source, result, False)
+        Assert.Equal(20, CInt(result(6)))
         settings.filterEnable = True
         settings.FilterApply(source, result, False)
-        Assert.InRange(CInt(result(9)), 21, 199)
-        Assert.InRange(CInt(result(6)), 21, 199)
-        settings.filterEnable = False
-        settings.FilterApply(source, result, False)
-        Assert.Equal(20, CInt(result(9)))
+        Assert.Equal({200, 200, 200, 50, 50, 50}, {2, 3, 4, 5, 6, 7}.Select(Function(x) CInt(result(x * 3))).ToArray())
     End Sub
 
     <Fact>
