@@ -1,0 +1,42 @@
+Imports System.Data.OleDb
+Imports ChpExt
+
+Partial Module modDatabase
+
+    ''' <summary>
+    ''' Runs a SELECT on the connection, opened here when it is not yet. Returns Nothing when the
+    ''' query fails, which the callers test.
+    ''' </summary>
+    Public Function SQL_ExecuteQuery(thisQuery As String, ByRef dbConnection As OleDbConnection) As OleDbDataReader
+        Try
+            Return SQL_CommandMake(thisQuery, dbConnection).ExecuteReader()
+        Catch ex As Exception
+            ChpExtUtils.LogAddEntry("SQL_ExecuteQuery::ERROR " & ex.Message & " <" & thisQuery & ">", 1)
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs an INSERT, UPDATE or DELETE on the connection. A failure is logged.
+    ''' </summary>
+    Public Sub SQL_ExecuteCommand(thisCommand As String, ByRef dbConnection As OleDbConnection)
+        Try
+            SQL_CommandMake(thisCommand, dbConnection).ExecuteNonQuery()
+        Catch ex As Exception
+            ChpExtUtils.LogAddEntry("SQL_ExecuteCommand::ERROR " & ex.Message & " <" & thisCommand & ">", 1)
+        End Try
+    End Sub
+
+    Private Function SQL_CommandMake(thisSQL As String, ByRef dbConnection As OleDbConnection) As OleDbCommand
+        Dim thisCommand As New OleDbCommand()
+
+        If dbConnection.State <> ConnectionState.Open Then
+            dbConnection.Open()
+        End If
+        thisCommand.Connection = dbConnection
+        thisCommand.CommandType = CommandType.Text
+        thisCommand.CommandText = thisSQL
+        Return thisCommand
+    End Function
+
+End Module
