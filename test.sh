@@ -7,6 +7,10 @@ runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.ex
 export MONO_IOMAP=all
 status=0
 for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champollion.Tests/bin/Debug/net48/Champollion.Tests.dll; do
-  xvfb-run -a mono "$runner" "$dll" -noshadow || status=1
+  # The runner runs from beside the tests: Application.StartupPath is then the folder that holds the program's files.
+  for f in xunit.console.exe xunit.console.exe.config xunit.runner.utility.net452.dll xunit.runner.reporters.net452.dll; do
+    cp -u "$(dirname "$runner")/$f" "$(dirname "$dll")/"
+  done
+  xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow || status=1
 done
 exit $status

@@ -927,13 +927,18 @@ Module modDatabase
 
         DBTag = ""
 
-        ' Both stay Nothing when the database already exists, because they are only created inside
-        ' the migration branch.
+        ' The command stays Nothing when the database already exists: dbFindMatchingCities makes its own.
         dbCitiesCommand = Nothing
         dbCitiesConnection = Nothing
 
         'we try to hide DB location from standard user 
         dbMainPath = GetDataBasePath() & "\chp20162.mdb"
+
+        ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
+        connx = "Provider=Microsoft.Jet.OLEDB.4.0;" &
+                "Data Source=" & dbMainPath & ";"
+        dbCitiesConnection = New OleDbConnection
+        dbCitiesConnection.ConnectionString = connx
 
         If (Not File.Exists(dbMainPath)) Then
             'we copy the embedded dbs to a user specific location
@@ -953,14 +958,9 @@ Module modDatabase
 
             ChpExtUtils.LogAddEntry("Setting up databases::copy effective", 1)
 
-            ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
-            connx = "Provider=Microsoft.Jet.OLEDB.4.0;" &
-                    "Data Source=" & dbMainPath & ";"
             Console.WriteLine("Database:" & dbMainPath)
 
             ChpExtUtils.LogAddEntry("Setting up databases::strConn=" & connx, 1)
-            dbCitiesConnection = New OleDbConnection
-            dbCitiesConnection.ConnectionString = connx
             dbCitiesConnection.Open()
 
             dbCitiesCommand = New OleDbCommand()
