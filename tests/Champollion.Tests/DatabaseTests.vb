@@ -1,4 +1,6 @@
 Imports Champollion
+Imports Champollion.modMain
+Imports Champollion.modDatabase
 
 Public Class DatabaseTests
 
@@ -12,6 +14,54 @@ Public Class DatabaseTests
         dbConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & copy & ";"
         Return dbConnection
     End Function
+
+    <Fact>
+    Public Sub ATownIsFoundByPartOfItsNameWithItsZipCode()
+        CitiesDataBaseRead()
+        Dim found As List(Of Integer) = FindMatchingCities(cities, "saint-ét")
+
+        Assert.Equal({3}, found)
+        Assert.Equal("Saint-Étienne, 42000, Loire, Auvergne-Rhône-Alpes, FRANCE", CityFormatString(cities, found(0)))
+        DatabaseUpgrade()
+        Assert.Equal({3}, dbFindMatchingCities("saint-etienne"))
+    End Sub
+
+    <Fact>
+    Public Sub ASearchForNoTownFindsNone()
+        CitiesDataBaseRead()
+        DatabaseUpgrade()
+
+        Assert.Empty(FindMatchingCities(cities, "Nulle part"))
+        Assert.Empty(dbFindMatchingCities("NULLE PART"))
+    End Sub
+
+    ' The first start moves the media slots of the registry into the database copied from Resources.
+    <Fact>
+    Public Sub MarkersOfTheMediaSlotsAreStoredInTheNewDatabase()
+        Dim media As String = Path.Combine(Path.GetTempPath(), "chp-d1-" & Guid.NewGuid.ToString("N") & ".png")
+        Dim marker As New markerItem("Acte n°12, l'église")
+        marker.location = New Point(120, 45)
+        marker.fontColor = Color.Red
+        WriteMarkersForMediaFile(media, {marker}, False)
+        Dim dbFile As String = Path.Combine(GetDataBasePath(), "chp20162.mdb")
+        Dim kept As String = dbFile & ".d1-test"
+        If File.Exists(dbFile) Then File.Move(dbFile, kept)
+        Try
+            DatabaseUpgrade()
+            Dim stored = SQL_ExecuteQuery("SELECT mrkText,mrkX,mrkY,mrkTextColor,mrkIsBackupMarker FROM markers,medias WHERE mrkFromThisMedia=mediaID AND mediaName='" & SQLFieldFormat(media) & "'", dbCitiesConnection)
+
+            Assert.True(stored.Read())
+            Assert.Equal({"Acte n°12, l'église", "120", "45", "FFFF0000", "0"}, Enumerable.Range(0, 5).Select(Function(i) stored(i).ToString))
+            Assert.False(stored.Read())
+        Finally
+            dbCitiesConnection.Close()
+            RegistrySlotRewrite(media, True)
+            If File.Exists(kept) Then
+                File.Delete(dbFile)
+                File.Move(kept, dbFile)
+            End If
+        End Try
+    End Sub
 
     <Fact>
     Public Sub DictionaryQueriesInJetSqlRunWithAReaderOpen()
