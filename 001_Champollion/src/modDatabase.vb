@@ -1250,6 +1250,12 @@ Module modDatabase
             dbCitiesConnection.Close()
         End If
 
+        ' The language dictionary (chpVocabulary.mdb) is copied the same way, once.
+        If (Not File.Exists(GetDataBasePath() & "\chpVocabulary.mdb")) Then
+            AssumePathExists(GetDataBasePath() & "\")
+            File.Copy(Application.StartupPath & "\Resources\chpVocabulary.mdb", GetDataBasePath() & "\chpVocabulary.mdb")
+        End If
+
         Console.WriteLine("End of database set-up")
 
     End Sub

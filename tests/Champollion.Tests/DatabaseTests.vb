@@ -43,9 +43,11 @@ Public Class DatabaseTests
         marker.location = New Point(120, 45)
         marker.fontColor = Color.Red
         WriteMarkersForMediaFile(media, {marker}, False)
-        Dim dbFile As String = Path.Combine(GetDataBasePath(), "chp20162.mdb")
-        Dim kept As String = dbFile & ".d1-test"
-        If File.Exists(dbFile) Then File.Move(dbFile, kept)
+        ' The user's databases are set aside for the first start, then put back.
+        Dim dbFiles() As String = {Path.Combine(GetDataBasePath(), "chp20162.mdb"), Path.Combine(GetDataBasePath(), "chpVocabulary.mdb")}
+        For Each dbFile In dbFiles.Where(Function(f) File.Exists(f))
+            File.Move(dbFile, dbFile & ".d1-test")
+        Next
         Try
             DatabaseUpgrade()
             Dim stored = SQL_ExecuteQuery("SELECT mrkText,mrkX,mrkY,mrkTextColor,mrkIsBackupMarker FROM markers,medias WHERE mrkFromThisMedia=mediaID AND mediaName='" & SQLFieldFormat(media) & "'", dbCitiesConnection)
@@ -53,13 +55,14 @@ Public Class DatabaseTests
             Assert.True(stored.Read())
             Assert.Equal({"Acte n°12, l'église", "120", "45", "FFFF0000", "0"}, Enumerable.Range(0, 5).Select(Function(i) stored(i).ToString))
             Assert.False(stored.Read())
+            Assert.True(File.Exists(dbFiles(1)))
         Finally
             dbCitiesConnection.Close()
             RegistrySlotRewrite(media, True)
-            If File.Exists(kept) Then
+            For Each dbFile In dbFiles.Where(Function(f) File.Exists(f & ".d1-test"))
                 File.Delete(dbFile)
-                File.Move(kept, dbFile)
-            End If
+                File.Move(dbFile & ".d1-test", dbFile)
+            Next
         End Try
     End Sub
 
