@@ -78,4 +78,39 @@ Public Class ControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SelectorTellsInsideFromOutsideAndStaysInTheImage()
+        ' An L-shaped outline: (15, 15) lies in its notch, outside.
+        Dim zone As New graphicSelector()
+        zone.vertices = New List(Of Point) From {New Point(0, 0), New Point(20, 0), New Point(20, 10), New Point(10, 10), New Point(10, 20), New Point(0, 20)}
+        Assert.True(zone.IsPointInside(New Point(5, 15)))
+        Assert.True(zone.IsPointInside(New Point(15, 5)))
+        Assert.False(zone.IsPointInside(New Point(15, 15)))
+        Assert.Equal(3, zone.WhichVertexSelected(New Point(12, 9)))
+        Assert.Equal(-1, zone.WhichVertexSelected(New Point(15, 15)))
+        ' Dragged 30 left and 5 down, the outline stops at the image's left edge.
+        zone.move(New Point(40, 40), New Point(10, 45))
+        Assert.Equal(New Point(0, 5), zone.vertices(0))
+        Assert.Equal(New Point(20, 5), zone.vertices(1))
+    End Sub
+
+    <Fact>
+    Public Sub HiddenWindowsComeBackAsTheyWere()
+        Using host As New Form(), shown As New Form(), hidden As New Form()
+            Dim windows As New TopMostClass(host)
+            windows.topMostAdd(host, Nothing, "*")
+            windows.topMostAdd(shown, host, "shown")
+            windows.topMostAdd(hidden, host, "hidden")
+            host.Show()
+            shown.Show()
+            windows.HideAllPush()
+            Assert.True(host.Visible)
+            Assert.False(shown.Visible)
+            windows.RestoreAllPop()
+            Assert.True(shown.Visible)
+            Assert.False(hidden.Visible)
+            Assert.Same(host, shown.Owner)
+        End Using
+    End Sub
+
 End Class

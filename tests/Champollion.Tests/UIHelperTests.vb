@@ -50,4 +50,24 @@ Public Class UIHelperTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ColumnsComeBackInPercentOfTheListAndInTheirOrder()
+        Dim key As String = "uiTestCols" & Guid.NewGuid().ToString("N")
+        Using list As New ListView With {.View = View.Details, .Size = New Size(404, 100)}
+            list.Columns.Add("a") : list.Columns.Add("b") : list.Columns.Add("c")
+            Dim total As Integer = list.ClientSize.Width
+            ' Never saved: the default widths, in percent of the list.
+            LoadColumns(list, key, {50, 25, 25})
+            Assert.Equal(total \ 2, list.Columns(0).Width)
+            list.Columns(0).Width = total \ 10
+            list.Columns(2).DisplayIndex = 0
+            SaveColumns(list, key)
+            list.Columns(0).Width = 5
+            list.Columns(0).DisplayIndex = 0
+            LoadColumns(list, key, {50, 25, 25})
+            Assert.Equal(total \ 10, list.Columns(0).Width)
+            Assert.Equal({1, 2, 0}, list.Columns.Cast(Of ColumnHeader).Select(Function(c) c.DisplayIndex).ToArray())
+        End Using
+    End Sub
+
 End Class
