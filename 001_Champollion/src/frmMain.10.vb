@@ -334,7 +334,7 @@ Partial Public Class frmMain
     ' Permet de resynchroniser le timer de refresh des marqueurs la première fois que le refresh se produit
     '============================================================================================================
     Private Sub pnlCompare_Refreshed() Handles pnlCompare.Refreshed
-        If geometryMode Then
+        If geometryModeOn Then
             ' Only -1 is moved to 0, and only in geometry mode, so a count already running is not
             ' restarted.
             If refreshMarkersTimer = -1 Then refreshMarkersTimer = 0

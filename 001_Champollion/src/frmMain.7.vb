@@ -576,7 +576,7 @@ Partial Public Class frmMain
     Private Sub mnuEnlightBlue_Font_Click(sender As Object, e As EventArgs) Handles mnuEnlightBlue_Font.Click
         ' The Font popup colour items forward to the _All handlers, so each colour has a single
         ' action.
-        mnuEnlighBlue_All_Click(sender, e)
+        mnuEnlightBlue_All_Click(sender, e)
     End Sub
     Private Sub mnuEnlightCancel_Font_Click(sender As Object, e As EventArgs) Handles mnuEnlightCancel_Font.Click
         mnuEnlightCancel_All_Click(sender, e)

@@ -126,12 +126,12 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub bgwInkLocator_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub bgwInkLocator_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgwInkLocator.DoWork
         Console.WriteLine("bgwInkLocator::start")
         InkMapEstimator(inkLocatorProcess, False)
     End Sub
 
-    Private Sub bgwInkLocator_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bgwInkLocator_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwInkLocator.RunWorkerCompleted
         Dim myTempo(16) As Integer
         ChronoStop(9)
         Console.WriteLine("bgwInkLocator::End")
