@@ -54,14 +54,8 @@ Partial Public Class frmMain
     ''' repères volants, la licence, la zone de transcription, puis lance l'apparition (tmrMain).
     ''' </summary>
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Langue de l'interface (registre "language", écrit par la boîte de dialogue des options)
-        Select Case CStr(ChpExtUtils.RegistryGet("language", "french"))
-            Case "english" : mainLanguage = languages.english
-            Case "german" : mainLanguage = languages.german
-            Case "spanish" : mainLanguage = languages.spanish
-            Case Else : mainLanguage = languages.french
-        End Select
-        SetLanguages(mainLanguage)
+        ' Langue de l'interface : relue ici, car la fenêtre peut être créée avant le démarrage
+        InterfaceLanguageSet()
         SetFormLanguage()
         HelpListBuild()
 
@@ -105,6 +99,20 @@ Partial Public Class frmMain
         bgwStartupBuild.RunWorkerAsync()
 
         mainLoadSequence = 100
+    End Sub
+
+    ''' <summary>
+    ''' La langue de l'interface (registre "language", écrit par la boîte des options) : ses textes
+    ''' doivent exister avant que la fenêtre ne se construise (SetFormLanguage dans New).
+    ''' </summary>
+    Public Shared Sub InterfaceLanguageSet()
+        Select Case CStr(ChpExtUtils.RegistryGet("language", "french"))
+            Case "english" : mainLanguage = languages.english
+            Case "german" : mainLanguage = languages.german
+            Case "spanish" : mainLanguage = languages.spanish
+            Case Else : mainLanguage = languages.french
+        End Select
+        SetLanguages(mainLanguage)
     End Sub
 
     ''' <summary>Lit les villes et met en place la base de l'utilisateur (copie, migration).</summary>
