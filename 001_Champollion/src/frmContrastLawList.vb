@@ -127,22 +127,27 @@ Partial Public Class frmContrastLawList
         File.WriteAllText(ContrastLawFile(lawName), description & Chr(8) & New JavaScriptSerializer().Serialize(law), System.Text.Encoding.UTF8)
     End Sub
 
-    ''' <summary>Puts a saved law in place of the current contrast settings, and rebuilds its table.</summary>
+    ''' <summary>Puts a saved law in place of the current contrast settings.</summary>
     Private Function LawLoad(lawName As String) As Boolean
         Dim description As String = ""
         Dim law As contrastLawItem = LawRead(ContrastLawFile(lawName), description)
 
         If IsNothing(law) Then Return False
-        currentImgProcess.contrastMode = law.contrastMode
-        currentImgProcess.contrastSingleLaw = law.contrastSingleLaw
-        currentImgProcess.contrastSingleValue = law.contrastSingleValue
-        currentImgProcess.contrastBandWidth = law.contrastBandWidth
-        currentImgProcess.contrastStepMode = law.contrastStepMode
-        currentImgProcess.usrContrast = If(law.usrContrast, New userContrast())
-        currentImgProcess.usrContrast.name = lawName
-        BuildContrastLaw(currentImgProcess, law.contrastSingleValue)
+        LawApply(law, lawName, currentImgProcess)
         Return True
     End Function
+
+    ''' <summary>Sets the contrast settings of imgProcess to the law's, and rebuilds its table.</summary>
+    Private Sub LawApply(law As contrastLawItem, lawName As String, imgProcess As ImgProcessParameters)
+        imgProcess.contrastMode = law.contrastMode
+        imgProcess.contrastSingleLaw = law.contrastSingleLaw
+        imgProcess.contrastSingleValue = law.contrastSingleValue
+        imgProcess.contrastBandWidth = law.contrastBandWidth
+        imgProcess.contrastStepMode = law.contrastStepMode
+        imgProcess.usrContrast = If(law.usrContrast, New userContrast())
+        imgProcess.usrContrast.name = lawName
+        BuildContrastLaw(imgProcess, law.contrastSingleValue)
+    End Sub
 
     ''' <summary>In SaveAs, tells an invalid or already taken name; OK stays off for an invalid one.</summary>
     Private Sub NameCheck()
@@ -180,12 +185,7 @@ Partial Public Class frmContrastLawList
             txtDescription.Text = description
             If Not IsNothing(law) Then
                 Dim preview As New ImgProcessParameters
-                preview.contrastMode = law.contrastMode
-                preview.contrastSingleLaw = law.contrastSingleLaw
-                preview.contrastBandWidth = law.contrastBandWidth
-                preview.contrastStepMode = law.contrastStepMode
-                If Not IsNothing(law.usrContrast) Then preview.usrContrast = law.usrContrast
-                BuildContrastLaw(preview, law.contrastSingleValue)
+                LawApply(law, lawName, preview)
                 previewLaw = preview.contrastLaw
             End If
         End If
