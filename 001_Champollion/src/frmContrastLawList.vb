@@ -92,7 +92,7 @@ Partial Public Class frmContrastLawList
         lvContrastList.MultiSelect = (Mode = SaveLoadMode.Manage)
         btnDelete.Visible = (Mode = SaveLoadMode.Manage)
         btnOk.Visible = (Mode <> SaveLoadMode.Manage)
-        If Not IsNothing(apiMessages_199) Then btnCancel.Text = If(Mode = SaveLoadMode.Manage, apiMessages_199, apiMessages_68)
+        If Not IsNothing(apiMessages_199) Then btnCancel.Text = If(Mode = SaveLoadMode.Manage, apiMessages_199, apiMessages_80)
         NameCheck()
         Return 0
     End Function
