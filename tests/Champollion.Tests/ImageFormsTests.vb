@@ -78,4 +78,63 @@ Public Class ImageFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheInkParametersGivenBackAreTheOnesSetAndRedoCarriesTheUsersChanges()
+        Dim redone() As Integer = Nothing
+        Dim previewed() As Integer = Nothing
+        Dim mediaParameters() As Integer = {0, 40, 20, 1, 5, 0, 60, 4, 6, 3, 800, 1, 5, 30, 0, 12, 20}
+        Dim hlpAdvancedParameters(16) As Integer
+
+        Using inkWindow As New frmInkEstimatorParameters
+            AddHandler inkWindow.inkRedo, Sub(parameters) redone = parameters
+            AddHandler inkWindow.Preview, Sub(parameters) previewed = parameters
+            ' LoadNewImage: defaults, then the parameters kept for the media.
+            inkWindow.ResetAllParameters()
+            inkWindow.SetParameters(mediaParameters)
+            inkWindow.GetParameters(hlpAdvancedParameters)
+            Assert.Equal(mediaParameters, hlpAdvancedParameters)
+
+            ' The user turns the grain filter off, asks for 8 zones across, then for a new location.
+            inkWindow.Show()
+            inkWindow.chkGrainFilter.Checked = False
+            inkWindow.nudHZones.Value = 8
+            inkWindow.btnPreview.PerformClick()
+            inkWindow.btnInkRedo.PerformClick()
+            Dim expected() As Integer = CType(mediaParameters.Clone(), Integer())
+            expected(3) = 0
+            expected(8) = 8
+            Assert.Equal(expected, redone)
+            Assert.Equal(expected, previewed)
+
+            inkWindow.btnDefault.PerformClick()
+            inkWindow.GetParameters(hlpAdvancedParameters)
+            Assert.Equal(INKESTIMATORDEFAULT, hlpAdvancedParameters)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThePreviewStepsThroughItsListOfMedias()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim medias As New List(Of String)
+        For Each width As Integer In {30, 50}
+            Using page As New Bitmap(width, 20)
+                medias.Add(Path.Combine(folder, "page" & width & ".png"))
+                page.Save(medias.Last, Imaging.ImageFormat.Png)
+            End Using
+        Next
+
+        Using preview As New frmInkPreview
+            preview.imageList = medias
+            preview.Show()
+            Dim shown As New List(Of String)
+            For click As Integer = 1 To 3
+                preview.btnMediaLoad.PerformClick()
+                shown.Add(preview.lblMediaName.Text & ":" & preview.pnlPreview.GetImageSize().X)
+            Next
+            Assert.Equal({"page30.png:30", "page50.png:50", "page30.png:30"}, shown)
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
 End Class

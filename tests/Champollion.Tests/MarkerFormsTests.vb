@@ -37,4 +37,45 @@ Public Class MarkerFormsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheRestoreWindowGivesTheChosenMarkerSetOrNone()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim media As String = Path.Combine(folder, "page.png")
+        Using page As New Bitmap(200, 100)
+            page.Save(media, Imaging.ImageFormat.Png)
+        End Using
+        Dim lineMarker As New markerItem("1")
+        lineMarker.isLineNumber = 1
+        Dim backupMarkers As String = Path.Combine(folder, "backup.mrk")
+        Dim currentMarkers As String = Path.Combine(folder, "current.mrk")
+        MarkersWriteToFile({New markerItem("Acte")}, backupMarkers, media, True)
+        MarkersWriteToFile({New markerItem("Acte"), lineMarker}, currentMarkers, media, True)
+
+        Using chooser As New frmMarkersSetChoose
+            ' As btnFileRestore_All_Click asks.
+            chooser.pnlMediaView.SecuredSetImageFromFileName(media)
+            chooser.pnlMediaView.SetZoomMode(ZoomModes.zoomModeOptimal)
+            chooser.rdAutoZoom.Checked = True
+            chooser.ListClear()
+            chooser.AddEntry(backupMarkers)
+            chooser.AddEntry(currentMarkers)
+            chooser.ListSetup()
+            chooser.Show()
+            Assert.Equal({"1", "2"}, chooser.lvMarkersSets.Items.Cast(Of ListViewItem).Select(Function(item) item.SubItems(2).Text))
+            chooser.lvMarkersSets.Items(1).Selected = True
+            chooser.btnChoose.PerformClick()
+            Assert.Equal(MsgBoxResult.Ok, chooser.answer)
+            Assert.Equal(currentMarkers, chooser.chosenMarkers)
+
+            ' The next restore starts unanswered; "no markers" leaves none chosen.
+            chooser.ListSetup()
+            Assert.Equal(MsgBoxResult.Cancel, chooser.answer)
+            chooser.btnNoMarkers.PerformClick()
+            Assert.Equal(MsgBoxResult.No, chooser.answer)
+            Assert.Equal("", chooser.chosenMarkers)
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
 End Class
