@@ -117,9 +117,10 @@ Partial Public Class frmInkEstimatorParameters
         pctMask.Invalidate()
     End Sub
 
-    Private Sub Slider_ValueChosen(sender As Object, e As EventArgs) Handles eslTresholdIn.ValueChosen, eslTresholdOut.ValueChosen, eslGrainFilter.ValueChosen,
-            eslZonesLuminosity.ValueChosen, eslZonesContrast.ValueChosen, eslMaxInkLength.ValueChosen, eslExcludeZone.ValueChosen,
-            eslOrientation.ValueChosen, eslMaskWidth.ValueChosen, eslMaskHeight.ValueChosen
+    ' Read as the bars move, so the mask and the zones are drawn as they are set.
+    Private Sub Slider_valueChanged(sender As Object, e As EventArgs) Handles eslTresholdIn.valueChanged, eslTresholdOut.valueChanged, eslGrainFilter.valueChanged,
+            eslZonesLuminosity.valueChanged, eslZonesContrast.valueChanged, eslMaxInkLength.valueChanged, eslExcludeZone.valueChanged,
+            eslOrientation.valueChanged, eslMaskWidth.valueChanged, eslMaskHeight.valueChanged
         ParametersRead()
     End Sub
 
