@@ -45,4 +45,44 @@ Public Class DialogTests
             Assert.True(help.approved)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TextSearchReplacesTheWordsOfTheBoxAndKeepsTheirFormat()
+        Using box As New RichTextBox, search As New frmTextSearch
+            box.Text = "Le chat dort." & vbLf & "Un Chat, deux chats."
+            box.Select(3, 4)
+            box.SelectionFont = New Font(box.Font, FontStyle.Bold)
+            search.SetLocalRtf(box)
+            search.Show()
+            Assert.Equal("chat", search.txtSearch.Text)
+            search.txtReplace.Text = "chien"
+            search.chkFullWord.Checked = True
+            search.btnReplaceAll.PerformClick()
+
+            Assert.Equal("Le chien dort." & vbLf & "Un chien, deux chats.", box.Text)
+            box.Select(4, 1)
+            Assert.True(box.SelectionFont.Bold)
+            Assert.Equal("2" & apiMessages_1362, search.lblStatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TextSearchReplaceFindsThenReplacesOnlyInTheSelection()
+        Using box As New RichTextBox, search As New frmTextSearch
+            box.Text = "ab ab ab ab"
+            search.SetLocalRtf(box)
+            search.Show()
+            box.Select(3, 5)
+            search.chkInSelection.Checked = True
+            search.txtSearch.Text = "ab"
+            search.txtReplace.Text = "xyz"
+            search.chkCaseSensitive.Checked = True
+            search.btnReplace.PerformClick()
+            Assert.Equal(3, box.SelectionStart)
+            search.btnReplace.PerformClick()
+            search.btnReplace.PerformClick()
+            Assert.Equal("ab xyz xyz ab", box.Text)
+            Assert.Equal(apiMessages_1357 & " ab", search.lblStatus.Text)
+        End Using
+    End Sub
 End Class
