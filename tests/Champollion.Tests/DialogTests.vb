@@ -85,4 +85,44 @@ Public Class DialogTests
             Assert.Equal(apiMessages_1357 & " ab", search.lblStatus.Text)
         End Using
     End Sub
+
+    ' A row of dbLanguages as the dictionary reads it: ID, name, interface language, notes, private,
+    ' code, upper-case name, family, date, life, extent, version, level, source.
+    Private Shared Function LanguageRow(id As String, name As String, code As String, family As String, notes As String) As List(Of String)
+        Return New List(Of String) From {id, name, "fra", notes, "False", code, UCase(name), family, "2018_01_01_00_00_00_000", "lif", "ind", "0", "0", "@2018-1"}
+    End Function
+
+    <Fact>
+    Public Sub LanguagePickReturnsTheChosenEntry()
+        Dim rows As New List(Of List(Of String)) From {LanguageRow("4", "occitan", "oci", "roa", ""), LanguageRow("7", "catalan", "cat", "roa", ""), LanguageRow("9", "breton", "bre", "cel", "")}
+        Using pick As New frmLanguagePick
+            pick.txtSearch.Text = "cat"
+            pick.SetMode(1, Nothing)
+            pick.SetData(rows, New List(Of String) From {"langues romanes"}, New List(Of String) From {"roa"})
+            AddHandler pick.Shown, Sub()
+                                       Assert.Equal(1, pick.lvEntries.Items.Count)
+                                       Assert.Equal("Langues romanes", pick.lvEntries.Items(0).SubItems(2).Text)
+                                       pick.lvEntries.Items(0).Selected = True
+                                       pick.btnChoose.PerformClick()
+                                   End Sub
+            pick.ShowDialog()
+            Assert.Equal(MsgBoxResult.Ok, pick.answer)
+            Assert.Equal("7", pick.chosenIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanguageCompareMergesTheFieldsChosenIntoTheFirstEntry()
+        Using compare As New frmLanguageCompare
+            compare.SetEntries(LanguageRow("4", "occitan", "oci", "roa", "premier"), LanguageRow("12", "langue d'oc", "oc", "fra", "second"), Nothing, Nothing)
+            AddHandler compare.Shown, Sub()
+                                          compare.rdName2.Checked = True
+                                          compare.rdNotes2.Checked = True
+                                          compare.btnMerge.PerformClick()
+                                      End Sub
+            compare.ShowDialog()
+            Assert.Equal(MsgBoxResult.Ok, compare.answer)
+            Assert.Equal({"4", "langue d'oc", "second", "oci", "LANGUE D'OC", "roa"}, {0, 1, 3, 5, 6, 7}.Select(Function(i) compare.result(i)))
+        End Using
+    End Sub
 End Class
