@@ -125,4 +125,42 @@ Public Class DialogTests
             Assert.Equal({"4", "langue d'oc", "second", "oci", "LANGUE D'OC", "roa"}, {0, 1, 3, 5, 6, 7}.Select(Function(i) compare.result(i)))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CitiesDictionnaryFindsATownOfTheShippedDataAndHandsItBack()
+        modDatabase.CitiesDataBaseRead()
+        Using dictionary As New frmCitiesDictionnary
+            dictionary.DataBaseSet(modDatabase.cities, modDatabase.userCities, "saint-ét")
+            AddHandler dictionary.Shown, Sub()
+                                             Assert.Equal(1, dictionary.lvPlaces.Items.Count)
+                                             dictionary.lvPlaces.Items(0).Selected = True
+                                             dictionary.usrPlaceEdit.txtNewSubdivision.Text = "Montaud"
+                                             dictionary.btnChoose.PerformClick()
+                                         End Sub
+            dictionary.ShowDialog()
+            Assert.StartsWith(String.Join(Chr(8), {"Saint-Étienne", "Montaud", "42000", "Loire", "Auvergne-Rhône-Alpes", "FRANCE"}) & Chr(8), dictionary.serializedPlace)
+            Assert.True(dictionary.subdivisionChanged)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CitiesDictionnaryAddsANewPlaceToTheUserPlaces()
+        Dim userFile As String = Path.Combine(Path.GetDirectoryName(openedList), "usrCities.chp")
+        Dim userPlaces As New modDatabase.dataBaseChunk(modDatabase.HEADERTYPE_PLACE)
+        userPlaces.fileName = userFile
+        Using dictionary As New frmCitiesDictionnary
+            dictionary.DataBaseSet(Nothing, userPlaces, "")
+            AddHandler dictionary.Shown, Sub()
+                                             dictionary.usrPlaceEdit.txtNewTown.Text = "Saint-Véran"
+                                             dictionary.usrPlaceEdit.txtNewZipCode.Text = "05350"
+                                             dictionary.btnNewPlace.PerformClick()
+                                         End Sub
+            dictionary.ShowDialog()
+            Assert.StartsWith("Saint-Véran" & Chr(8) & Chr(8) & "05350" & Chr(8), dictionary.serializedPlace)
+
+            dictionary.DataBaseSet(Nothing, userPlaces, "saint v")
+            Assert.Equal("Saint-Véran", dictionary.lvPlaces.Items(0).Text)
+            Assert.Contains("Saint-Véran", File.ReadAllText(userFile))
+        End Using
+    End Sub
 End Class
