@@ -73,7 +73,7 @@ Partial Public Class frmIncidentReport
             allForms.topMostAdd(frmBigSizeImage, frmMain, "*")
             allForms.topMostAdd(frmScreenCapture.frmQNote, frmScreenCapture, "frmQuickNote")
             allForms.topMostAdd(frmAutoPageBreakSettings, frmMain, "*")
-            allForms.topMostAdd(frmVocabulary, frmMain, "*")
+            allForms.topMostAdd(frmLanguagesDictionnary, frmMain, "*")
             allForms.topMostAdd(frmOlderVersions, frmMain, "*")
         End If
 
