@@ -478,57 +478,9 @@ Partial Public Class frmSettingsManager
 
     End Sub
 
-    ''' <summary>
-    ''' Draws the 256-entry contrast law on a 256x256 bitmap, with y counted upward from the bottom
-    ''' row 255.
-    ''' </summary>
+    ''' <summary>Draws the contrast law in pnlContrast, as the main window does (frmMain.ContrastLawDraw).</summary>
     Private Sub ContrastDisplay(ByRef imgProcess As ImgProcessParameters)
-        Dim cB As Bitmap
-        Dim crtIndex As Integer
-        Dim penColor As Color
-        Dim pDraw As Pen
-        Dim simpleBarPen As Pen
-        Dim contrastLaw() As Byte
-        Dim pointIndex As Integer
-
-        cB = New Bitmap(256, 256)
-
-        contrastLaw = imgProcess.contrastLaw
-
-        simpleBarPen = New Pen(Color.Cyan, 3)
-        Using graphContrast As Graphics = Graphics.FromImage(cB)
-            With graphContrast
-                .Clear(Color.Black)
-                ' Each column x is filled from the bottom in the grey level equal to its law
-                ' value. The cyan line joins consecutive points, and the crtIndex < 256 test keeps
-                ' it from reading entry 256.
-                For crtIndex = 1 To 256
-
-                    penColor = Color.FromArgb(contrastLaw(crtIndex - 1), contrastLaw(crtIndex - 1), contrastLaw(crtIndex - 1))
-                    pDraw = New Pen(penColor, 1)
-                    'At each Xn we erase the graph to draw the column
-                    .DrawLine(pDraw, crtIndex - 1, 255, crtIndex - 1, 255 - contrastLaw(crtIndex - 1) + 1)
-                    If crtIndex < 256 Then .DrawLine(simpleBarPen, crtIndex - 1, 255 - contrastLaw(crtIndex - 1), crtIndex, 255 - contrastLaw(crtIndex))
-                Next
-
-                If rdContrastBySteps.Checked Then
-                    Dim stepColor As Pen
-                    Dim clearColor As Pen
-
-                    stepColor = New Pen(Color.Red, 2)
-                    clearColor = New Pen(Color.Aqua, 2)
-
-                    ' The bound is inclusive, so points must hold pointCount + 1 entries.
-                    For pointIndex = 0 To imgProcess.usrContrast.pointCount
-                        .DrawRectangle(stepColor, imgProcess.usrContrast.points(pointIndex).left, 255 - imgProcess.usrContrast.points(pointIndex).top, 5, 5)
-                    Next
-
-                End If
-
-            End With
-        End Using
-        pnlContrast.BackgroundImage = cB
-
+        pnlContrast.BackgroundImage = frmMain.ContrastLawDraw(imgProcess, rdContrastBySteps.Checked)
     End Sub
 
     Private Sub chkGradesValues_CheckedChanged(sender As Object, e As EventArgs) Handles chkGradesValues.CheckedChanged
