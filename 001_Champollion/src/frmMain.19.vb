@@ -72,6 +72,11 @@ Partial Public Class frmMain
         enlightMarker = New frmSprite
         interactiveLabel = New frmSprite
         mainInteractivity = New interactivitySettingsItem
+        mnuEnlightText_All.Checked = mainInteractivity.textEnlight
+        mnuEnlightMarker_All.Checked = mainInteractivity.markerEnlight
+        mnuEnlightMarker_MarkersShow.Checked = mainInteractivity.markerEnlight
+        mnuShowText_All.Checked = mainInteractivity.showFlyingLabel
+        mnuShowText_MarkersShow.Checked = mainInteractivity.showFlyingLabel
         ReDim statusMessage(99)
 
         ' Licence : un poste neuf commence son essai ici
