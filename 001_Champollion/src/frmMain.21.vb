@@ -239,6 +239,13 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
+#Region "Loupe"
+    ''' <summary>La loupe, quand elle est ouverte, montre l'image agrandie autour du point tE.</summary>
+    Private Sub ZoomGlassRefresh(tE As Point)
+        If frmZoom.Visible AndAlso Not IsNothing(pnlMain.GetImage()) Then frmZoom.ZoomDisplay(pnlMain.GetImage(), tE)
+    End Sub
+#End Region
+
 #Region "Géométrie"
     ''' <summary>Fichier tampon de l'image transformée ; un nouveau nom à chaque appel (le précédent reste lu).</summary>
     Private Function GetImageBufferName() As String
