@@ -1,0 +1,83 @@
+Imports Microsoft.Win32
+Imports Champollion
+
+' The forms that the main window creates and opens (issue W1), each through the members its callers use.
+Public Class W1FormTests
+
+    ' Opens a dialog as its caller does, and acts in it as the user would once it is up.
+    Private Shared Sub ShowDialogThen(dialog As Form, userAction As Action)
+        Using tick As New Timer With {.Interval = 50}
+            AddHandler tick.Tick, Sub()
+                                      tick.Stop()
+                                      userAction()
+                                  End Sub
+            tick.Start()
+            dialog.ShowDialog()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TranscriptionsListReturnsTheChosenFile()
+        Using chooser As New frmTranscriptionsList
+            chooser.ListClear()
+            ' The caller's array ends with an empty slot.
+            chooser.ListAdd({"C:\textes\acte.rtf", "C:\textes\notes.rtf", Nothing})
+            ShowDialogThen(chooser, Sub()
+                                        chooser.lstTranscriptions.SelectedIndex = 1
+                                        chooser.btnLoad.PerformClick()
+                                    End Sub)
+            Assert.Equal(2, chooser.lstTranscriptions.Items.Count)
+            Assert.Equal(DialogResult.Yes, chooser.answer)
+            Assert.Equal("C:\textes\notes.rtf", chooser.selectedFile)
+
+            ' Shown again and closed without a choice: the earlier answer does not stand.
+            ShowDialogThen(chooser, Sub() chooser.btnCancel.PerformClick())
+            Assert.Equal(DialogResult.Cancel, chooser.answer)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OlderInstallsAreFoundAndTheCheckedOnesUninstalled()
+        Dim id As String = Guid.NewGuid.ToString("N")
+        Dim uninstallKey As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall\chp-w1a-" & id
+        Dim removed As String = Path.Combine(Path.GetTempPath(), "chp-w1a-" & id & ".removed")
+        Dim entries = {({"Champollion 2.0", "0.9." & id, "touch " & removed}),
+                       ({"champollion", "0.8." & id, Nothing}),
+                       ({"Other program", "0.7." & id, "touch " & removed & "x"})}
+        For i As Integer = 0 To 2
+            Using entry As RegistryKey = Registry.CurrentUser.CreateSubKey(uninstallKey & i)
+                entry.SetValue("DisplayName", entries(i)(0))
+                entry.SetValue("DisplayVersion", entries(i)(1))
+                If Not IsNothing(entries(i)(2)) Then entry.SetValue("UninstallString", entries(i)(2))
+            End Using
+        Next
+        Try
+            Dim olv As New PreviousesVersionsCheck
+            olv.GetInstalledAppList()
+            Dim found = olv.appList.Where(Function(a) a.version.EndsWith(id)).OrderByDescending(Function(a) a.version).ToList
+            ' Another program's entry is not ours; an entry without command gives "@".
+            Assert.Equal({"0.9." & id, "0.8." & id}, found.Select(Function(a) a.version))
+            Assert.Equal({"touch " & removed, "@"}, found.Select(Function(a) a.unInstallString))
+
+            ' As frmMain.5.vb fills the list, then the user asks for the removal.
+            Using olderVersions As New frmOlderVersions
+                For Each installed In found
+                    If installed.unInstallString <> "@" Then olderVersions.lstOlderVersions.Items.Add(New itemTag("Version " & installed.version, installed.unInstallString), True)
+                Next
+                ShowDialogThen(olderVersions, Sub() olderVersions.btnUninstall.PerformClick())
+            End Using
+            Dim waited As Integer = 0
+            While Not File.Exists(removed) And waited < 100
+                Threading.Thread.Sleep(50)
+                waited += 1
+            End While
+            Assert.True(File.Exists(removed))
+        Finally
+            For i As Integer = 0 To 2
+                Registry.CurrentUser.DeleteSubKey(uninstallKey & i, False)
+            Next
+            File.Delete(removed)
+        End Try
+    End Sub
+
+End Class
