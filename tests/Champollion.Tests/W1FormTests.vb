@@ -3,6 +3,7 @@ Imports Champollion
 
 ' The forms that the main window creates and opens (issue W1), each through the members its callers use.
 Public Class W1FormTests
+    Implements IClassFixture(Of PrinterFixture)
 
     ' Opens a dialog as its caller does, and acts in it as the user would once it is up.
     Private Shared Sub ShowDialogThen(dialog As Form, userAction As Action)
@@ -78,6 +79,31 @@ Public Class W1FormTests
             Next
             File.Delete(removed)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewShowsTheDocumentWithItsOptions()
+        Dim drawnPages As Integer = 0
+        Using document As New Printing.PrintDocument, preview As New frmPrintPreviewExt
+            AddHandler document.PrintPage, Sub(sender, e)
+                                               drawnPages += 1
+                                               e.HasMorePages = drawnPages Mod 3 <> 0
+                                           End Sub
+            ' As frmMain.9.vb previews a transcription.
+            preview.SetPrintDocument(document, 233)
+            preview.Show()
+            Application.DoEvents()
+            Assert.Same(document, preview.ppcPreview.Document)
+            Assert.Equal(3, drawnPages)
+            Assert.Equal(233, preview.GetFlags)
+            Assert.False(preview.btnCenterImage.Visible)
+
+            ' Line numbers off: the flags lose them and the pages are drawn again.
+            preview.btnNumberLines.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(233 - 64, preview.GetFlags)
+            Assert.Equal(6, drawnPages)
+        End Using
     End Sub
 
 End Class

@@ -1,0 +1,35 @@
+''' <summary>
+''' A printer for the tests that print or preview, on a machine that has none: a CUPS daemon of the
+''' test's own (Debian's cups-daemon) with one raw queue printing to /dev/null, which Mono finds
+''' through CUPS_SERVER. Set before the process first asks for a printer; stopped at the end.
+''' </summary>
+Public Class PrinterFixture
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-cups-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly daemon As Process
+
+    Public Sub New()
+        Dim socket As String = Path.Combine(folder, "cups.sock")
+        For Each subFolder In {"cache", "state", "spool", "log"}
+            Directory.CreateDirectory(Path.Combine(folder, subFolder))
+        Next
+        File.WriteAllLines(Path.Combine(folder, "cupsd.conf"), {"Listen " & socket, "WebInterface No", "DefaultAuthType None"})
+        File.WriteAllLines(Path.Combine(folder, "cups-files.conf"), {"FileDevice Yes", "ServerRoot " & folder,
+            "CacheDir " & folder & "/cache", "StateDir " & folder & "/state", "RequestRoot " & folder & "/spool", "TempDir " & folder & "/spool",
+            "ErrorLog " & folder & "/log/error_log", "AccessLog " & folder & "/log/access_log", "PageLog " & folder & "/log/page_log"})
+        File.WriteAllLines(Path.Combine(folder, "printers.conf"), {"<DefaultPrinter chp-test>", "DeviceURI file:///dev/null", "State Idle", "Accepting Yes", "</DefaultPrinter>"})
+        daemon = Process.Start(New ProcessStartInfo("/usr/sbin/cupsd", "-f -c " & folder & "/cupsd.conf -s " & folder & "/cups-files.conf") With {.UseShellExecute = False})
+        For waited As Integer = 0 To 100
+            If File.Exists(socket) Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Environment.SetEnvironmentVariable("CUPS_SERVER", socket)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        daemon.Kill()
+        daemon.WaitForExit()
+        Directory.Delete(folder, True)
+    End Sub
+End Class
