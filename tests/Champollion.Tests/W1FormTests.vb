@@ -106,4 +106,26 @@ Public Class W1FormTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ZoomGlassMagnifiesAroundThePointAndHides()
+        Using glass As New frmZoomGlass, page As New Bitmap(300, 200)
+            Using g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.FillRectangle(Brushes.Red, 150, 100, 10, 10)
+            End Using
+            glass.Show()
+            glass.ZoomDisplay(page, New Point(150, 100))
+            Dim shown As Bitmap = glass.pctZoom.Image
+            Dim middle As New Point(shown.Width \ 2, shown.Height \ 2)
+            ' The 10 px square starts at the middle of the glass and covers 20 px of it.
+            Assert.Equal(Color.Red.ToArgb, shown.GetPixel(middle.X + 1, middle.Y + 1).ToArgb)
+            Assert.Equal(Color.Red.ToArgb, shown.GetPixel(middle.X + 18, middle.Y + 18).ToArgb)
+            Assert.Equal(Color.White.ToArgb, shown.GetPixel(middle.X + 22, middle.Y + 22).ToArgb)
+            Assert.Equal(Color.White.ToArgb, shown.GetPixel(middle.X - 3, middle.Y - 3).ToArgb)
+            Assert.True(glass.pctZoom.Visible)
+            glass.HideZoomPanel()
+            Assert.False(glass.pctZoom.Visible)
+        End Using
+    End Sub
+
 End Class
