@@ -128,4 +128,16 @@ Public Class W1FormTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ExtendedKeyboardTypesTheCharacterOfItsKey()
+        Using keyboard As New frmExtendedKeyboard, transcription As New RichTextBox With {.Text = "cur ver"}
+            ' As frmMain would join it to the transcription.
+            AddHandler keyboard.CharacterTyped, Sub(character) transcription.SelectedText = character
+            transcription.Select(1, 0)
+            keyboard.Show()
+            keyboard.pnlKeys.Controls.OfType(Of Button).First(Function(key) key.Text = "œ").PerformClick()
+            Assert.Equal("cœur ver", transcription.Text)
+        End Using
+    End Sub
+
 End Class
