@@ -140,4 +140,22 @@ Public Class W1FormTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MarkerFormatGivesBackTheMarkerAsEdited()
+        Using markerDialog As New frmMarkerFormat
+            Dim marker As New markerItem("Acte 12") With {.location = New Point(40, 60), .shape = 1, .lineWidth = 1}
+            Dim applied As markerItem = Nothing
+            AddHandler markerDialog.FormatApply, Sub(m) applied = m
+            markerDialog.SetMarker(marker)
+            markerDialog.Show()
+            markerDialog.txtMarkerText.Text = "Acte 13"
+            markerDialog.cmbShape.SelectedIndex = 2
+            markerDialog.numLineWidth.Value = 3
+            markerDialog.btnApply.PerformClick()
+            Assert.Equal({"Acte 13", "2", "3", "{X=40,Y=60}"}, {applied.text, applied.shape.ToString, applied.lineWidth.ToString, applied.location.ToString})
+            ' The marker given stays as it was until the caller takes the new one.
+            Assert.Equal({"Acte 12", "1"}, {marker.text, marker.shape.ToString})
+        End Using
+    End Sub
+
 End Class
