@@ -5,6 +5,17 @@ Imports Champollion
 Public Class W1FormTests
     Implements IClassFixture(Of PrinterFixture)
 
+    Private Shared Function NewTempFolder(ParamArray images() As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1a-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        For Each image As String In images
+            Using page As New Bitmap(4, 4)
+                page.Save(Path.Combine(folder, image), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        Return folder
+    End Function
+
     ' Opens a dialog as its caller does, and acts in it as the user would once it is up.
     Private Shared Sub ShowDialogThen(dialog As Form, userAction As Action)
         Using tick As New Timer With {.Interval = 50}
@@ -156,6 +167,41 @@ Public Class W1FormTests
             ' The marker given stays as it was until the caller takes the new one.
             Assert.Equal({"Acte 12", "1"}, {marker.text, marker.shape.ToString})
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub MediaListGivesBackTheChosenMediaAndListsTheFolderPickedInTheTree()
+        Dim folder As String = NewTempFolder("a.png", "b.png", "c.png")
+        Dim mediaList() As mediaItem = Nothing
+        MediaListBuild(mediaList, folder & Path.DirectorySeparatorChar)
+        Dim loaded As New List(Of String), texts As New List(Of String)
+        Using list As New frmMediaList
+            AddHandler list.LoadMedia, Sub(fileName) loaded.Add(fileName)
+            AddHandler list.LoadText, Sub(fileName) texts.Add(fileName)
+            ' As frmMain.6.vb opens the list on its current media, a.png.
+            lastLoadedMedia = mediaList(0).filePath
+            list.Show()
+            list.SetMediaList(mediaList, False, True)
+            list.SelectedMediaSet(mediaList(0).filePath)
+            list.btnLoadMedia.PerformClick()
+            ' The media shown already is not loaded again: the list only hides.
+            Assert.Empty(loaded)
+            Assert.False(list.Visible)
+
+            list.Show()
+            list.SelectedMediaSet(mediaList(2).filePath)
+            list.btnLoadMedia.PerformClick()
+            list.btnLoadText.PerformClick()
+            Assert.Equal({mediaList(2).filePath}, loaded)
+            Assert.Equal({mediaList(2).filePath}, texts)
+
+            Dim other As String = NewTempFolder("d.png")
+            list.usrFolders.trvFolders.SelectedNode = list.usrFolders.trvFolders.Nodes.Add(other, other)
+            Assert.Equal({"d.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
+            Directory.Delete(other, True)
+        End Using
+        lastLoadedMedia = ""
+        Directory.Delete(folder, True)
     End Sub
 
 End Class
