@@ -204,4 +204,24 @@ Public Class W1FormTests
         Directory.Delete(folder, True)
     End Sub
 
+    <Fact>
+    Public Sub TextListOpensOnTheFolderOfTheTranscriptionAndGivesBackTheChosenText()
+        Dim folder As String = NewTempFolder("page.png")
+        For Each text As String In {"acte.rtf", "notes.txt"}
+            File.WriteAllText(Path.Combine(folder, text), "texte")
+        Next
+        rtfFileName = Path.Combine(folder, "acte.rtf")
+        Dim opened As New List(Of String)
+        Using list As New frmTextList
+            AddHandler list.LoadText, Sub(fileName) opened.Add(fileName)
+            list.Show()
+            Assert.Equal({"acte.rtf", "notes.txt"}, list.lvTexts.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
+            list.lvTexts.Items(1).Selected = True
+            list.btnLoadText.PerformClick()
+        End Using
+        rtfFileName = noTranscription
+        Assert.Equal({Path.Combine(folder, "notes.txt")}, opened)
+        Directory.Delete(folder, True)
+    End Sub
+
 End Class
