@@ -224,4 +224,31 @@ Public Class W1FormTests
         Directory.Delete(folder, True)
     End Sub
 
+    <Fact>
+    Public Sub InteractivitySettingsAreWrittenOnApplyOrAsTheyChange()
+        Using settingsDialog As New frmInteractivitySettings
+            Dim settings As New interactivitySettingsItem
+            Dim applied As New List(Of interactivitySettingsItem)
+            AddHandler settingsDialog.SettingsApply, Sub(s) applied.Add(s)
+            settingsDialog.SetSettings(settings)
+            settingsDialog.Show()
+            settingsDialog.rdTextInvert.Checked = True
+            settingsDialog.rdMarkerInvert.Checked = True
+            settingsDialog.rdFollowCursor.Checked = True
+            settingsDialog.chkLockDown.Checked = True
+            ' Nothing changes before Apply.
+            Assert.Equal({0, 0, 0}, {settings.enlightTextMode, settings.markerEnlightMode, settings.followMode})
+            settingsDialog.btnApply.PerformClick()
+            Assert.Same(settings, applied.Single)
+            Assert.Equal({1, 2, 1}, {settings.enlightTextMode, settings.markerEnlightMode, settings.followMode})
+            Assert.True(settings.lockDown)
+
+            ' Applied as they change: each change is written at once.
+            settingsDialog.chkApplyAsYouGo.Checked = True
+            settingsDialog.chkShowFlyingLabel.Checked = True
+            Assert.True(settings.showFlyingLabel)
+            Assert.Equal(2, applied.Count)
+        End Using
+    End Sub
+
 End Class
