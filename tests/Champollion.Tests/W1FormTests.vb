@@ -251,4 +251,32 @@ Public Class W1FormTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ScreenCaptureTakesTheZoneOfTheScreen()
+        Using red As New Form With {.FormBorderStyle = FormBorderStyle.None, .BackColor = Color.Red, .StartPosition = FormStartPosition.Manual,
+                                    .Bounds = New Rectangle(200, 200, 160, 160), .ShowInTaskbar = False},
+              screenCapture As New frmScreenCapture
+            red.Show()
+            ' The user places the zone over the red window.
+            Dim zone As frmScreenZone = Global.Champollion.My.MyProject.Forms.frmScreenZone
+            zone.StartPosition = FormStartPosition.Manual
+            zone.Bounds = New Rectangle(230, 230, 80, 60)
+            zone.Show()
+            For i As Integer = 1 To 10
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Next
+            Dim taken As Bitmap = Nothing
+            AddHandler screenCapture.ImageCaptured, Sub(capture) taken = capture
+            screenCapture.Show()
+            screenCapture.btnCapture.PerformClick()
+            ' The zone's own window is not in the picture, and comes back afterwards.
+            Assert.Equal(zone.ClientSize, taken.Size)
+            Assert.Equal(Color.Red.ToArgb, taken.GetPixel(taken.Width \ 2, taken.Height \ 2).ToArgb)
+            Assert.True(zone.Visible)
+            Assert.Equal(New Point(taken.Width, taken.Height), screenCapture.frmCapturePreview.pnlPreview.GetImageSize)
+            zone.Hide()
+        End Using
+    End Sub
+
 End Class

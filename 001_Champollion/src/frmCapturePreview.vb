@@ -1,0 +1,15 @@
+''' <summary>La dernière capture d'écran de frmScreenCapture (et l'encre que frmMain.9.vb y recolore).</summary>
+Public Class frmCapturePreview
+
+    Private Sub frmCapturePreview_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Visible Then Text = apiMessages_1432 ' Image en mémoire
+    End Sub
+
+    Private Sub frmCapturePreview_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,22 @@
+''' <summary>Prise de notes pendant les captures d'écran : une note en texte riche, enregistrée en RTF.</summary>
+Public Class frmQNote
+
+    Private Sub btnNoteSave_Click(sender As Object, e As EventArgs) Handles btnNoteSave.Click
+        If dlgNoteSave.ShowDialog = DialogResult.OK Then rtbNote.SaveFile(dlgNoteSave.FileName, RichTextBoxStreamType.RichText)
+    End Sub
+
+    Private Sub frmQNote_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
+        Text = apiMessages_1875 ' Prise de notes
+        btnNoteSave.Text = apiMessages_1902
+        dlgNoteSave.Filter = apiMessages_1907
+    End Sub
+
+    Private Sub frmQNote_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
+    End Sub
+
+End Class

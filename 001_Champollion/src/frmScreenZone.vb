@@ -1,0 +1,20 @@
+''' <summary>
+''' La portion d'écran que frmScreenCapture capture : une fenêtre transparente que l'utilisateur
+''' place et taille sur la zone voulue ; elle en affiche la position et la taille.
+''' </summary>
+Public Class frmScreenZone
+
+    Private Sub frmScreenZone_LocationOrSizeChanged(sender As Object, e As EventArgs) Handles Me.Move, Me.Resize, Me.VisibleChanged
+        Dim zone As Rectangle = RectangleToScreen(ClientRectangle)
+        lblZone.Text = String.Format(If(apiMessages_1864, "{0},{1} - {2} x {3}"), zone.X, zone.Y, zone.Width, zone.Height)
+        If Visible Then Text = apiMessages_1862 ' Portion d'écran
+    End Sub
+
+    Private Sub frmScreenZone_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
+    End Sub
+
+End Class
