@@ -5,11 +5,4 @@ Public Class frmCapturePreview
         If Visible Then Text = apiMessages_1432 ' Image en mémoire
     End Sub
 
-    Private Sub frmCapturePreview_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

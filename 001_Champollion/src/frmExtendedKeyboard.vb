@@ -30,11 +30,4 @@ Public Class frmExtendedKeyboard
         RaiseEvent CharacterTyped(CType(sender, Button).Text)
     End Sub
 
-    Private Sub frmExtendedKeyboard_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

@@ -75,13 +75,6 @@ Public Class frmInteractivitySettings
         Hide()
     End Sub
 
-    Private Sub frmInteractivitySettings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
     Private Sub frmInteractivitySettings_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Visible Then SetLanguage()
     End Sub

@@ -74,13 +74,6 @@ Public Class frmMarkerFormat
         Hide()
     End Sub
 
-    Private Sub frmMarkerFormat_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
     Private Sub frmMarkerFormat_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Visible Then SetLanguage()
     End Sub

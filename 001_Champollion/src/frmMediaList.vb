@@ -90,13 +90,6 @@ Public Class frmMediaList
         If lvMedia.SelectedItems.Count > 0 Then RaiseEvent LoadText(CStr(lvMedia.SelectedItems(0).Tag))
     End Sub
 
-    Private Sub frmMediaList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
     Private Sub frmMediaList_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Visible Then SetLanguage()
     End Sub

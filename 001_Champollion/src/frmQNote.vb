@@ -12,11 +12,4 @@ Public Class frmQNote
         dlgNoteSave.Filter = apiMessages_1907
     End Sub
 
-    Private Sub frmQNote_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

@@ -48,11 +48,4 @@ Public Class frmScreenCapture
         If captureCount = 0 Then lblCaptureCount.Text = apiMessages_1440
     End Sub
 
-    Private Sub frmScreenCapture_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

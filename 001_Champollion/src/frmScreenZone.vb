@@ -10,11 +10,4 @@ Public Class frmScreenZone
         If Visible Then Text = apiMessages_1862 ' Portion d'écran
     End Sub
 
-    Private Sub frmScreenZone_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

@@ -42,13 +42,6 @@ Public Class frmTextList
         If current <> "" Then TextListFill(Path.GetDirectoryName(current))
     End Sub
 
-    Private Sub frmTextList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
     Private Sub SetLanguage()
         Text = apiMessages_1252 ' Liste des transcriptions disponibles
         btnLoadText.Text = apiMessages_1077

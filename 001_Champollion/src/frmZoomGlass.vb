@@ -34,12 +34,4 @@ Public Class frmZoomGlass
         If Visible Then Text = apiMessages_2107 ' Loupe
     End Sub
 
-    ''' <summary>Closing the glass hides it: frmMain keeps this one window and shows it again.</summary>
-    Private Sub frmZoomGlass_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-    End Sub
-
 End Class

@@ -194,6 +194,9 @@ Public Class W1FormTests
             list.btnLoadText.PerformClick()
             Assert.Equal({mediaList(2).filePath}, loaded)
             Assert.Equal({mediaList(2).filePath}, texts)
+            ' frmMain keeps this one window: closing it only hides it.
+            list.Close()
+            Assert.False(list.IsDisposed Or list.Visible)
 
             Dim other As String = NewTempFolder("d.png")
             list.usrFolders.trvFolders.SelectedNode = list.usrFolders.trvFolders.Nodes.Add(other, other)
