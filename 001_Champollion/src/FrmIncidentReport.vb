@@ -288,5 +288,137 @@ Partial Public Class frmIncidentReport
 
     End Sub
 
+    ''' <summary>
+    ''' Pages of tabMain, in their order.
+    ''' </summary>
+    Public Enum tabList
+        tabLanguage = 0
+        tabReport = 1
+        tabSkin = 2
+        tabLicence = 3
+    End Enum
 
+    ''' <summary>
+    ''' First run of the program: the start sets these when no licence was ever recorded. firstLoad makes
+    ''' SetTab open the language page as a welcome; isFirstLoad makes Load pick the default colours.
+    ''' </summary>
+    Public firstLoad As Boolean = False
+    Public isFirstLoad As Boolean = False
+
+    Private Sub btnUSBRead_Click(sender As Object, e As EventArgs) Handles btnUSBRead.Click
+        Dim mainWindowState As FormWindowState
+
+        ' The main window's state is saved here and restored after the licence re-read, so it ends
+        ' up as it was whatever those steps do to it.
+        mainWindowState = frmMain.WindowState
+
+        ' The cursor is restored on every exit path, including both early returns.
+        Dim Mycursor As Cursor = Cursor
+
+        Cursor = Cursors.WaitCursor
+
+        ' Confirmation is asked only when a licence is loaded and its status is 1 or 2. Answering
+        ' No leaves the fields and the licence untouched.
+        If Not IsNothing(mainLicence_V2015) Then
+            If mainLicence_V2015.status = 2 Then
+
+                If MsgBox(apiMessages_1528 & vbCrLf & apiMessages_1549,
+                         MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Champollion") = MsgBoxResult.No Then
+
+                    Cursor = Mycursor
+                    Exit Sub
+                End If
+
+            ElseIf mainLicence_V2015.status = 1 Then
+
+                If MsgBox(apiMessages_1529 & vbCrLf & apiMessages_1549,
+                         MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Champollion") = MsgBoxResult.No Then
+
+                    Cursor = Mycursor
+                    Exit Sub
+                End If
+
+            End If
+        End If
+
+        Me.txtComments.Text = ""
+        Me.txtSurname.Text = apiMessages_1550
+        Me.txtName.Text = apiMessages_1550
+
+        txtMailAddress.Text = apiMessages_1550
+        txtMailAddressControl.Text = apiMessages_1550
+        txtMailAddressControl.Visible = False
+        ' DoEvents lets the cleared fields repaint before the licence read starts.
+        My.Application.DoEvents()
+
+        Me.lblMailValidStatus.Visible = False
+        Me.lblMailControl.Visible = False
+
+        My.Application.DoEvents()
+
+        ' The licence is only re-read when TryLocalRegister returns 1. Otherwise the previous
+        ' mainLicence_V2015 is kept, and it is still passed to LicenceInitialize.
+        If TryLocalRegister() = 1 Then
+            mainLicence_V2015 = LicenceCheck_V2015()
+        Else
+            MsgBox(apiMessages_1551 & vbCrLf & apiMessages_2054 & vbCrLf &
+                                   vbCrLf & licenceServerAddress, MsgBoxStyle.Critical, "Champollion")
+        End If
+
+        LicenceInitialize(mainLicence_V2015)
+
+        ' This copy runs after LicenceInitialize, so the control box matches whatever address is
+        ' shown at that point.
+        txtMailAddressControl.Text = txtMailAddress.Text
+        txtMailAddressControl.Visible = False
+
+        frmMain.WindowState = mainWindowState
+
+        My.Application.DoEvents()
+
+        Cursor = Mycursor
+    End Sub
+
+    ''' <summary>
+    ''' CheckedChanged also fires when Checked is set in code, so loading a value into the box
+    ''' writes it back.
+    ''' </summary>
+    Private Sub chkUseExternalReader_CheckedChanged(sender As Object, e As EventArgs) Handles chkUseExternalReader.CheckedChanged
+        If chkUseExternalReader.Checked Then
+            ChpExtUtils.RegistrySet("UseExternalPDF", "YES")
+        Else
+            ChpExtUtils.RegistrySet("UseExternalPDF", "NO")
+        End If
+    End Sub
+
+    Private Sub chkAlwaysOpenMatchingMedia_CheckedChanged(sender As Object, e As EventArgs) Handles chkAlwaysOpenMatchingMedia.CheckedChanged
+        If chkAlwaysOpenMatchingMedia.Checked Then
+            ChpExtUtils.RegistrySubSet("windows", "OpenMatchingImage", "YES")
+        Else
+            ' Unchecked stores "*" rather than "NO", unlike the other options.
+            ChpExtUtils.RegistrySubSet("windows", "OpenMatchingImage", "*")
+        End If
+    End Sub
+
+    Private Sub chkCheckOlderVersions_CheckedChanged(sender As Object, e As EventArgs) Handles chkCheckOlderVersions.CheckedChanged
+        If chkCheckOlderVersions.Checked Then
+            ' This option stores lowercase yes/no, while the others use uppercase.
+            ChpExtUtils.RegistrySet("CheckOldVersions", "yes")
+        Else
+            ChpExtUtils.RegistrySet("CheckOldVersions", "no")
+        End If
+    End Sub
+
+    Private Sub btnEulaShow_Click(sender As Object, e As EventArgs) Handles btnEulaShow.Click
+        Dim eulaFilePath As String
+
+        eulaFilePath = Application.StartupPath & apiMessages_2116
+
+        frmOnlineHelp.ShowEulaMode(eulaFilePath)
+
+        ' The value is written only on approval. Declining leaves any earlier value as it is.
+        If frmOnlineHelp.approved Then
+            ChpExtUtils.RegistrySet("eulashown", "YES")
+        End If
+    End Sub
 End Class

@@ -12,7 +12,10 @@ Partial Public Class frmFileManager
     Private Const RENAME_COULDNOTREPLACE = &H40
     Private Const RENAME_COULDNOTINSERT = &H80
     Private Const RENAME_COULDNOTTRUNCATE = &H100
+    Private Const RENAME_ERRORONPROCESS = &H200
     Private Const RENAME_NAMEISAMBIGOUS = &H400
+    ' Hors de la liste apiMessages_401 : le rapport le dit par apiMessages_758.
+    Private Const RENAME_MARKERSNOTFOUND = &H800
 
     Private abortProcess As Boolean
     Private renameList As List(Of RenameItem)

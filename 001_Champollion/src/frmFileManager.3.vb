@@ -23,6 +23,13 @@ Partial Public Class frmFileManager
     End Class
 
     Private modifiedDirectory As Boolean = False
+
+    ''' <summary>
+    ''' True once a copy, move or delete has changed files: the media list then reads the folders again.
+    ''' </summary>
+    Public Function GetModifiedDirectory() As Boolean
+        Return modifiedDirectory
+    End Function
     Private doNotUpdateText As Boolean = False
 
 

@@ -4,6 +4,9 @@ Imports System.Text
 Partial Public Class frmFileManager
     Inherits Form
 
+    'Help file of this form
+    Private Const helpContextID As String = "0011.pdf"
+
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
         'Display help
         frmOnlineHelp.SetHelp(helpContextID)

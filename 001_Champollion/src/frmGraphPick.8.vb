@@ -128,6 +128,13 @@ Partial Public Class frmGraphPick
             Dim result As New inkPathItem(Me.x, Me.y, Me.width, Me.height, Me.angle, Me.status)
             Return result
         End Function
+
+        ' Place of a node in its stroke, as the start, middle and end bits of inkPathStatus
+        Public Enum pointStatus
+            start = inkPathStatus.inkStart
+            medium = inkPathStatus.inkMiddle
+            finish = inkPathStatus.inkEnd
+        End Enum
     End Class
 
 
@@ -140,6 +147,13 @@ Partial Public Class frmGraphPick
         inkSetTrajectory
         draggingVertex
         none
+    End Enum
+
+    ' Ink levels of gExtract.inkWorkSpace (low bits): boundary, edge and plain ink
+    Private Enum pixelStatus
+        start = &H1
+        medium = &H2
+        finish = &H4
     End Enum
 #End Region
 

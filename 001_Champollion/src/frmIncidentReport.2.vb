@@ -705,4 +705,39 @@ Partial Public Class frmIncidentReport
 
     End Function
 
+    ''' <summary>
+    ''' Hands the key typed in txtKey1..5 to the licence check, against the stamp of the request (user1).
+    ''' A key that the licence server validates is kept (user2) and the licence is read again; modeAuto
+    ''' (a key fetched by TryWebRegister) shows no message.
+    ''' </summary>
+    Private Sub keyValidateHandle()
+        Dim thisKey As String = UCase(txtKey1.Text & txtKey2.Text & txtKey3.Text & txtKey4.Text & txtKey5.Text)
+
+        If LicenceStatusCheck_V2015(RegistryGet("user1", ""), thisKey) = 2 Then
+            RegistrySet("user2", thisKey)
+            mainLicence_V2015 = LicenceCheck_V2015()
+            If Not modeAuto Then MsgBox(apiMessages_1484, MsgBoxStyle.Information, apiMessages_1485)
+        ElseIf Not modeAuto Then
+            MsgBox(apiMessages_1487, MsgBoxStyle.Critical, apiMessages_1485)
+        End If
+
+        LicenceInitialize(mainLicence_V2015)
+    End Sub
+
+    ''' <summary>
+    ''' The licence request needs a given and a last name, a title and a well formed mail typed twice alike;
+    ''' what is missing is told.
+    ''' </summary>
+    Private Function AllFieldsGranted_V2015() As Boolean
+        Dim missingList As New List(Of String)
+
+        If Len(Trim(txtName.Text)) = 0 Or Len(Trim(txtSurname.Text)) = 0 Then missingList.Add(apiMessages_1475)
+        If cmbCivility.SelectedIndex < 0 Then missingList.Add(apiMessages_1476)
+        If Not IsEmailIdValid(txtMailAddress.Text) Then missingList.Add(apiMessages_1477)
+        If txtMailAddress.Text <> txtMailAddressControl.Text Then missingList.Add(apiMessages_1478)
+
+        If missingList.Count = 0 Then Return True
+        MsgBox(String.Join(vbCrLf, missingList), MsgBoxStyle.Exclamation, apiMessages_1485)
+        Return False
+    End Function
 End Class

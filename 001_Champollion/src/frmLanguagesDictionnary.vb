@@ -52,6 +52,13 @@ Partial Public Class frmLanguagesDictionnary
 	''' </summary>
 	Private sortOrderList(8) As Boolean
 	Private defCol() As Integer = {14, 10, 18, 14, 14, 14, 14}
+	' Icons of the lists and tabs (blank, sort up, sort down)
+	Private imgList As ImageList
+	' Web search engines of btnWebSearch: name and address
+	Private webList As List(Of itemTag)
+	' Entries found by the last search, and whether its reading stopped on the time limit
+	Private entryCount As Integer
+	Private timeOut As Boolean
 	''' <summary>
 	''' SetLanguage and SkinSet both use controls built by InitializeComponent, so they must run
 	''' after it.

@@ -213,6 +213,14 @@ Partial Public Class frmPdfImport
     Dim doNotUpdateTreeviewStatus As Boolean = False
     Dim doNotUpdateCheckStatus As Boolean = False
     Dim selectFile As String = ""
+    ''' <summary>
+    ''' Fichier d'aide associé
+    ''' </summary>
+    Const helpContextID As String = "0052.pdf"
+    ''' <summary>
+    ''' PDF files already counted, kept across folder changes.
+    ''' </summary>
+    Private lastAnalysedPDF As List(Of pdfAnalysisItem)
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()

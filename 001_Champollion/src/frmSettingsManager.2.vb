@@ -283,6 +283,30 @@ Partial Public Class frmSettingsManager
     Private settings As ImgProcessParameters = Nothing
     Private settingsIndex As Integer = -1
 
+    ' Help file of this form
+    Private Const helpContextID As String = "0057.pdf"
+
+    ''' <summary>
+    ''' Ok when Load or Process closed the form, Cancel when the user closed it.
+    ''' </summary>
+    Public answer As MsgBoxResult = MsgBoxResult.Cancel
+    ''' <summary>
+    ''' What Load or Process asks besides the settings: the symmetries and the rotation in degrees.
+    ''' </summary>
+    Public applySymetries As symetries = symetries.symetryNone
+    Public rotation As Single = 0
+    ''' <summary>
+    ''' Files to process (mode 3): an output folder that holds one of them is refused.
+    ''' </summary>
+    Public fileList As New List(Of String)
+
+    ' Settings shown by SetSettings, as Save writes them
+    Private serializedSettings As String = ""
+    ' Name of the settings before a rename
+    Private oldFile As String = ""
+    ' Overlay that keeps the review tab from being edited
+    Private frmMask As frmSprite
+
 #End Region
 
 #Region "Methods"

@@ -5,14 +5,6 @@ Partial Public Class usrImageSettings
 
 #Region "Dedicated object interface"
 
-    Public Delegate Sub inkParametersEventHandler(ByVal destReset As Boolean)
-    Public Delegate Sub tabChangedEventHandler()
-    Public Delegate Sub geometrySettingEventHandler(ByVal generatedValue As Integer, ByVal parameter As Object)
-    Public Delegate Sub geometryCommandEventHandler(ByVal generatedCommand As Integer)
-    Public Delegate Sub histoCommandEventHandler(ByVal generatedCommand As Integer)
-
-    Public Delegate Sub contrastCommandEventHandler(ByVal generatedCommand As Integer, ByVal parameter As Object)
-
     Public Sub SetImgProcess(ByRef mirrorImgProcess As Object)
         localImgProcess = mirrorImgProcess
     End Sub
