@@ -244,4 +244,131 @@ Partial Public Class frmDocumentInfo
     ''' Indique si le focus est toujours positionné sur l'objet inspecté
     ''' </summary>
     Private focusStillOn As Boolean
+
+    ''' <summary>
+    ''' Shows what a transcription says about itself: its file, the images linked to it, its authors and the
+    ''' act's type and date. The title is the file's name until the user gives one.
+    ''' </summary>
+    Public Sub SetDocInformation(thisDocInfo As docInfoItem)
+        Dim thisFile As New IO.FileInfo(thisDocInfo.fileName)
+
+        localDocInfo = thisDocInfo
+        lblFileName.Text = thisFile.Name
+        lblPath.Text = thisFile.DirectoryName
+        If thisFile.Exists Then
+            lblCreationDate.Text = thisFile.CreationTime.ToString
+            lblLastSaved.Text = thisFile.LastWriteTime.ToString
+            lblFileSize.Text = FileSizeFormat(thisFile.Length)
+        Else
+            lblCreationDate.Text = ""
+            lblLastSaved.Text = ""
+            lblFileSize.Text = ""
+        End If
+
+        lstDocuments.Items.Clear()
+        If Not IsNothing(thisDocInfo.listOfLinkedImages) Then
+            For Each thisImage As String In thisDocInfo.listOfLinkedImages
+                lstDocuments.Items.Add(thisImage)
+            Next
+        End If
+
+        ' Authors are kept serialized as usrPersonCoordinates writes them
+        authorList = New List(Of String)
+        lstAuthor.Items.Clear()
+        For Each thisAuthor As authorInformations In thisDocInfo.authors
+            authorList.Add(String.Join(Chr(8), thisAuthor.fields))
+            lstAuthor.Items.Add(PersonText(thisAuthor, True))
+        Next
+        currentAuthorIndex = -1
+
+        txtProjectTitle.Text = IO.Path.GetFileNameWithoutExtension(thisDocInfo.fileName)
+        cmbActType.Text = thisDocInfo.documentType
+        txtDocumentDate.Text = thisDocInfo.documentDate
+
+        ' With no category chosen yet, the header gives the title, the act's type and date and the authors
+        If chkCategories.CheckedIndices.Count = 0 Then
+            For Each index As Integer In {0, 1, 2, 5}
+                chkCategories.SetItemChecked(index, True)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Builds the print header in rtfPreview from the categories ticked in chkCategories: the title in its
+    ''' font, colour and alignment, then a line for each field, after its caption when chkDisplayFields is
+    ''' ticked. Empty fields are left out unless chkDisplayEmptyFields is ticked.
+    ''' </summary>
+    Public Sub HeaderPreview()
+        Dim headerFields As New List(Of String())
+        Dim authors As New List(Of authorInformations)
+        Dim labelFont As Font = If(fieldLabelFont, New Font(rtfPreview.Font, FontStyle.Bold))
+        Dim contentFont As Font = If(fieldContentFont, rtfPreview.Font)
+
+        If Not IsNothing(authorList) Then
+            For Each serializedAuthor As String In authorList
+                Dim thisAuthor As New authorInformations
+                Dim values() As String = serializedAuthor.Split(Chr(8))
+                For i As Integer = 0 To Math.Min(values.Length, authorInformations.FIELDCOUNT) - 1
+                    thisAuthor.fields(i) = values(i)
+                Next
+                authors.Add(thisAuthor)
+            Next
+        End If
+
+        ' Caption and content of each category but the title, in the order of chkCategories
+        For Each index As Integer In chkCategories.CheckedIndices
+            Select Case index
+                Case 1 : headerFields.Add({apiMessages_377, cmbActType.Text})
+                Case 2 : headerFields.Add({apiMessages_378, txtDocumentDate.Text})
+                Case 3 : headerFields.Add({apiMessages_379, lblActPlaceDisplayFullName.Text})
+                Case 4
+                    Dim imageNames As New List(Of String)
+                    For Each thisImage As String In lstDocuments.Items
+                        imageNames.Add(IO.Path.GetFileName(thisImage))
+                    Next
+                    headerFields.Add({apiMessages_380, String.Join(", ", imageNames)})
+                Case 5 : headerFields.Add({apiMessages_382, String.Join("; ", authors.Select(Function(a) PersonText(a, True)))})
+                Case 6 : headerFields.Add({apiMessages_382, String.Join(vbLf, authors.Select(Function(a) PersonText(a, False)))})
+                Case 7 : headerFields.Add({apiMessages_383, cmbDocSource.Text})
+                Case 8
+                    headerFields.Add({apiMessages_385, If(chkUnknownCollectDate.Checked, apiMessages_384, dtpCollected.Value.ToShortDateString)})
+                Case 9 : headerFields.Add({apiMessages_386, usrDocDealer.shortTextContent})
+                Case 10 : headerFields.Add({apiMessages_386, PersonText(usrDocDealer.authorInformations, False)})
+                Case 11 : headerFields.Add({apiMessages_387, txtViewsNumber.Text})
+                Case 12 : headerFields.Add({apiMessages_388, txtFolioNumber.Text})
+                Case 13 : headerFields.Add({apiMessages_335, rtfUserNotes.Text})
+            End Select
+        Next
+
+        rtfPreview.Clear()
+        If chkCategories.GetItemChecked(0) Then
+            HeaderAppend(txtProjectTitle.Text & vbLf, If(titleFont, New Font(rtfPreview.Font.FontFamily, 14, FontStyle.Bold)), titleColor, titleAlign)
+        End If
+        For Each thisField As String() In headerFields
+            If Len(Trim(thisField(1))) = 0 And Not chkDisplayEmptyFields.Checked Then Continue For
+            If chkDisplayFields.Checked Then HeaderAppend(thisField(0) & " ", labelFont, fieldLabelColor, HorizontalAlignment.Left)
+            HeaderAppend(thisField(1) & vbLf, contentFont, fieldContentColor, HorizontalAlignment.Left)
+        Next
+    End Sub
+
+    ' Adds text at the end of rtfPreview in the given style (an empty colour writes black)
+    Private Sub HeaderAppend(text As String, textFont As Font, textColor As Color, textAlign As HorizontalAlignment)
+        Dim startPosition As Integer = rtfPreview.TextLength
+
+        rtfPreview.AppendText(text)
+        rtfPreview.Select(startPosition, rtfPreview.TextLength - startPosition)
+        rtfPreview.SelectionFont = textFont
+        rtfPreview.SelectionColor = If(textColor.IsEmpty, Color.Black, textColor)
+        rtfPreview.SelectionAlignment = textAlign
+        rtfPreview.Select(rtfPreview.TextLength, 0)
+    End Sub
+
+    ' A person on one line (usrPersonCoordinates' short text), or all of its fields
+    Private Function PersonText(person As authorInformations, shortText As Boolean) As String
+        If Not shortText Then Return String.Join(", ", person.fields.Where(Function(f) Len(Trim(f)) > 0))
+        Using personView As New usrPersonCoordinates
+            personView.authorInformations = person
+            Return personView.shortTextContent
+        End Using
+    End Function
 End Class

@@ -3,6 +3,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Math
 Imports ChpExt
+Imports ChpExt.ChpExtUtils
 
 
 Partial Public Class frmFileManager

@@ -7,6 +7,17 @@ Partial Public Class frmFileManager
     'Help file of this form
     Private Const helpContextID As String = "0011.pdf"
 
+    ''' <summary>
+    ''' Opens a file (a report) with the program the system gives its type.
+    ''' </summary>
+    Private Sub ExecuteProcess(fileName As String)
+        Try
+            Process.Start(New ProcessStartInfo(fileName) With {.UseShellExecute = True})
+        Catch ex As Exception
+            MsgBox(fileName & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
         'Display help
         frmOnlineHelp.SetHelp(helpContextID)

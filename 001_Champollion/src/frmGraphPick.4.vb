@@ -436,7 +436,7 @@ SKIPP:
             Else
                 tOff = pnlExtractView.GetAutoZoomOffset()
             End If
-            Dim txF As Point
+            Dim txF As Single
             txF = pnlExtractView.GetZoomRatio()
             Using touchUp = pnlExtractView.cGraphics
                 If Not IsNothing(inkTrajectory) Then

@@ -221,6 +221,18 @@ Partial Public Class frmPdfImport
     ''' PDF files already counted, kept across folder changes.
     ''' </summary>
     Private lastAnalysedPDF As List(Of pdfAnalysisItem)
+    ' Files that the folder tree counts
+    Private Const PDFFILEEXTENSION As String = ".pdf"
+
+    ''' <summary>
+    ''' The preview shows PDF files in the web browser control, which needs a PDF reader registered for
+    ''' the browser (the application/pdf content type with its handler's class).
+    ''' </summary>
+    Private Function PDFReaderIsValid() As Boolean
+        Using pdfType As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("MIME\Database\Content Type\application/pdf")
+            Return Not IsNothing(pdfType) AndAlso Not IsNothing(pdfType.GetValue("CLSID"))
+        End Using
+    End Function
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
