@@ -102,7 +102,7 @@ Partial Public Class frmGraphPick
     ''' Starts at 0, which is also the index of the first list item, so the default cannot mean "no
     ''' item".
     ''' </summary>
-    Private selectedItem As Integer   'This value represents the actual item being semi-edited by the program user
+    Private selectedItem As Integer = -1   'This value represents the actual item being semi-edited by the program user
 
     'thanks to these values, we can align the items
     Private Const ITEM_HEIGHT As Integer = 32

@@ -104,3 +104,109 @@ Partial Public Class LicenceTests
     End Sub
 
 End Class
+
+Partial Public Class FormTests
+
+    <Fact>
+    Public Sub SettingsPresetIsListedThenShownWithItsDescription()
+        Dim settingsFolder As String = Path.Combine(GetDataPath(), "settings")
+        Dim preset As String = "m1b-" & Guid.NewGuid.ToString("N")
+        Directory.CreateDirectory(settingsFolder)
+        File.WriteAllText(Path.Combine(settingsFolder, preset & ".set"), "Lumière du soir" & Chr(8) & New ImgProcessParameters().Serialize(), Text.Encoding.Default)
+        Try
+            Using manager As New frmSettingsManager
+                manager.Show()
+                manager.SettingsListRead()
+                Dim row As ListViewItem = manager.lvSettingsList.FindItemWithText(preset)
+                Assert.Equal("Lumière du soir", row.SubItems(1).Text)
+                row.Selected = True
+                Assert.Equal({preset, "Lumière du soir"}, {manager.txtTitle.Text, manager.txtDescription.Text})
+            End Using
+        Finally
+            File.Delete(Path.Combine(settingsFolder, preset & ".set"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraphicExtractKeepsTheInkInsideItsBoundary()
+        Dim extract As New GraphicExtract
+        extract.image = New Bitmap(20, 20)
+        extract.boundaries = New List(Of PointF) From {New PointF(105, 205), New PointF(115, 205), New PointF(115, 215), New PointF(105, 215)}
+        extract.offset = New Point(100, 200)
+        extract.inkWorkSpace = New GreyBitmap(20, 20)
+        For x As Integer = 0 To 19
+            For y As Integer = 0 To 19
+                extract.inkWorkSpace(x, y) = 4
+            Next
+        Next
+
+        Using pick As New frmGraphPick
+            pick.SetExtract(extract)
+            Assert.Equal({0, 4}, {extract.inkWorkSpace(2, 2), extract.inkWorkSpace(10, 10)})
+            Assert.Equal(extract.fieldDisplayName.Count, pick.lvFields.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImageSettingsSendGeometryCommandsUnlessPassive()
+        Dim commands As New List(Of Integer())
+        Using settings As New usrImageSettings
+            AddHandler settings.geometryCommand, Sub(cmd, param) commands.Add({cmd, param})
+            settings.chkGeometryPreview.Checked = True
+            settings.passiveMode = True
+            settings.chkGeometryPreview.Checked = False
+        End Using
+        Assert.Equal({New Integer() {512, -1}}, commands)
+    End Sub
+
+End Class
+
+Partial Public Class DatabaseTests
+
+    <Fact>
+    Public Sub DictionaryListsTheLanguagesWhoseNameBeginsWithTheSearch()
+        Dim savedLanguage As languages = mainLanguage
+        mainLanguage = languages.english
+        SetLanguages(mainLanguage)
+        Try
+            Using dictionary As New frmLanguagesDictionnary
+                dictionary.SetDatabase("french", ShippedDatabaseOpen("chpVocabulary.mdb"))
+                Dim timeLimit As Date = Now.AddSeconds(10)
+                While dictionary.lvLanguages.Items.Count = 0 And Now < timeLimit
+                    Application.DoEvents()
+                End While
+                ' The English entries only ("old french" holds the search but does not begin with it)
+                Assert.Equal({"French"}, dictionary.lvLanguages.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            End Using
+        Finally
+            mainLanguage = savedLanguage
+        End Try
+    End Sub
+
+End Class
+
+Partial Public Class PdfImportTests
+
+    <Fact>
+    Public Sub PdfImportCountsTheImagesOfTheChosenFolder()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            PdfWrite(Path.Combine(folder, "registre.pdf"), ms.ToArray())
+        End Using
+
+        Using import As New frmPdfImport
+            Dim folderNode As TreeNode = import.usrFolders.trvFolders.Nodes.Add(folder, "registre")
+            import.Show()
+            import.usrFolders.trvFolders.SelectedNode = folderNode
+            Dim timeLimit As Date = Now.AddSeconds(10)
+            While (import.lvPdfList.Items.Count = 0 OrElse import.lvPdfList.Items(0).SubItems(1).Text = "?") AndAlso Now < timeLimit
+                Application.DoEvents()
+            End While
+            Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+End Class
