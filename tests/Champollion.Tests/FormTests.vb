@@ -189,6 +189,7 @@ Partial Public Class PdfImportTests
 
     <Fact>
     Public Sub PdfImportCountsTheImagesOfTheChosenFolder()
+        SetLanguages(languages.english)
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Using bmp As New Bitmap(24, 16), ms As New MemoryStream
