@@ -176,6 +176,12 @@ Partial Public Class frmGraphPick
         HeightControlImageList.Images.Add(My.Resources.grp_arrow_down_green)
         lvFields.SmallImageList = HeightControlImageList
 
+        ' The font list offers the installed fonts
+        If cmbFontName.Items.Count = 0 Then
+            For Each family As FontFamily In FontFamily.Families
+                cmbFontName.Items.Add(family.Name)
+            Next
+        End If
         If cmbFontName.SelectedIndex = -1 Then
             cmbFontName.SelectedIndex = 0
         End If

@@ -137,10 +137,10 @@ Partial Public Class frmGraphPick
     'thanks to this integer, we will remember the current brush width
     Private currentBrushWidth As Integer
 
-    'brush values for glass color correction
-    Private thinBrush As Integer(,)
-    Private mediumBrush As Integer(,)
-    Private wideBrush As Integer(,)
+    'brush values for glass color correction: the pixels of 1, 2 and 3 pixels wide brushes
+    Private thinBrush As Integer(,) = {{1}}
+    Private mediumBrush As Integer(,) = {{1, 1}, {1, 1}}
+    Private wideBrush As Integer(,) = {{1, 1, 1}, {1, 1, 1}, {1, 1, 1}}
 
     'brush items to classify the various brushes
     Private brushes As List(Of brushItem)

@@ -177,6 +177,14 @@ Partial Public Class DatabaseTests
                 End While
                 ' The English entries only ("old french" holds the search but does not begin with it)
                 Assert.Equal({"French"}, dictionary.lvLanguages.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+                ' The chosen entry's summary names its group (template Resources\resumeLanguage.rtf)
+                dictionary.Show()
+                dictionary.lvLanguages.Items(0).Selected = True
+                While dictionary.rtbInfoLanguage.TextLength = 0 And Now < timeLimit
+                    Application.DoEvents()
+                End While
+                Assert.Contains("Romance languages", dictionary.rtbInfoLanguage.Text)
             End Using
         Finally
             mainLanguage = savedLanguage
