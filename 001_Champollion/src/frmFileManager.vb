@@ -8,14 +8,10 @@ Partial Public Class frmFileManager
     Private Const helpContextID As String = "0011.pdf"
 
     ''' <summary>
-    ''' Opens a file (a report) with the program the system gives its type.
+    ''' Opens a file (a report) in the system's program for its type, as the help opens its files.
     ''' </summary>
     Private Sub ExecuteProcess(fileName As String)
-        Try
-            Process.Start(New ProcessStartInfo(fileName) With {.UseShellExecute = True})
-        Catch ex As Exception
-            MsgBox(fileName & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
-        End Try
+        frmOnlineHelp.ExternalReaderOpen(fileName)
     End Sub
 
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click

@@ -48,7 +48,7 @@ Partial Public Class frmOnlineHelp
     ''' The system's reader: the file itself through the shell on Windows, xdg-open elsewhere
     ''' (Mono's shell start does not open documents). Paths written with "\" are made local.
     ''' </summary>
-    Private Sub ExternalReaderOpen(fileName As String)
+    Friend Shared Sub ExternalReaderOpen(fileName As String)
         fileName = fileName.Replace("\", Path.DirectorySeparatorChar)
         Try
             If Environment.OSVersion.Platform = PlatformID.Unix Then
