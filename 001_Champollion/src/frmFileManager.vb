@@ -4,6 +4,16 @@ Imports System.Text
 Partial Public Class frmFileManager
     Inherits Form
 
+    'Help file of this form
+    Private Const helpContextID As String = "0011.pdf"
+
+    ''' <summary>
+    ''' Opens a file (a report) in the system's program for its type, as the help opens its files.
+    ''' </summary>
+    Private Sub ExecuteProcess(fileName As String)
+        frmOnlineHelp.ExternalReaderOpen(fileName)
+    End Sub
+
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
         'Display help
         frmOnlineHelp.SetHelp(helpContextID)

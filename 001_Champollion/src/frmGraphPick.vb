@@ -102,7 +102,7 @@ Partial Public Class frmGraphPick
     ''' Starts at 0, which is also the index of the first list item, so the default cannot mean "no
     ''' item".
     ''' </summary>
-    Private selectedItem As Integer   'This value represents the actual item being semi-edited by the program user
+    Private selectedItem As Integer = -1   'This value represents the actual item being semi-edited by the program user
 
     'thanks to these values, we can align the items
     Private Const ITEM_HEIGHT As Integer = 32
@@ -137,10 +137,10 @@ Partial Public Class frmGraphPick
     'thanks to this integer, we will remember the current brush width
     Private currentBrushWidth As Integer
 
-    'brush values for glass color correction
-    Private thinBrush As Integer(,)
-    Private mediumBrush As Integer(,)
-    Private wideBrush As Integer(,)
+    'brush values for glass color correction: the pixels of 1, 2 and 3 pixels wide brushes
+    Private thinBrush As Integer(,) = {{1}}
+    Private mediumBrush As Integer(,) = {{1, 1}, {1, 1}}
+    Private wideBrush As Integer(,) = {{1, 1, 1}, {1, 1, 1}, {1, 1, 1}}
 
     'brush items to classify the various brushes
     Private brushes As List(Of brushItem)

@@ -1,0 +1,221 @@
+Imports Champollion
+Imports Champollion.modMain
+
+' The forms that frmMain opens, through the members the program calls. Message boxes are answered No.
+Public Class FormTests
+    Implements IDisposable
+
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
+    WithEvents answerTimer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        SetLanguages(languages.english)
+        answerTimer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answerTimer.Dispose()
+        Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If openForm.GetType.Name.Contains("MessageBox") Then openForm.DialogResult = DialogResult.No
+        Next
+    End Sub
+
+    ' The metadata of a transcription: the author count, 22 fields per author, the act's type and date, in hex.
+    Private Shared Function MetaData(author As authorInformations, documentType As String, documentDate As String) As String
+        Dim fields As New List(Of String) From {"1"}
+        fields.AddRange(author.fields)
+        fields.Add(documentType)
+        fields.Add(documentDate)
+        Return String.Concat(String.Join(Chr(8), fields).Select(Function(c) Hex(AscW(c)).PadLeft(2, "0"c)))
+    End Function
+
+    <Fact>
+    Public Sub PrintHeaderShowsTheTitleTypeAndAuthorsOfTheTranscription()
+        Dim author As New authorInformations
+        author.fields(0) = "Champ"
+        author.fields(1) = "Jeanne"
+
+        Using info As New frmDocumentInfo
+            info.SetDocInformation(New docInfoItem(Path.Combine(folder, "Acte Dupont.rtf"), MetaData(author, "Mariage civil", "12/03/1788")))
+            info.HeaderPreview()
+            Assert.Equal({"Acte Dupont", "Mariage civil", "12/03/1788", "Jeanne Champ"}, info.rtfPreview.Lines.Take(4))
+
+            ' Captions before the fields; an unticked category leaves the header
+            info.chkDisplayFields.Checked = True
+            info.chkCategories.SetItemChecked(0, False)
+            info.HeaderPreview()
+            Assert.Equal(apiMessages_377 & " Mariage civil", info.rtfPreview.Lines(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenameMovesTheFilesAndTheirMarkerFiles()
+        Dim media As String = Path.Combine(folder, "page.png")
+        File.WriteAllText(media, "image")
+        WriteMarkersForMediaFile(media, {New markerItem("Acte")}, False)
+
+        Using manager As New frmFileManager
+            manager.fileList = New List(Of String) From {media}
+            manager.Show()
+            manager.rdFileRename.Checked = True
+            manager.txtPrefix.Text = "new_"
+            manager.btnRenamePreview.PerformClick()
+            While manager.bgwListBuild.IsBusy
+                Application.DoEvents()
+            End While
+            manager.btnDoProcess.PerformClick()
+
+            Dim renamed As String = Path.Combine(folder, "new_1.png")   ' numbered from 1 after the prefix
+            Dim slot As String = ""
+            Assert.True(File.Exists(renamed) And Not File.Exists(media))
+            Assert.True(manager.GetModifiedDirectory())
+            Assert.Contains("picture=" & renamed, File.ReadAllLines(RetrieveMarkerFile(renamed, slot)))
+            RegistrySlotRewrite(renamed, True)
+        End Using
+    End Sub
+
+End Class
+
+Partial Public Class LicenceTests
+
+    <Fact>
+    Public Sub LicenceTabShowsTheTrialOfARequest()
+        SetLanguages(languages.english)
+        Using licenceServer As New StandIn("licence_server.py")
+            Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & licenceServer.Port & "/licence"
+            Request(Date.Now)
+            mainLicence_V2015 = LicenceCheck_V2015()
+
+            Using report As New frmIncidentReport
+                report.SetTab(frmIncidentReport.tabList.tabLicence)
+                report.LicenceInitialize(mainLicence_V2015)
+                Assert.Equal(3, report.tabMain.SelectedIndex)
+                Assert.Equal(apiMessages_1396, report.lblLicenceStatus.Text)
+                Assert.Equal(Color.Orange, report.lblLicenceStatus.ForeColor)
+                Assert.Equal("Jeanne", report.txtName.Text)
+            End Using
+        End Using
+        mainLicence_V2015 = Nothing
+    End Sub
+
+End Class
+
+Partial Public Class FormTests
+
+    <Fact>
+    Public Sub SettingsPresetIsListedThenShownWithItsDescription()
+        Dim settingsFolder As String = Path.Combine(GetDataPath(), "settings")
+        Dim preset As String = "m1b-" & Guid.NewGuid.ToString("N")
+        Directory.CreateDirectory(settingsFolder)
+        File.WriteAllText(Path.Combine(settingsFolder, preset & ".set"), "Lumière du soir" & Chr(8) & New ImgProcessParameters().Serialize(), Text.Encoding.Default)
+        Try
+            Using manager As New frmSettingsManager
+                manager.Show()
+                manager.SettingsListRead()
+                Dim row As ListViewItem = manager.lvSettingsList.FindItemWithText(preset)
+                Assert.Equal("Lumière du soir", row.SubItems(1).Text)
+                row.Selected = True
+                Assert.Equal({preset, "Lumière du soir"}, {manager.txtTitle.Text, manager.txtDescription.Text})
+            End Using
+        Finally
+            File.Delete(Path.Combine(settingsFolder, preset & ".set"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraphicExtractKeepsTheInkInsideItsBoundary()
+        Dim extract As New GraphicExtract
+        extract.image = New Bitmap(20, 20)
+        extract.boundaries = New List(Of PointF) From {New PointF(105, 205), New PointF(115, 205), New PointF(115, 215), New PointF(105, 215)}
+        extract.offset = New Point(100, 200)
+        extract.inkWorkSpace = New GreyBitmap(20, 20)
+        For x As Integer = 0 To 19
+            For y As Integer = 0 To 19
+                extract.inkWorkSpace(x, y) = 4
+            Next
+        Next
+
+        Using pick As New frmGraphPick
+            pick.SetExtract(extract)
+            Assert.Equal({0, 4}, {extract.inkWorkSpace(2, 2), extract.inkWorkSpace(10, 10)})
+            Assert.Equal(extract.fieldDisplayName.Count, pick.lvFields.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImageSettingsSendGeometryCommandsUnlessPassive()
+        Dim commands As New List(Of Integer())
+        Using settings As New usrImageSettings
+            AddHandler settings.geometryCommand, Sub(cmd, param) commands.Add({cmd, param})
+            settings.chkGeometryPreview.Checked = True
+            settings.passiveMode = True
+            settings.chkGeometryPreview.Checked = False
+        End Using
+        Assert.Equal({New Integer() {512, -1}}, commands)
+    End Sub
+
+End Class
+
+Partial Public Class DatabaseTests
+
+    <Fact>
+    Public Sub DictionaryListsTheLanguagesWhoseNameBeginsWithTheSearch()
+        Dim savedLanguage As languages = mainLanguage
+        mainLanguage = languages.english
+        SetLanguages(mainLanguage)
+        Try
+            Using dictionary As New frmLanguagesDictionnary
+                dictionary.SetDatabase("french", ShippedDatabaseOpen("chpVocabulary.mdb"))
+                Dim timeLimit As Date = Now.AddSeconds(10)
+                While dictionary.lvLanguages.Items.Count = 0 And Now < timeLimit
+                    Application.DoEvents()
+                End While
+                ' The English entries only ("old french" holds the search but does not begin with it)
+                Assert.Equal({"French"}, dictionary.lvLanguages.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+                ' The chosen entry's summary names its group (template Resources\resumeLanguage.rtf)
+                dictionary.Show()
+                dictionary.lvLanguages.Items(0).Selected = True
+                While dictionary.rtbInfoLanguage.TextLength = 0 And Now < timeLimit
+                    Application.DoEvents()
+                End While
+                Assert.Contains("Romance languages", dictionary.rtbInfoLanguage.Text)
+            End Using
+        Finally
+            mainLanguage = savedLanguage
+        End Try
+    End Sub
+
+End Class
+
+Partial Public Class PdfImportTests
+
+    <Fact>
+    Public Sub PdfImportCountsTheImagesOfTheChosenFolder()
+        SetLanguages(languages.english)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            PdfWrite(Path.Combine(folder, "registre.pdf"), ms.ToArray())
+        End Using
+
+        Using import As New frmPdfImport
+            Dim folderNode As TreeNode = import.usrFolders.trvFolders.Nodes.Add(folder, "registre")
+            import.Show()
+            import.usrFolders.trvFolders.SelectedNode = folderNode
+            Dim timeLimit As Date = Now.AddSeconds(10)
+            While (import.lvPdfList.Items.Count = 0 OrElse import.lvPdfList.Items(0).SubItems(1).Text = "?") AndAlso Now < timeLimit
+                Application.DoEvents()
+            End While
+            Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+End Class
