@@ -149,6 +149,25 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Interactivité"
+    ''' <summary>La fenêtre des réglages de l'interactivité, sur les réglages en cours.</summary>
+    Private Sub mnuInteractivitySettings_Click(sender As Object, e As EventArgs) Handles mnuInteractivitySettings_All.Click
+        frmInteractivity.SetSettings(mainInteractivity)
+        frmInteractivity.Show()
+        frmInteractivity.BringToFront()
+    End Sub
+
+    ''' <summary>Les réglages appliqués prennent effet au prochain mouvement du pointeur.</summary>
+    Private Sub frmInteractivity_SettingsApply(settings As interactivitySettingsItem) Handles frmInteractivity.SettingsApply
+        mainInteractivity = settings
+        mnuEnlightText_All.Checked = mainInteractivity.textEnlight
+        mnuEnlightMarker_All.Checked = mainInteractivity.markerEnlight
+        mnuEnlightMarker_MarkersShow.Checked = mainInteractivity.markerEnlight
+        mnuShowText_All.Checked = mainInteractivity.showFlyingLabel
+        mnuShowText_MarkersShow.Checked = mainInteractivity.showFlyingLabel
+        If Not mainInteractivity.markerEnlight Then enlightMarker.Visible = False
+        If Not mainInteractivity.showFlyingLabel Then interactiveLabel.Visible = False
+    End Sub
+
     ''' <summary>Surligner ou non le repère de la ligne sous le pointeur.</summary>
     Private Sub mnuEnlightMarker_All_Click(sender As Object, e As EventArgs) Handles mnuEnlightMarker_All.Click
         mainInteractivity.markerEnlight = Not mainInteractivity.markerEnlight

@@ -575,7 +575,7 @@ Partial Public Class frmMain
 
     Private Function FindMatchingLine(markerLine As Integer) As Integer
         Dim arrLine As List(Of Integer) = BuildObjectList(rtfExtTranscript, False)
-        If IsNothing(arrLine) Then Return -1
+        If IsNothing(arrLine) OrElse arrLine.Count < 2 Then Return -1
         Dim tmplInc As Integer
         Dim isMatching As Boolean
         Dim theOne As Integer

@@ -392,12 +392,12 @@ End Module
 Friend NotInheritable Class imgKernels
 
     ''' <summary>
-    ''' Hands a percentage to the main window's image worker (frmMain.ImgProcessProgressUpdate, reached
-    ''' by name : the settings routines run on that worker). Nothing happens without the window.
+    ''' Hands a percentage to the main window's image worker (frmMain.ImgProcessProgressUpdate : the
+    ''' settings routines run on that worker). Nothing happens without the window.
     ''' </summary>
     Public Shared Sub Progress(ByVal percent As Integer)
-        Dim host As Form = Application.OpenForms("frmMain")
-        If Not IsNothing(host) Then CallByName(host, "ImgProcessProgressUpdate", CallType.Method, percent)
+        Dim host As frmMain = TryCast(Application.OpenForms("frmMain"), frmMain)
+        If Not IsNothing(host) Then host.ImgProcessProgressUpdate(percent)
     End Sub
 
     Public Shared Function Clip(ByVal value As Integer) As Byte

@@ -92,12 +92,15 @@ Partial Public Class LicenceTests
             mainLicence_V2015 = LicenceCheck_V2015()
 
             Using report As New frmIncidentReport
+                report.Show()
                 report.SetTab(frmIncidentReport.tabList.tabLicence)
                 report.LicenceInitialize(mainLicence_V2015)
                 Assert.Equal(3, report.tabMain.SelectedIndex)
                 Assert.Equal(apiMessages_1396, report.lblLicenceStatus.Text)
                 Assert.Equal(Color.Orange, report.lblLicenceStatus.ForeColor)
                 Assert.Equal("Jeanne", report.txtName.Text)
+                ' Closed as the user closes it: the main window's timer, stopped meanwhile, goes on again.
+                report.Close()
             End Using
         End Using
         mainLicence_V2015 = Nothing
