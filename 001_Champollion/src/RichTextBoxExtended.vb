@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+
 ''' <summary>
 ''' The transcription editor. A transcription file is RTF carrying the document's metadata (hex
 ''' text, see docInfoItem) in an ignorable group placed right after "{\rtf1":
@@ -26,4 +29,252 @@ Public Class RichTextBoxExtended
         End If
         Me.Rtf = content
     End Sub
+
+#Region "Mono"
+    ' Under Mono the box draws a back colour but its SelectionBackColor sets none, and its RTF
+    ' neither writes nor reads a highlight; it ends its RTF with a \par that it reads back as one
+    ' more line; its ZoomFactor draws nothing bigger. There, the highlight is put on the text
+    ' through Mono's document (FormatText), Rtf and SelectedRtf write and read the \highlight words
+    ' themselves and Rtf drops the last \par, and the zoom scales the fonts shown (Rtf writes and
+    ' reads the sizes at 100 %).
+    Private Shared ReadOnly monoBox As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    Private Const internalMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private zoom As Single = 1
+    ' Groups whose words are no text: the tables, the document's information, pictures.
+    Private Shared ReadOnly skippedGroups As New HashSet(Of String) From {"fonttbl", "colortbl", "stylesheet", "info", "pict", "object", "listtable", "listoverridetable"}
+    ' Words that stand for one character of the text.
+    Private Shared ReadOnly characterWords As New HashSet(Of String) From {"par", "line", "tab", "emdash", "endash", "bullet", "lquote", "rquote", "ldblquote", "rdblquote", "u"}
+    Private Shared ReadOnly rtfToken As New Regex("\\([a-z]+)(-?\d+)? ?|\\'([0-9a-fA-F]{2})|\\(.)|([{}])|[\r\n]|.", RegexOptions.Singleline)
+
+    Public Shadows Property Rtf As String
+        Get
+            If Not monoBox Then Return MyBase.Rtf
+            Dim content As String = MyBase.Rtf
+            Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])", RegexOptions.RightToLeft)
+            If lastPar.Success Then content = content.Remove(lastPar.Index, lastPar.Length)
+            If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom)
+            Return HighlightsWrite(content, 0, TextLength)
+        End Get
+        Set(value As String)
+            MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom), value)
+            If monoBox Then HighlightsApply(value, 0)
+        End Set
+    End Property
+
+    Public Shadows Property SelectedRtf As String
+        Get
+            Return If(monoBox, HighlightsWrite(MyBase.SelectedRtf, SelectionStart, SelectionLength), MyBase.SelectedRtf)
+        End Get
+        Set(value As String)
+            Dim first As Integer = SelectionStart
+            MyBase.SelectedRtf = value
+            If monoBox Then HighlightsApply(value, first)
+        End Set
+    End Property
+
+    ''' <summary>The highlight of the selection (of its first character); the box's BackColor for none.</summary>
+    Public Shadows Property SelectionBackColor As Color
+        Get
+            If Not monoBox Then Return MyBase.SelectionBackColor
+            Dim back As Color = MonoBackAt(SelectionStart)
+            Return If(back.IsEmpty, BackColor, back)
+        End Get
+        Set(value As Color)
+            If Not monoBox Then
+                MyBase.SelectionBackColor = value
+            Else
+                MonoBackSet(SelectionStart, SelectionLength, If(value.ToArgb() = BackColor.ToArgb(), Color.Empty, value))
+            End If
+        End Set
+    End Property
+
+    Public Shadows Property ZoomFactor As Single
+        Get
+            Return If(monoBox, zoom, MyBase.ZoomFactor)
+        End Get
+        Set(value As Single)
+            If Not monoBox Then
+                MyBase.ZoomFactor = value
+            ElseIf value > 0 And value <> zoom Then
+                Dim content As String = Rtf
+                Dim selStart As Integer = SelectionStart, selLength As Integer = SelectionLength
+                zoom = value
+                Rtf = content
+                [Select](selStart, selLength)
+            End If
+        End Set
+    End Property
+
+    ''' <summary>The factor between the font sizes shown and those of the text (the zoom under Mono, else 1).</summary>
+    Public ReadOnly Property FontScale As Single
+        Get
+            Return If(monoBox, zoom, 1)
+        End Get
+    End Property
+
+    Private Shared Function FontSizesScale(content As String, factor As Single) As String
+        Return Regex.Replace(content, "\\fs(\d+)", Function(m) "\fs" & Math.Max(1, CInt(Math.Round(CInt(m.Groups(1).Value) * factor))))
+    End Function
+
+    Private Shared Function Internal(target As Object, name As String) As Object
+        Return target.GetType().GetProperty(name, internalMembers).GetValue(target)
+    End Function
+
+    ''' <summary>Mono's place of a character: its document, line, tag and place in the line.</summary>
+    Private Function MonoCharAt(index As Integer) As Object()
+        Dim document As Object = GetType(TextBoxBase).GetField("document", internalMembers).GetValue(Me)
+        Dim place As Object() = {index, Nothing, Nothing, 0}
+        document.GetType().GetMethod("CharIndexToLineTag", internalMembers).Invoke(document, place)
+        place(0) = document
+        Return place
+    End Function
+
+    Private Function MonoBackAt(index As Integer) As Color
+        If index >= TextLength Then Return Color.Empty
+        Dim tag As Object = MonoCharAt(index)(2)
+        ' A tag of no length may stand before the one that holds the character.
+        While CInt(Internal(tag, "Length")) = 0 AndAlso Internal(tag, "Next") IsNot Nothing
+            tag = Internal(tag, "Next")
+        End While
+        Return CType(Internal(tag, "BackColor"), Color)
+    End Function
+
+    ''' <summary>Gives the characters from first on a back colour (Color.Empty: none), line by line.</summary>
+    Private Sub MonoBackSet(first As Integer, count As Integer, back As Color)
+        Dim pos As Integer = first
+        While pos < first + count
+            Dim place As Object() = MonoCharAt(pos)
+            Dim chunkEnd As Integer = pos + 1
+            While chunkEnd < first + count AndAlso MonoCharAt(chunkEnd)(1) Is place(1)
+                chunkEnd += 1
+            End While
+            Dim document As Object = place(0)
+            Dim backOnly As Object = [Enum].Parse(document.GetType().Assembly.GetType("System.Windows.Forms.FormatSpecified"), "BackColor")
+            Dim lineStart As Integer = CInt(place(3)) + 1
+            document.GetType().GetMethod("FormatText", internalMembers).Invoke(document, {place(1), lineStart, place(1), lineStart + chunkEnd - pos, Nothing, Color.Empty, back, backOnly})
+            pos = chunkEnd
+        End While
+        Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Walks an RTF: visit gets each token (its place, its control word or "{" "}", its parameter)
+    ''' with the place in the text of the character it stands for (-1 for none). The words of the
+    ''' tables and of the ignorable groups ({\* ...}) are not visited.
+    ''' </summary>
+    Private Shared Sub RtfWalk(content As String, visit As Action(Of Integer, String, Integer, Integer))
+        Dim textIndex As Integer = 0, depth As Integer = 0, skipFrom As Integer = 0, toSkip As Integer = 0
+        Dim tokenMatch As Match = rtfToken.Match(content)
+        While tokenMatch.Success
+            Dim word As String = tokenMatch.Groups(1).Value
+            Dim isCharacter As Boolean = False
+            If tokenMatch.Groups(5).Success Then
+                word = tokenMatch.Value
+                If word = "{" Then
+                    depth += 1
+                    Dim nextWord As Match = rtfToken.Match(content, tokenMatch.Index + 1)
+                    If skipFrom = 0 And nextWord.Success AndAlso (nextWord.Value = "\*" Or skippedGroups.Contains(nextWord.Groups(1).Value)) Then skipFrom = depth
+                End If
+            ElseIf tokenMatch.Groups(4).Success Then
+                ' \- and \* stand for no character; a backslash before a line end is \par.
+                word = ""
+                isCharacter = tokenMatch.Groups(4).Value <> "-" And tokenMatch.Groups(4).Value <> "*"
+            ElseIf word = "" Then
+                isCharacter = tokenMatch.Groups(3).Success Or (tokenMatch.Value <> vbCr And tokenMatch.Value <> vbLf)
+            Else
+                isCharacter = characterWords.Contains(word)
+            End If
+            If skipFrom = 0 Or word = "{" Or word = "}" Then
+                ' The characters that follow \uN stand for it in older readers.
+                If isCharacter And toSkip > 0 And word = "" Then
+                    toSkip -= 1
+                    isCharacter = False
+                End If
+                visit(tokenMatch.Index, word, If(tokenMatch.Groups(2).Success, CInt(tokenMatch.Groups(2).Value), 0), If(isCharacter And skipFrom = 0, textIndex, -1))
+                If isCharacter And skipFrom = 0 Then textIndex += 1
+                If word = "u" Then toSkip = 1
+            End If
+            If word = "}" Then
+                If skipFrom = depth Then skipFrom = 0
+                depth -= 1
+            End If
+            tokenMatch = tokenMatch.NextMatch()
+        End While
+    End Sub
+
+    Private Shared Function ColorTableRead(content As String) As List(Of Color)
+        Dim colors As New List(Of Color)
+        Dim table As Match = Regex.Match(content, "\{\\colortbl\s?([^}]*)\}")
+        If Not table.Success Then Return colors
+        For Each entry As String In table.Groups(1).Value.Split(";"c)
+            Dim part As Func(Of String, Integer) = Function(name) CInt(Val(Regex.Match(entry, "\\" & name & "(\d+)").Groups(1).Value))
+            colors.Add(If(entry.Trim().Length = 0, Color.Empty, Color.FromArgb(part("red"), part("green"), part("blue"))))
+        Next
+        Return colors
+    End Function
+
+    ''' <summary>Puts the highlights of an RTF (\highlightN, \cbN: colours of its table) on the text it gave from first on.</summary>
+    Private Sub HighlightsApply(content As String, first As Integer)
+        Dim table As List(Of Color) = ColorTableRead(content)
+        Dim backs As New Stack(Of Color)
+        Dim current As Color = Color.Empty, runStart As Integer = -1, runColor As Color, total As Integer = 0
+        Dim runs As New List(Of Tuple(Of Integer, Integer, Color))
+        RtfWalk(content, Sub(at, word, param, textIndex)
+                             Select Case word
+                                 Case "{" : backs.Push(current)
+                                 Case "}" : If backs.Count > 0 Then current = backs.Pop()
+                                 Case "highlight", "cb" : current = If(param > 0 And param < table.Count, table(param), Color.Empty)
+                                 Case "plain" : current = Color.Empty
+                             End Select
+                             If textIndex < 0 Then Return
+                             total = textIndex + 1
+                             If runStart >= 0 And current <> runColor Then
+                                 runs.Add(Tuple.Create(runStart, textIndex - runStart, runColor))
+                                 runStart = -1
+                             End If
+                             If runStart < 0 And Not current.IsEmpty Then
+                                 runStart = textIndex
+                                 runColor = current
+                             End If
+                         End Sub)
+        If runStart >= 0 Then runs.Add(Tuple.Create(runStart, total - runStart, runColor))
+        For Each run In runs
+            MonoBackSet(first + run.Item1, Math.Min(run.Item2, TextLength - first - run.Item1), run.Item3)
+        Next
+    End Sub
+
+    ''' <summary>The RTF of count characters from first, with their highlights (the colours added to its table).</summary>
+    Private Function HighlightsWrite(content As String, first As Integer, count As Integer) As String
+        Dim backs(count - 1) As Integer
+        For i As Integer = 0 To count - 1
+            Dim back As Color = MonoBackAt(first + i)
+            If Not back.IsEmpty Then backs(i) = back.ToArgb()
+        Next
+        Dim colors As List(Of Integer) = backs.Where(Function(b) b <> 0).Distinct().ToList()
+        If colors.Count = 0 Then Return content
+
+        ' The table keeps its colours; the highlights follow them.
+        Dim entries As String = String.Concat(colors.Select(Function(c) String.Format("\red{0}\green{1}\blue{2};", Color.FromArgb(c).R, Color.FromArgb(c).G, Color.FromArgb(c).B)))
+        Dim firstEntry As Integer = 1
+        Dim table As Match = Regex.Match(content, "\{\\colortbl\s?([^}]*)\}")
+        If table.Success Then
+            firstEntry = table.Groups(1).Value.Count(Function(c) c = ";"c)
+            content = content.Insert(table.Index + table.Length - 1, entries)
+        Else
+            Dim fontTable As Match = Regex.Match(content, "\{\\fonttbl(\{[^}]*\}|[^{}])*\}")
+            content = content.Insert(If(fontTable.Success, fontTable.Index + fontTable.Length, content.IndexOf("{\rtf1") + 6), "{\colortbl ;" & entries & "}")
+        End If
+
+        Dim result As New System.Text.StringBuilder
+        Dim copied As Integer = 0, current As Integer = 0
+        RtfWalk(content, Sub(at, word, param, textIndex)
+                             If textIndex < 0 OrElse textIndex >= count OrElse backs(textIndex) = current Then Return
+                             current = backs(textIndex)
+                             result.Append(content, copied, at - copied)
+                             result.Append("\highlight" & If(current = 0, 0, firstEntry + colors.IndexOf(current)) & " ")
+                             copied = at
+                         End Sub)
+        Return result.Append(content, copied, content.Length - copied).ToString()
+    End Function
+#End Region
 End Class

@@ -289,7 +289,7 @@ Partial Public Class frmMain
     ' Title: rtfExtTranscript_VScroll
     ' Purpose: Captures the start of scrolling on the associated RichTextBox.
     '---------------------------------------------------------------------------
-    Private Sub rtfExtTranscript_VScroll(sender As Object, e As EventArgs)
+    Private Sub rtfExtTranscript_VScroll(sender As Object, e As EventArgs) Handles rtfExtTranscript.VScroll
 
         ' Every vertical scroll redraws the whole ruler while it is visible.
         If pnlVRullerVisible Then
@@ -302,7 +302,7 @@ Partial Public Class frmMain
     ' Title: pnlVRuller_MouseClick
     ' Purpose: Handles mouse click in the ruller panel to display a popup menu.
     '---------------------------------------------------------------------------
-    Private Sub pnlVRuller_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub pnlVRuller_MouseClick(sender As Object, e As MouseEventArgs) Handles pnlVRuller.MouseClick
 
         ' Only the right button opens the menu, placed at the click point inside the ruler.
         If e.Button = MouseButtons.Right Then
@@ -315,7 +315,7 @@ Partial Public Class frmMain
     ' Title: mnuVrullerEveryLine_Click
     ' Purpose: Toggles the display mode and refreshes if necessary.
     '---------------------------------------------------------------------------
-    Private Sub mnuVrullerEveryLine_Click(sender As Object, e As EventArgs)
+    Private Sub mnuVrullerEveryLine_Click(sender As Object, e As EventArgs) Handles mnuVrullerEveryLine.Click
 
         ' The four count items act as radio buttons. Only the ticks item toggles on its own.
         mnuVrullerEveryLine.Checked = True
@@ -333,7 +333,7 @@ Partial Public Class frmMain
     ' Title: mnuVruller5linesComplete_Click
     ' Purpose: Toggles the display mode and refreshes if necessary.
     '--------------------------------------------------------------------------- 
-    Private Sub mnuVruller5linesComplete_Click(sender As Object, e As EventArgs)
+    Private Sub mnuVruller5linesComplete_Click(sender As Object, e As EventArgs) Handles mnuVruller5linesComplete.Click
 
         mnuVrullerEveryLine.Checked = False
         mnuVruller5linesPartial.Checked = False
@@ -349,7 +349,7 @@ Partial Public Class frmMain
     ' Title: mnuVruller5linesPartial_Click
     ' Purpose: Toggles the display mode and refreshes if necessary.
     '---------------------------------------------------------------------------
-    Private Sub mnuVruller5linesPartial_Click(sender As Object, e As EventArgs)
+    Private Sub mnuVruller5linesPartial_Click(sender As Object, e As EventArgs) Handles mnuVruller5linesPartial.Click
 
         mnuVrullerEveryLine.Checked = False
         mnuVruller5linesPartial.Checked = True
@@ -367,7 +367,7 @@ Partial Public Class frmMain
     ' Title: mnuVruller10Lines_Click
     ' Purpose: Toggles the display mode and refreshes if necessary.
     '--------------------------------------------------------------------------- 
-    Private Sub mnuVruller10Lines_Click(sender As Object, e As EventArgs)
+    Private Sub mnuVruller10Lines_Click(sender As Object, e As EventArgs) Handles mnuVruller10Lines.Click
 
         mnuVrullerEveryLine.Checked = False
         mnuVruller5linesPartial.Checked = False
@@ -385,7 +385,7 @@ Partial Public Class frmMain
     ' Title: mnuVrullerShowTicks_Click
     ' Purpose: Toggles the display mode and refreshes if necessary.
     '--------------------------------------------------------------------------- 
-    Private Sub mnuVrullerShowTicks_Click(sender As Object, e As EventArgs)
+    Private Sub mnuVrullerShowTicks_Click(sender As Object, e As EventArgs) Handles mnuVrullerShowTicks.Click
 
         mnuVrullerShowTicks.Checked = Not mnuVrullerShowTicks.Checked
         ' Bit 16 is cleared and then set again from the check state, so the mode always matches

@@ -211,12 +211,19 @@ Partial Module modMain
 
     ''' <summary>Highlights the selection; Transparent takes the highlight off.</summary>
     Public Sub RtfBackgroundSet(rtb As RichTextBox, thisColor As Color)
+        ' The transcription's own highlight works under Mono too (RichTextBoxExtended)
+        If TypeOf rtb Is RichTextBoxExtended Then
+            DirectCast(rtb, RichTextBoxExtended).SelectionBackColor = If(thisColor.A = 0, rtb.BackColor, thisColor)
+            Return
+        End If
         rtb.SelectionBackColor = If(thisColor.A = 0, rtb.BackColor, thisColor)
     End Sub
 
     ''' <summary>Sets the size (points) of the selection, each run keeping its font and styles.</summary>
     Public Sub RtfChangeFontSize(fontSize As Single, rtb As RichTextBox)
         If fontSize <= 0 Then Return
+        ' Under Mono the transcription's zoom is in the sizes shown (RichTextBoxExtended.FontScale)
+        If TypeOf rtb Is RichTextBoxExtended Then fontSize *= DirectCast(rtb, RichTextBoxExtended).FontScale
         RtfSelectionFontApply(rtb, RtfSelectionRuns(rtb), Function(f) New Font(f.FontFamily, fontSize, f.Style, GraphicsUnit.Point))
     End Sub
 
