@@ -32,11 +32,12 @@ Public Class RichTextBoxExtended
 
 #Region "Mono"
     ' Under Mono the box draws a back colour but its SelectionBackColor sets none, and its RTF
-    ' neither writes nor reads a highlight; it ends its RTF with a \par that it reads back as one
+    ' neither writes nor reads a highlight; it writes a character past U+00FF as \' and its code
+    ' (\'2014, read back as \'20 and "14"); it ends its RTF with a \par that it reads back as one
     ' more line; its ZoomFactor draws nothing bigger. There, the highlight is put on the text
-    ' through Mono's document (FormatText), Rtf and SelectedRtf write and read the \highlight words
-    ' themselves and Rtf drops the last \par, and the zoom scales the fonts shown (Rtf writes and
-    ' reads the sizes at 100 %).
+    ' through Mono's document (FormatText), Rtf and SelectedRtf write such characters as \uN and
+    ' write and read the \highlight words themselves, Rtf drops the last \par, and the zoom scales
+    ' the fonts shown (Rtf writes and reads the sizes at 100 %).
     Private Shared ReadOnly monoBox As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private Const internalMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private zoom As Single = 1
@@ -53,7 +54,7 @@ Public Class RichTextBoxExtended
             Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])", RegexOptions.RightToLeft)
             If lastPar.Success Then content = content.Remove(lastPar.Index, lastPar.Length)
             If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom)
-            Return HighlightsWrite(content, 0, TextLength)
+            Return HighlightsWrite(WideCharactersMend(content, Text), 0, TextLength)
         End Get
         Set(value As String)
             MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom), value)
@@ -63,7 +64,7 @@ Public Class RichTextBoxExtended
 
     Public Shadows Property SelectedRtf As String
         Get
-            Return If(monoBox, HighlightsWrite(MyBase.SelectedRtf, SelectionStart, SelectionLength), MyBase.SelectedRtf)
+            Return If(monoBox, HighlightsWrite(WideCharactersMend(MyBase.SelectedRtf, SelectedText), SelectionStart, SelectionLength), MyBase.SelectedRtf)
         End Get
         Set(value As String)
             Dim first As Integer = SelectionStart
@@ -158,14 +159,18 @@ Public Class RichTextBoxExtended
     End Sub
 
     ''' <summary>
-    ''' Walks an RTF: visit gets each token (its place, its control word or "{" "}", its parameter)
-    ''' with the place in the text of the character it stands for (-1 for none). The words of the
-    ''' tables and of the ignorable groups ({\* ...}) are not visited.
+    ''' Walks an RTF: visit gets each token (its place and length, its control word or "{" "}", its
+    ''' parameter) with the place in the text of the character it stands for (-1 for none). The
+    ''' words of the tables and of the ignorable groups ({\* ...}) are not visited. Given the text the
+    ''' RTF stands for, a character past U+00FF written as Mono writes it (\' and all the digits of
+    ''' its code: \'2014) is one token.
     ''' </summary>
-    Private Shared Sub RtfWalk(content As String, visit As Action(Of Integer, String, Integer, Integer))
+    Private Shared Sub RtfWalk(content As String, visit As Action(Of Integer, Integer, String, Integer, Integer), Optional text As String = Nothing)
         Dim textIndex As Integer = 0, depth As Integer = 0, skipFrom As Integer = 0, toSkip As Integer = 0
-        Dim tokenMatch As Match = rtfToken.Match(content)
-        While tokenMatch.Success
+        Dim pos As Integer = 0
+        While pos < content.Length
+            Dim tokenMatch As Match = rtfToken.Match(content, pos)
+            Dim length As Integer = tokenMatch.Length
             Dim word As String = tokenMatch.Groups(1).Value
             Dim isCharacter As Boolean = False
             If tokenMatch.Groups(5).Success Then
@@ -181,6 +186,10 @@ Public Class RichTextBoxExtended
                 isCharacter = tokenMatch.Groups(4).Value <> "-" And tokenMatch.Groups(4).Value <> "*"
             ElseIf word = "" Then
                 isCharacter = tokenMatch.Groups(3).Success Or (tokenMatch.Value <> vbCr And tokenMatch.Value <> vbLf)
+                If tokenMatch.Groups(3).Success AndAlso text IsNot Nothing AndAlso skipFrom = 0 AndAlso textIndex < text.Length AndAlso AscW(text(textIndex)) > 255 Then
+                    Dim code As String = Hex(AscW(text(textIndex)))
+                    If String.Compare(content, tokenMatch.Index + 2, code, 0, code.Length, StringComparison.OrdinalIgnoreCase) = 0 Then length = 2 + code.Length
+                End If
             Else
                 isCharacter = characterWords.Contains(word)
             End If
@@ -190,7 +199,7 @@ Public Class RichTextBoxExtended
                     toSkip -= 1
                     isCharacter = False
                 End If
-                visit(tokenMatch.Index, word, If(tokenMatch.Groups(2).Success, CInt(tokenMatch.Groups(2).Value), 0), If(isCharacter And skipFrom = 0, textIndex, -1))
+                visit(tokenMatch.Index, length, word, If(tokenMatch.Groups(2).Success, CInt(tokenMatch.Groups(2).Value), 0), If(isCharacter And skipFrom = 0, textIndex, -1))
                 If isCharacter And skipFrom = 0 Then textIndex += 1
                 If word = "u" Then toSkip = 1
             End If
@@ -198,9 +207,22 @@ Public Class RichTextBoxExtended
                 If skipFrom = depth Then skipFrom = 0
                 depth -= 1
             End If
-            tokenMatch = tokenMatch.NextMatch()
+            pos = tokenMatch.Index + length
         End While
     End Sub
+
+    ''' <summary>Mono's RTF of the text given, each character past U+00FF written \uN? as RTF wants it.</summary>
+    Private Shared Function WideCharactersMend(content As String, text As String) As String
+        Dim result As New System.Text.StringBuilder
+        Dim copied As Integer = 0
+        RtfWalk(content, Sub(at, length, word, param, textIndex)
+                             If textIndex < 0 OrElse textIndex >= text.Length OrElse AscW(text(textIndex)) <= 255 OrElse content(at + 1) <> "'"c Then Return
+                             Dim code As Integer = AscW(text(textIndex))
+                             result.Append(content, copied, at - copied).Append("\u" & If(code > 32767, code - 65536, code) & "?")
+                             copied = at + length
+                         End Sub, text)
+        Return result.Append(content, copied, content.Length - copied).ToString()
+    End Function
 
     Private Shared Function ColorTableRead(content As String) As List(Of Color)
         Dim colors As New List(Of Color)
@@ -219,7 +241,7 @@ Public Class RichTextBoxExtended
         Dim backs As New Stack(Of Color)
         Dim current As Color = Color.Empty, runStart As Integer = -1, runColor As Color, total As Integer = 0
         Dim runs As New List(Of Tuple(Of Integer, Integer, Color))
-        RtfWalk(content, Sub(at, word, param, textIndex)
+        RtfWalk(content, Sub(at, length, word, param, textIndex)
                              Select Case word
                                  Case "{" : backs.Push(current)
                                  Case "}" : If backs.Count > 0 Then current = backs.Pop()
@@ -267,7 +289,7 @@ Public Class RichTextBoxExtended
 
         Dim result As New System.Text.StringBuilder
         Dim copied As Integer = 0, current As Integer = 0
-        RtfWalk(content, Sub(at, word, param, textIndex)
+        RtfWalk(content, Sub(at, length, word, param, textIndex)
                              If textIndex < 0 OrElse textIndex >= count OrElse backs(textIndex) = current Then Return
                              current = backs(textIndex)
                              result.Append(content, copied, at - copied)

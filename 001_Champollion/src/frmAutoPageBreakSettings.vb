@@ -81,10 +81,11 @@ Partial Public Class frmAutoPageBreakSettings
         ChpExtUtils.RegistrySubSet(REGKEY, "filename", cmbFileName.SelectedIndex.ToString)
         ChpExtUtils.RegistrySubSet(REGKEY, "separator", txtSeparator.Text)
         answer = MsgBoxResult.Ok
-        Hide()
+        ' Closed, not hidden: under Mono a modal window hidden leaves its owner disabled
+        Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        Hide()
+        Close()
     End Sub
 End Class

@@ -51,8 +51,12 @@ Partial Public Class frmPageBreakSetup
     Public Sub InsertBreak(target As RichTextBox)
         Dim start As Integer = target.SelectionStart
         Dim breakText As String = BreakLine()
-        If start > 0 AndAlso target.Text(start - 1) <> vbLf Then breakText = vbLf & breakText
         target.SelectionLength = 0
+        ' After a line that goes on, the break begins a paragraph of its own (its format stays its own)
+        If start > 0 AndAlso target.Text(start - 1) <> vbLf Then
+            target.SelectedText = vbLf
+            start += 1
+        End If
         target.SelectedText = breakText & vbLf
         target.Select(start, breakText.Length)
         target.SelectionColor = textColor
@@ -81,11 +85,12 @@ Partial Public Class frmPageBreakSetup
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
         applyToAll = chkApplyToAll.Checked
         answer = MsgBoxResult.Ok
-        Hide()
+        ' Closed, not hidden: under Mono a modal window hidden leaves its owner disabled
+        Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         answer = MsgBoxResult.Cancel
-        Hide()
+        Close()
     End Sub
 End Class

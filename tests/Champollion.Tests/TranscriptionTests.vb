@@ -25,13 +25,13 @@ Public Class TranscriptionTests
 
     <Fact>
     Public Sub TypedTextSavedThenReopenedKeepsItsColoursHighlightAndSizeAtAnyZoom()
-        box.SelectedText = "Acte passé à Lyon"
+        box.SelectedText = "Sœur — acte passé à Lyon"
         Assert.True(main.rtfIsDirty)
         box.SelectAll()
         box.SelectionFont = New Font(box.Font.FontFamily, 12)
         box.Select(0, 4)
         main.mnuTextForeColorRed.PerformClick()
-        box.Select(13, 4)
+        box.Select(20, 4)
         main.mnuTextBackColorYellow.PerformClick()
         main.eSlTextZoom.value = 200
         Dim textFile As String = Path.Combine(folder, "acte.rtf")
@@ -48,13 +48,13 @@ Public Class TranscriptionTests
         main.btnTextNew_Essential.PerformClick()
         main.btnTextLoad_Essential.DropDownItems(0).PerformClick()
         Assert.Equal(textFile, modMain.rtfFileName)
-        Assert.Equal("Acte passé à Lyon", box.Text)
+        Assert.Equal("Sœur — acte passé à Lyon", box.Text)
         box.Select(1, 1)
         Assert.Equal(Color.Red.ToArgb, box.SelectionColor.ToArgb)
         Assert.Equal(24, box.SelectionFont.SizeInPoints, 0)
-        box.Select(14, 1)
+        box.Select(21, 1)
         Assert.Equal(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
-        box.Select(11, 1)
+        box.Select(18, 1)
         Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
         main.eSlTextZoom.value = 100
         box.Select(1, 1)
