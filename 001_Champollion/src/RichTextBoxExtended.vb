@@ -32,12 +32,13 @@ Public Class RichTextBoxExtended
 
 #Region "Mono"
     ' Under Mono the box draws a back colour but its SelectionBackColor sets none, and its RTF
-    ' neither writes nor reads a highlight; it writes a character past U+00FF as \' and its code
-    ' (\'2014, read back as \'20 and "14"); it ends its RTF with a \par that it reads back as one
-    ' more line; its ZoomFactor draws nothing bigger. There, the highlight is put on the text
-    ' through Mono's document (FormatText), Rtf and SelectedRtf write such characters as \uN and
-    ' write and read the \highlight words themselves, Rtf drops the last \par, and the zoom scales
-    ' the fonts shown (Rtf writes and reads the sizes at 100 %).
+    ' neither writes nor reads a highlight; it writes no paragraph alignment (it reads it); it
+    ' writes a character past U+00FF as \' and its code (\'2014, read back as \'20 and "14"); it
+    ' ends its RTF with a \par that it reads back as one more line; its ZoomFactor draws nothing
+    ' bigger. There, the highlight is put on the text through Mono's document (FormatText), Rtf and
+    ' SelectedRtf write such characters as \uN and write the alignments and the \highlight words
+    ' (and read these) themselves, Rtf drops the last \par, and the zoom scales the fonts shown (Rtf
+    ' writes and reads the sizes at 100 %).
     Private Shared ReadOnly monoBox As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private Const internalMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private zoom As Single = 1
@@ -54,7 +55,7 @@ Public Class RichTextBoxExtended
             Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])", RegexOptions.RightToLeft)
             If lastPar.Success Then content = content.Remove(lastPar.Index, lastPar.Length)
             If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom)
-            Return HighlightsWrite(WideCharactersMend(content, Text), 0, TextLength)
+            Return MonoRtfComplete(WideCharactersMend(content, Text), 0, TextLength)
         End Get
         Set(value As String)
             MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom), value)
@@ -64,7 +65,7 @@ Public Class RichTextBoxExtended
 
     Public Shadows Property SelectedRtf As String
         Get
-            Return If(monoBox, HighlightsWrite(WideCharactersMend(MyBase.SelectedRtf, SelectedText), SelectionStart, SelectionLength), MyBase.SelectedRtf)
+            Return If(monoBox, MonoRtfComplete(WideCharactersMend(MyBase.SelectedRtf, SelectedText), SelectionStart, SelectionLength), MyBase.SelectedRtf)
         End Get
         Set(value As String)
             Dim first As Integer = SelectionStart
@@ -265,15 +266,27 @@ Public Class RichTextBoxExtended
         Next
     End Sub
 
-    ''' <summary>The RTF of count characters from first, with their highlights (the colours added to its table).</summary>
-    Private Function HighlightsWrite(content As String, first As Integer, count As Integer) As String
+    ''' <summary>
+    ''' Mono's RTF of count characters from first, with what Mono leaves out: their highlights (the
+    ''' colours added to its table) and the alignment of each paragraph.
+    ''' </summary>
+    Private Function MonoRtfComplete(content As String, first As Integer, count As Integer) As String
         Dim backs(count - 1) As Integer
+        Dim alignments As New Dictionary(Of Integer, HorizontalAlignment)
+        Dim boxText As String = Text
+        Dim selStart As Integer = SelectionStart, selLength As Integer = SelectionLength
         For i As Integer = 0 To count - 1
             Dim back As Color = MonoBackAt(first + i)
             If Not back.IsEmpty Then backs(i) = back.ToArgb()
+            If first + i = 0 OrElse boxText(first + i - 1) = vbLf Then
+                [Select](first + i, 0)
+                alignments(i) = SelectionAlignment
+            End If
         Next
+        [Select](selStart, selLength)
+        If alignments.Values.All(Function(a) a = HorizontalAlignment.Left) Then alignments.Clear()
         Dim colors As List(Of Integer) = backs.Where(Function(b) b <> 0).Distinct().ToList()
-        If colors.Count = 0 Then Return content
+        If colors.Count = 0 And alignments.Count = 0 Then Return content
 
         ' The table keeps its colours; the highlights follow them.
         Dim entries As String = String.Concat(colors.Select(Function(c) String.Format("\red{0}\green{1}\blue{2};", Color.FromArgb(c).R, Color.FromArgb(c).G, Color.FromArgb(c).B)))
@@ -282,7 +295,7 @@ Public Class RichTextBoxExtended
         If table.Success Then
             firstEntry = table.Groups(1).Value.Count(Function(c) c = ";"c)
             content = content.Insert(table.Index + table.Length - 1, entries)
-        Else
+        ElseIf colors.Count > 0 Then
             Dim fontTable As Match = Regex.Match(content, "\{\\fonttbl(\{[^}]*\}|[^{}])*\}")
             content = content.Insert(If(fontTable.Success, fontTable.Index + fontTable.Length, content.IndexOf("{\rtf1") + 6), "{\colortbl ;" & entries & "}")
         End If
@@ -290,11 +303,15 @@ Public Class RichTextBoxExtended
         Dim result As New System.Text.StringBuilder
         Dim copied As Integer = 0, current As Integer = 0
         RtfWalk(content, Sub(at, length, word, param, textIndex)
-                             If textIndex < 0 OrElse textIndex >= count OrElse backs(textIndex) = current Then Return
-                             current = backs(textIndex)
+                             If textIndex < 0 OrElse textIndex >= count Then Return
                              result.Append(content, copied, at - copied)
-                             result.Append("\highlight" & If(current = 0, 0, firstEntry + colors.IndexOf(current)) & " ")
                              copied = at
+                             If alignments.ContainsKey(textIndex) Then
+                                 result.Append("\pard" & If(alignments(textIndex) = HorizontalAlignment.Center, "\qc", If(alignments(textIndex) = HorizontalAlignment.Right, "\qr", "\ql")) & " ")
+                             End If
+                             If backs(textIndex) = current Then Return
+                             current = backs(textIndex)
+                             result.Append("\highlight" & If(current = 0, 0, firstEntry + colors.IndexOf(current)) & " ")
                          End Sub)
         Return result.Append(content, copied, content.Length - copied).ToString()
     End Function
