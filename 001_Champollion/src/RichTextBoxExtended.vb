@@ -54,11 +54,12 @@ Public Class RichTextBoxExtended
             Dim content As String = MyBase.Rtf
             Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])", RegexOptions.RightToLeft)
             If lastPar.Success Then content = content.Remove(lastPar.Index, lastPar.Length)
-            If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom)
+            ' Mono cuts a size down to whole half points (10.5 points may give \fs20): half of one is put back
+            If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom, 0.5)
             Return MonoRtfComplete(WideCharactersMend(content, Text), 0, TextLength)
         End Get
         Set(value As String)
-            MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom), value)
+            MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom, 0), value)
             If monoBox Then HighlightsApply(value, 0)
         End Set
     End Property
@@ -114,8 +115,8 @@ Public Class RichTextBoxExtended
         End Get
     End Property
 
-    Private Shared Function FontSizesScale(content As String, factor As Single) As String
-        Return Regex.Replace(content, "\\fs(\d+)", Function(m) "\fs" & Math.Max(1, CInt(Math.Round(CInt(m.Groups(1).Value) * factor))))
+    Private Shared Function FontSizesScale(content As String, factor As Single, added As Single) As String
+        Return Regex.Replace(content, "\\fs(\d+)", Function(m) "\fs" & Math.Max(1, CInt(Math.Round((CInt(m.Groups(1).Value) + added) * factor))))
     End Function
 
     Private Shared Function Internal(target As Object, name As String) As Object
