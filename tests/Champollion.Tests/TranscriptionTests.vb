@@ -99,6 +99,27 @@ Public Class TranscriptionTests
     End Sub
 
     <Fact>
+    Public Sub ImplicitUnlinkBreaksTheLinksOfTheImageToTheOpenText()
+        Dim textFile As String = Path.Combine(folder, "acte.rtf")
+        Dim imageFile As String = Path.Combine(folder, "page.png")
+        Using page As New Bitmap(60, 40)
+            page.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Dim lineMarker As New modMain.markerItem("1") With {.isLineNumber = 1, .linkedToTranscription = textFile}
+        Dim linkOnly As New modMain.markerItem("") With {.category = 2, .linkedToTranscription = textFile}
+        modMain.WriteMarkersForMediaFile(imageFile, {lineMarker, linkOnly}, False)
+        modMain.rtfFileName = textFile
+        main.OpenGivenMedia(imageFile)
+
+        main.btnImplicitUnlink_Advanced.PerformClick()
+        Dim kept() As modMain.markerItem = Nothing
+        modMain.GetMarkersForMediaFile(imageFile, kept)
+        Assert.Equal({"1"}, kept.Select(Function(m) m.text & m.linkedToTranscription))
+        Assert.False(main.btnImplicitUnlink.Enabled)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <Fact>
     Public Sub SearchAndReplaceChangesEachMatch()
         box.SelectedText = "le chat et le chien, le rat"
         main.btnSearchReplace_Essential.PerformClick()
