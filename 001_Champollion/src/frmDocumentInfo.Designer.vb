@@ -569,7 +569,7 @@ Partial Class frmDocumentInfo
         Me.btnJustifyLeft_All.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.btnJustifyLeft_All.Name = "btnJustifyLeft_All"
         Me.btnJustifyLeft_All.Size = New System.Drawing.Size(52, 52)
-        Me.btnJustifyLeft_All.Text = "Aligner à droite"
+        Me.btnJustifyLeft_All.Text = "Aligner à gauche"
         '
         'btnJustifyCenter_All
         '
@@ -587,7 +587,7 @@ Partial Class frmDocumentInfo
         Me.btnJustifyRight_All.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.btnJustifyRight_All.Name = "btnJustifyRight_All"
         Me.btnJustifyRight_All.Size = New System.Drawing.Size(52, 52)
-        Me.btnJustifyRight_All.Text = "Aligner à gauche"
+        Me.btnJustifyRight_All.Text = "Aligner à droite"
         '
         'ToolStripSeparator18
         '

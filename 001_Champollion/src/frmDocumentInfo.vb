@@ -247,7 +247,8 @@ Partial Public Class frmDocumentInfo
 
     ''' <summary>
     ''' Shows what a transcription says about itself: its file, the images linked to it, its authors and the
-    ''' act's type and date. The title is the file's name until the user gives one.
+    ''' act's type and date, and what the form saved besides (DocExtrasSet). The title is the file's name until
+    ''' the user gives one.
     ''' </summary>
     Public Sub SetDocInformation(thisDocInfo As docInfoItem)
         Dim thisFile As New IO.FileInfo(thisDocInfo.fileName)
@@ -284,6 +285,7 @@ Partial Public Class frmDocumentInfo
         txtProjectTitle.Text = IO.Path.GetFileNameWithoutExtension(thisDocInfo.fileName)
         cmbActType.Text = thisDocInfo.documentType
         txtDocumentDate.Text = thisDocInfo.documentDate
+        DocExtrasSet(thisDocInfo.extraFields)
 
         ' With no category chosen yet, the header gives the title, the act's type and date and the authors
         If chkCategories.CheckedIndices.Count = 0 Then

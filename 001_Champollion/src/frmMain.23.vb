@@ -200,18 +200,7 @@ Partial Public Class frmMain
     ''' rapetisse ; un second appui la remet à sa place et à sa taille.
     ''' </summary>
     Private Sub RtfCharOffsetToggle(direction As Integer)
-        Dim selectionLength As Integer = rtfExtTranscript.SelectionLength
-        rtfExtTranscript.SelectionLength = Math.Max(1, selectionLength)
-        Dim firstFont As Font = rtfExtTranscript.SelectionFont
-        rtfExtTranscript.SelectionLength = selectionLength
-        If IsNothing(firstFont) Then firstFont = rtfExtTranscript.Font
-        If rtfExtTranscript.SelectionCharOffset <> 0 Then
-            rtfExtTranscript.SelectionCharOffset = 0
-            rtfExtTranscript.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints * 1.2), firstFont.Style)
-        Else
-            rtfExtTranscript.SelectionCharOffset = CInt(direction * firstFont.Size / 2)
-            rtfExtTranscript.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints / 1.2), firstFont.Style)
-        End If
+        RtfSelectionOffsetToggle(rtfExtTranscript, direction)
         RtfFormatted()
     End Sub
 

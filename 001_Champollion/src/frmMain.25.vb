@@ -47,8 +47,8 @@ Partial Public Class frmMain
 
 #Region "Courrier"
     ''' <summary>
-    ''' Envoie au support le journal de la session avec le commentaire de l'utilisateur et les
-    ''' fichiers joints (fenêtre d'incident), par bgwMainMail.
+    ''' Envoie au support le journal (celui préparé dans lastLog, sinon celui de la session) avec le
+    ''' commentaire de l'utilisateur et les fichiers joints (fenêtre d'incident), par bgwMainMail.
     ''' </summary>
     Public Sub LogSend(attachedFiles As List(Of String), userComments As String)
         While bgwMainMail.IsBusy
@@ -64,7 +64,7 @@ Partial Public Class frmMain
         logMailContainer.mailSubject = "LOG - " & If(IsNothing(mainLicence_V2015), "", mainLicence_V2015.mail & " ") & appName & " " &
                                        String.Format("Version {0}", My.Application.Info.Version.ToString)
         logMailContainer.mailBody = userComments & vbCrLf & vbCrLf & "OS=" & Environment.OSVersion.ToString & vbCrLf &
-                                    "Lang=" & GetLanguagePrefix() & vbCrLf & vbCrLf & LogRead(1)
+                                    "Lang=" & GetLanguagePrefix() & vbCrLf & vbCrLf & If(Len(lastLog) > 0, lastLog, LogRead(1))
         If Not IsNothing(attachedFiles) Then logMailContainer.mailAttachments.AddRange(attachedFiles)
         logMailSendSilent = False
         bgwMainMail.RunWorkerAsync()

@@ -325,7 +325,7 @@ Partial Public Module modMain
     ''' <summary>
     ''' What a transcription says about itself. metaData is hex text (two digits a character) of
     ''' fields separated by Chr(8): the author count, 22 fields per author, then the document type
-    ''' and its date (see modDatabase's project import).
+    ''' and its date (see modDatabase's project import), then extraFields.
     ''' </summary>
     Public Class docInfoItem
         Public fileName As String
@@ -334,6 +334,8 @@ Partial Public Module modMain
         Public documentDate As String = ""
         Public pageWidth As Integer
         Public listOfLinkedImages As List(Of String)
+        ''' <summary>The fields after the date: the title, the source tab and the notes (frmDocumentInfo.DocFields).</summary>
+        Public extraFields As New List(Of String)
 
         Public Sub New(file As String, metaData As String)
             fileName = file
@@ -355,6 +357,7 @@ Partial Public Module modMain
             Next
             If idx <= UBound(fieldList) Then documentType = fieldList(idx)
             If idx + 1 <= UBound(fieldList) Then documentDate = fieldList(idx + 1)
+            If idx + 2 <= UBound(fieldList) Then extraFields.AddRange(fieldList.Skip(idx + 2))
         End Sub
     End Class
 

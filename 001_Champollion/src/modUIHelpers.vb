@@ -209,6 +209,25 @@ Partial Module modMain
         RtfSelectionFontApply(rtb, runs, Function(f) New Font(f, If(allHaveIt, f.Style And Not style, f.Style Or style)))
     End Sub
 
+    ''' <summary>
+    ''' Superscript (direction 1) or subscript (-1): the selection rises or drops by half its height
+    ''' and shrinks; a second press puts it back in place and size.
+    ''' </summary>
+    Public Sub RtfSelectionOffsetToggle(rtb As RichTextBox, direction As Integer)
+        Dim selectionLength As Integer = rtb.SelectionLength
+        rtb.SelectionLength = Math.Max(1, selectionLength)
+        Dim firstFont As Font = rtb.SelectionFont
+        rtb.SelectionLength = selectionLength
+        If IsNothing(firstFont) Then firstFont = rtb.Font
+        If rtb.SelectionCharOffset <> 0 Then
+            rtb.SelectionCharOffset = 0
+            rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints * 1.2), firstFont.Style)
+        Else
+            rtb.SelectionCharOffset = CInt(direction * firstFont.Size / 2)
+            rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints / 1.2), firstFont.Style)
+        End If
+    End Sub
+
     ''' <summary>Highlights the selection; Transparent takes the highlight off.</summary>
     Public Sub RtfBackgroundSet(rtb As RichTextBox, thisColor As Color)
         rtb.SelectionBackColor = If(thisColor.A = 0, rtb.BackColor, thisColor)

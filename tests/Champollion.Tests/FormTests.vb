@@ -26,7 +26,7 @@ Public Class FormTests
     End Sub
 
     ' The metadata of a transcription: the author count, 22 fields per author, the act's type and date, in hex.
-    Private Shared Function MetaData(author As authorInformations, documentType As String, documentDate As String) As String
+    Friend Shared Function MetaData(author As authorInformations, documentType As String, documentDate As String) As String
         Dim fields As New List(Of String) From {"1"}
         fields.AddRange(author.fields)
         fields.Add(documentType)

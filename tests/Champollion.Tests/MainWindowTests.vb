@@ -4,7 +4,7 @@ Public Class MainWindowTests
 
     ' The main window as the program makes it: the start-up sets the interface language, then the
     ' default instance is created and shown (My.MyApplication.OnCreateMainForm, Run).
-    Private Shared Function MainWindow() As frmMain
+    Friend Shared Function MainWindow() As frmMain
         frmMain.InterfaceLanguageSet()
         Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
         If Not main.Visible Then main.Show()

@@ -1,0 +1,109 @@
+Imports Champollion
+Imports Champollion.modMain
+
+' The project's information (frmDocumentInfo): from the main window's menu, its notes and its header set-up.
+Public Class DocumentInfoTests
+
+    Public Sub New()
+        SetLanguages(languages.english)
+    End Sub
+
+    <Fact>
+    Public Sub DocInfoMenuShowsTheTranscriptionsInformationAndKeepsWhatIsSavedInItsMetadata()
+        Dim author As New authorInformations
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "f1-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim shown As String = ""
+        author.fields(0) = "Champ"
+        author.fields(1) = "Jeanne"
+        File.WriteAllText(textFile, "{\rtf1{\*\chpmetadata " & FormTests.MetaData(author, "Mariage civil", "12/03/1788") & "}\ansi premiere ligne\par}")
+
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MessageBoxAnswer.PumpUntil(Function() main.mainLoadSequence = 0)
+        ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
+        Assert.True(MessageBoxAnswer.PumpUntil(Function() rtfFileName = textFile))
+
+        ' What the user does in the dialog, once it is up
+        Using dialogTimer As New Timer With {.Interval = 100}
+            AddHandler dialogTimer.Tick,
+                Sub()
+                    Dim info As frmDocumentInfo = Application.OpenForms.OfType(Of frmDocumentInfo).FirstOrDefault()
+                    If IsNothing(info) OrElse Not info.Visible Then Exit Sub
+                    dialogTimer.Stop()
+                    shown = info.lstAuthor.Items(0).ToString & "|" & info.cmbActType.Text
+                    info.txtFolioNumber.Text = "12 r"
+                    info.rtfUserNotes.Text = "Acte en partie illisible"
+                    info.btnSave.PerformClick()
+                End Sub
+            dialogTimer.Start()
+            main.mnuProject.ShowDropDown()
+            main.mnuDocInfo.PerformClick()
+            main.mnuProject.HideDropDown()
+        End Using
+
+        Assert.Equal("Jeanne Champ|Mariage civil", shown)
+        Assert.True(main.rtfIsDirty)
+        Dim box As RichTextBoxExtended = main.sContMain.Panel2.Controls.Find("rtfExtTranscript", False)(0)
+        Dim saved As New docInfoItem(textFile, box.metaData)
+        Assert.Equal({"Champ", "Mariage civil", "12/03/1788"}, {saved.authors.Single().fields(0), saved.documentType, saved.documentDate})
+        Using reread As New frmDocumentInfo
+            reread.SetDocInformation(saved)
+            Assert.Equal("12 r", reread.txtFolioNumber.Text)
+            Assert.Equal("Acte en partie illisible", reread.rtfUserNotes.Text.TrimEnd())
+        End Using
+        main.rtfIsDirty = False
+        File.Delete(textFile)
+    End Sub
+
+    <Fact>
+    Public Sub NotesBoldAndJustifyChangeTheSelectionOnly()
+        Using info As New frmDocumentInfo
+            info.Show()
+            info.tabInfos.SelectedTab = info.tabUserAdds
+            info.rtfUserNotes.Text = "un deux" & vbLf & "trois"
+            info.rtfUserNotes.Select(3, 4)
+            info.btnBold_All.PerformClick()
+            info.rtfUserNotes.Select(8, 2)
+            info.btnJustifyCenter_All.PerformClick()
+
+            info.rtfUserNotes.Select(3, 4)
+            Assert.True(info.rtfUserNotes.SelectionFont.Bold)
+            info.rtfUserNotes.Select(0, 2)
+            Assert.False(info.rtfUserNotes.SelectionFont.Bold)
+            Assert.Equal(HorizontalAlignment.Left, info.rtfUserNotes.SelectionAlignment)
+            info.rtfUserNotes.Select(8, 5)
+            Assert.False(info.rtfUserNotes.SelectionFont.Bold)
+            Assert.Equal(HorizontalAlignment.Center, info.rtfUserNotes.SelectionAlignment)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HeaderSetupShowsTheTitleAndOnlyTheCategoriesAskedFor()
+        Using info As New frmDocumentInfo
+            info.SetDocInformation(New docInfoItem(Path.Combine(Path.GetTempPath(), "Acte Dupont.rtf"), FormTests.MetaData(New authorInformations, "Mariage civil", "")))
+            info.Show()
+            info.tabInfos.SelectedTab = info.tabFormatSetup
+            info.btnUnSelectAll.PerformClick()
+            Assert.Equal("", info.rtfPreview.Text)
+
+            ' The title, centred, and the act's date, empty: left out
+            info.chkCategories.SetItemChecked(0, True)
+            info.chkCategories.SetItemChecked(2, True)
+            info.btnTitleCenter.PerformClick()
+            Assert.Equal("Acte Dupont", info.rtfPreview.Text.TrimEnd())
+            info.rtfPreview.Select(0, 1)
+            Assert.Equal(HorizontalAlignment.Center, info.rtfPreview.SelectionAlignment)
+
+            ' With their captions, the empty fields too when asked
+            info.chkDisplayFields.Checked = True
+            Assert.True(info.chkDisplayEmptyFields.Visible)
+            info.chkDisplayEmptyFields.Checked = True
+            Assert.Equal({"Acte Dupont", apiMessages_378}, info.rtfPreview.Text.TrimEnd().Split(vbLf).Select(Function(l) l.Trim()))
+
+            ' The other categories instead: no title
+            info.btnSelectionInvert.PerformClick()
+            Assert.DoesNotContain("Acte Dupont", info.rtfPreview.Text)
+            Assert.Contains(apiMessages_377 & " Mariage civil", info.rtfPreview.Text)
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,205 @@
+Imports Champollion
+Imports Microsoft.Win32
+
+''' <summary>
+''' Answers the message boxes (Mono's MessageBoxForm) while it lives, and keeps what they said.
+''' </summary>
+Friend NotInheritable Class MessageBoxAnswer
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    WithEvents answerTimer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        answerTimer.Start()
+    End Sub
+
+    Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If openForm.GetType.Name.Contains("MessageBox") AndAlso openForm.Visible Then
+                Texts.Add(CStr(openForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(openForm)))
+                openForm.DialogResult = DialogResult.Yes
+            End If
+        Next
+    End Sub
+
+    ' Lets the forms' workers and timers run until done is true (15 s at most).
+    Public Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until done() OrElse watch.ElapsedMilliseconds > 15000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return done()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answerTimer.Dispose()
+    End Sub
+End Class
+
+' The licence and support dialog as Help > licence opens it: on the licence tab, with the licence read.
+Partial Public Class LicenceTests
+
+    Private Shared Function LicenceDialog() As frmIncidentReport
+        Dim report As New frmIncidentReport
+        report.Show()
+        report.SetTab(frmIncidentReport.tabList.tabLicence)
+        report.LicenceInitialize(mainLicence_V2015)
+        Return report
+    End Function
+
+    <Fact>
+    Public Sub APastedKeyFillsTheFiveBoxes()
+        SetLanguages(languages.english)
+        Request(Date.Now)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Using report As frmIncidentReport = LicenceDialog()
+            report.btnLicenceInput.PerformClick()
+            report.txtKey1.Focus()
+            report.txtKey1.Paste("abcde-FGHJK-LMNPQ-RSTUV-WX12O3")
+            Assert.Equal({"ABCDE", "FGHJK", "LMNPQ", "RSTUV", "WX123"}, {report.txtKey1.Text, report.txtKey2.Text, report.txtKey3.Text, report.txtKey4.Text, report.txtKey5.Text})
+            Assert.True(report.btnKeyValidate.Visible)
+
+            ' A box that is not full hides the button again
+            report.txtKey3.Text = "LMN"
+            Assert.False(report.btnKeyValidate.Visible)
+        End Using
+        mainLicence_V2015 = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub ATypedKeyIsRefusedByTheLicenceCheckAndTheUserToldSo()
+        SetLanguages(languages.english)
+        Using server As New StandIn("licence_server.py"), answers As New MessageBoxAnswer
+            Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"
+            Request(Date.Now)
+            mainLicence_V2015 = LicenceCheck_V2015()
+            Using report As frmIncidentReport = LicenceDialog()
+                report.btnLicenceInput.PerformClick()
+                report.txtKey1.Focus()
+                For Each keyPart As String In {"abcde", "FGHJK", "LMNPQ", "RSTUV", "WX123"}
+                    For Each c As Char In keyPart
+                        report.ActiveControl.Text &= c
+                    Next
+                Next
+                Assert.Same(report.btnKeyValidate, report.ActiveControl)
+                report.btnKeyValidate.PerformClick()
+
+                Assert.Equal({apiMessages_1487}, answers.Texts)
+                Assert.Equal("", Registry.GetValue(Root, "user2", Nothing))
+                Assert.Equal(apiMessages_1396, report.lblLicenceStatus.Text)
+            End Using
+        End Using
+        mainLicence_V2015 = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub TheCommentCounterCountsDownTheCharactersLeft()
+        SetLanguages(languages.english)
+        Using report As New frmIncidentReport
+            report.txtComments.Text = "Bonjour"
+            Assert.Equal("493" & apiMessages_1474, report.lblRemainingCharacters.Text)
+            report.txtComments.Text = New String("x"c, 499)
+            Assert.Equal(apiMessages_1473, report.lblRemainingCharacters.Text)
+            report.txtComments.Text = New String("x"c, 500)
+            Assert.Equal(apiMessages_1472, report.lblRemainingCharacters.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NextAndPreviousGoThroughTheFourTabs()
+        Using report As frmIncidentReport = LicenceDialog()
+            report.SetTab(frmIncidentReport.tabList.tabLanguage)
+            report.btnNext.PerformClick()
+            report.btnNext.PerformClick()
+            report.btnNext.PerformClick()
+            Assert.Equal(3, report.tabMain.SelectedIndex)
+            Assert.False(report.btnNext.Enabled)
+            report.btnPrevious.PerformClick()
+            Assert.Equal(2, report.tabMain.SelectedIndex)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The request by mail reaches the mail server (a sink on port 587 of a loopback address of its own) and
+    ''' the user is told; with no server there, the user is told how to mail it and the data is on the clipboard.
+    ''' </summary>
+    <Fact>
+    Public Sub ALicenceRequestIsMailedAndTheUserToldOfTheOutcome()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
+        Dim host As String = "127.31." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
+        Dim savedSmtp As String = Global.Champollion.My.MySettings.Default.LicenceServerSmtp
+        SetLanguages(languages.english)
+        Global.Champollion.My.MySettings.Default.LicenceServerSmtp = host
+        ObfuscateString()
+        mainLicence_V2015 = Nothing
+        Try
+            Using server As New StandIn("licence_server.py"), sink As New StandIn("smtp_sink.py", "--host " & host & " --port 587 --dir """ & folder & """"), answers As New MessageBoxAnswer
+                Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"
+                Using report As frmIncidentReport = LicenceDialog()
+                    RequestFill(report)
+                    report.btnRequestByMail.PerformClick()
+                    Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Count > 0))
+                    Assert.Equal(MailReport(Nothing), answers.Texts(0))
+                    Assert.StartsWith("REQUEST jeanne@example.org", File.ReadAllLines(Directory.GetFiles(folder, "*.eml").Single).First(Function(l) l.StartsWith("Subject:")).Substring(9))
+                End Using
+            End Using
+            Using answers As New MessageBoxAnswer, report As frmIncidentReport = LicenceDialog()
+                RequestFill(report)
+                report.txtComments.Text = "Mon commentaire"
+                report.btnRequestByMail.PerformClick()
+                Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Any(Function(t) t.StartsWith(apiMessages_1467))))
+                Assert.Contains("userComments_0=Mon commentaire", Clipboard.GetText())
+            End Using
+        Finally
+            Global.Champollion.My.MySettings.Default.LicenceServerSmtp = savedSmtp
+            ObfuscateString()
+            mainLicence_V2015 = Nothing
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    Private Shared Sub RequestFill(report As frmIncidentReport)
+        report.txtName.Text = "Jeanne"
+        report.txtSurname.Text = "Champ"
+        report.cmbCivility.SelectedIndex = 1
+        report.txtMailAddress.Text = "jeanne@example.org"
+        report.txtMailAddressControl.Text = "jeanne@example.org"
+    End Sub
+
+    <Fact>
+    Public Sub ASupportReportReachesTheMailServerWithItsAttachment()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
+        Dim host As String = "127.32." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
+        Dim savedSmtp As String = Global.Champollion.My.MySettings.Default.LicenceServerSmtp
+        Dim attached As String = Path.Combine(Path.GetTempPath(), "capture-" & Guid.NewGuid().ToString("N") & ".txt")
+        SetLanguages(languages.english)
+        File.WriteAllText(attached, "ce que je vois")
+        Global.Champollion.My.MySettings.Default.LicenceServerSmtp = host
+        ObfuscateString()
+        Try
+            Using sink As New StandIn("smtp_sink.py", "--host " & host & " --port 587 --dir """ & folder & """"), answers As New MessageBoxAnswer
+                Using report As frmIncidentReport = LicenceDialog()
+                    report.SetTab(frmIncidentReport.tabList.tabReport)
+                    report.txtUserComments.Text = "Le programme se ferme"
+                    ' As btnAddFile lists a file chosen
+                    report.lstAttachedFiles.Items.Add(New ListViewItem(Path.GetFileName(attached)) With {.Tag = attached})
+                    report.btnReportSend.PerformClick()
+                    Assert.True(MessageBoxAnswer.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0 AndAlso answers.Texts.Count > 0))
+                End Using
+            End Using
+            Dim received As String = File.ReadAllText(Directory.GetFiles(folder, "*.eml").Single)
+            Assert.Contains("Subject: LOG - ", received)
+            Assert.Contains("Sent by action of the user", received)
+            Assert.Contains(Path.GetFileName(attached), received)
+            Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("ce que je vois")), received)
+        Finally
+            Global.Champollion.My.MySettings.Default.LicenceServerSmtp = savedSmtp
+            ObfuscateString()
+            File.Delete(attached)
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+End Class
