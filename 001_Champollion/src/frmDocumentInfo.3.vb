@@ -36,7 +36,7 @@ Partial Public Class frmDocumentInfo
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -8,6 +8,32 @@ Partial Public Class frmIncidentReport
     ''' </summary>
     Private keyInputLock As Boolean
 
+    ''' <summary>
+    ''' A pasted number (25 characters, with or without separators) must get through to TextChanged,
+    ''' which then spreads it over the five boxes of five. The support report takes attachments
+    ''' (btnAddFile, FileSizeCheck): their controls, hidden in the designer, are shown.
+    ''' </summary>
+    Private Sub frmIncidentReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        For Each keyBox As TextBox In {txtKey1, txtKey2, txtKey3, txtKey4, txtKey5}
+            keyBox.MaxLength = 29
+        Next
+        For Each attachmentControl As Control In {lblAddFiles, btnAddFile, btnRemoveFile, lstAttachedFiles, lblFileSize}
+            attachmentControl.Visible = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' This window is shown modal and never closes: Apply, Cancel, the report and the closing box hide
+    ''' it. Under Mono a modal window that hides ends ShowDialog but leaves the other windows disabled
+    ''' (only Close gives them back): they are given back here.
+    ''' </summary>
+    Private Sub frmIncidentReport_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Or Not Me.Modal Then Exit Sub
+        For Each openForm As Form In Application.OpenForms
+            If openForm IsNot Me Then openForm.Enabled = True
+        Next
+    End Sub
+
 #Region "Navigation"
     Private Sub btnPrevious_Click(sender As Object, e As EventArgs) Handles btnPrevious.Click
         If GetTabIndex() > 0 Then SetTab(CType(GetTabIndex() - 1, tabList))
@@ -19,16 +45,6 @@ Partial Public Class frmIncidentReport
 #End Region
 
 #Region "Licence key"
-    ''' <summary>
-    ''' A pasted number (25 characters, with or without separators) must get through to TextChanged,
-    ''' which then spreads it over the five boxes of five.
-    ''' </summary>
-    Private Sub frmIncidentReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        For Each keyBox As TextBox In {txtKey1, txtKey2, txtKey3, txtKey4, txtKey5}
-            keyBox.MaxLength = 29
-        Next
-    End Sub
-
     ''' <summary>
     ''' What is typed or pasted in a key box is put in upper case and kept to the licence alphabet
     ''' (cBase32Alphabet without its padding); what overflows the five characters of a box goes on to

@@ -121,6 +121,25 @@ Partial Public Class LicenceTests
         End Using
     End Sub
 
+    ' Help > licence shows the dialog modal; closing it (it hides) gives the main window back.
+    <Fact>
+    Public Sub ClosingTheLicenceDialogGivesTheMainWindowBack()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Using dialogTimer As New Timer With {.Interval = 100}
+            AddHandler dialogTimer.Tick,
+                Sub()
+                    If Not report.Visible Then Exit Sub
+                    dialogTimer.Stop()
+                    report.Close()
+                End Sub
+            dialogTimer.Start()
+            main.mnuShowLicenceInfo.PerformClick()
+        End Using
+        Assert.False(report.Visible)
+        Assert.True(main.Enabled)
+    End Sub
+
     ''' <summary>
     ''' The request by mail reaches the mail server (a sink on port 587 of a loopback address of its own) and
     ''' the user is told; with no server there, the user is told how to mail it and the data is on the clipboard.
