@@ -10,7 +10,7 @@ Partial Public Class frmDocumentInfo
 
 #Region "Form"
     ''' <summary>
-    ''' On show: the font list, the authors' buttons and the author editor closed.
+    ''' On show: the font list, the authors' buttons and the author editor closed, the header up to date.
     ''' </summary>
     Private Sub frmDocumentInfo_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible Then Exit Sub
@@ -20,10 +20,11 @@ Partial Public Class frmDocumentInfo
             Next
         End If
         AuthorEditorShow(False)
+        HeaderPreview()
     End Sub
 
     Private Sub tabInfos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabInfos.SelectedIndexChanged
-        If tabInfos.SelectedTab Is tabFormatSetup Then HeaderPreview()
+        If tabInfos.SelectedIndex = tabInfos.TabPages.IndexOf(tabFormatSetup) Then HeaderPreview()
     End Sub
 
     ''' <summary>
@@ -77,6 +78,8 @@ Partial Public Class frmDocumentInfo
         txtFolioNumber.Text = values(4)
         txtDocIndexation.Text = values(5)
         usrDocDealer.unserialize(String.Join(Chr(8), values.Skip(6).Take(authorInformations.FIELDCOUNT)))
+        ' Mono's box drops the formatting it was given before its window exists
+        Dim notesWindow As IntPtr = rtfUserNotes.Handle
         If Len(values(UBound(values))) > 0 Then rtfUserNotes.Rtf = values(UBound(values)) Else rtfUserNotes.Clear()
     End Sub
 #End Region
@@ -328,10 +331,18 @@ Partial Public Class frmDocumentInfo
 
     ' The font combos follow the selection (a selection of several fonts leaves them as they are)
     Private Sub rtfUserNotes_SelectionChanged(sender As Object, e As EventArgs) Handles rtfUserNotes.SelectionChanged
-        If IsNothing(rtfUserNotes.SelectionFont) Then Exit Sub
+        Dim selectionFont As Font
+
+        ' Mono's box has no font to give while it is being created
+        Try
+            selectionFont = rtfUserNotes.SelectionFont
+        Catch ex As NullReferenceException
+            Exit Sub
+        End Try
+        If IsNothing(selectionFont) Then Exit Sub
         cmbLock = True
-        cmbFontName_All.Text = rtfUserNotes.SelectionFont.FontFamily.Name
-        cmbFontSize_All.Text = rtfUserNotes.SelectionFont.SizeInPoints.ToString
+        cmbFontName_All.Text = selectionFont.FontFamily.Name
+        cmbFontSize_All.Text = selectionFont.SizeInPoints.ToString
         cmbLock = False
     End Sub
 

@@ -28,6 +28,11 @@ Partial Public Class frmIncidentReport
     ''' (only Close gives them back): they are given back here.
     ''' </summary>
     Private Sub frmIncidentReport_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then
+            Dim shownIndex As Integer = tabMain.SelectedIndex
+            tabMain.SelectedIndex = If(shownIndex = 1, 3, 1)
+            tabMain.SelectedIndex = shownIndex
+        End If
         If Me.Visible Or Not Me.Modal Then Exit Sub
         For Each openForm As Form In Application.OpenForms
             If openForm IsNot Me Then openForm.Enabled = True

@@ -31,7 +31,10 @@ Public Class DocumentInfoTests
                     dialogTimer.Stop()
                     shown = info.lstAuthor.Items(0).ToString & "|" & info.cmbActType.Text
                     info.txtFolioNumber.Text = "12 r"
+                    info.tabInfos.SelectedTab = info.tabUserAdds
                     info.rtfUserNotes.Text = "Acte en partie illisible"
+                    info.rtfUserNotes.Select(8, 6)
+                    info.btnBold_All.PerformClick()
                     info.btnSave.PerformClick()
                 End Sub
             dialogTimer.Start()
@@ -47,8 +50,12 @@ Public Class DocumentInfoTests
         Assert.Equal({"Champ", "Mariage civil", "12/03/1788"}, {saved.authors.Single().fields(0), saved.documentType, saved.documentDate})
         Using reread As New frmDocumentInfo
             reread.SetDocInformation(saved)
+            reread.Show()
+            reread.tabInfos.SelectedTab = reread.tabUserAdds
             Assert.Equal("12 r", reread.txtFolioNumber.Text)
             Assert.Equal("Acte en partie illisible", reread.rtfUserNotes.Text.TrimEnd())
+            reread.rtfUserNotes.Select(8, 6)
+            Assert.True(reread.rtfUserNotes.SelectionFont.Bold)
         End Using
         main.rtfIsDirty = False
         File.Delete(textFile)
