@@ -23,20 +23,22 @@ Partial Public Class frmIncidentReport
     End Sub
 
     ''' <summary>
-    ''' This window is shown modal and never closes: Apply, Cancel, the report and the closing box hide
-    ''' it. Under Mono a modal window that hides ends ShowDialog but leaves the other windows disabled
-    ''' (only Close gives them back): they are given back here.
+    ''' This window is shown modal and never closes: Apply, Cancel, the report and the closing box hide it.
+    ''' Under Mono it shows again the page it was hidden on, whatever page was chosen meanwhile, and once
+    ''' hidden it leaves the other windows disabled (only Close gives them back): the page chosen is
+    ''' shown, and the other windows are given back.
     ''' </summary>
     Private Sub frmIncidentReport_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        Dim shownIndex As Integer = tabMain.SelectedIndex
+
         If Me.Visible Then
-            Dim shownIndex As Integer = tabMain.SelectedIndex
             tabMain.SelectedIndex = If(shownIndex = 1, 3, 1)
             tabMain.SelectedIndex = shownIndex
+        ElseIf Me.Modal Then
+            For Each openForm As Form In Application.OpenForms
+                If openForm IsNot Me Then openForm.Enabled = True
+            Next
         End If
-        If Me.Visible Or Not Me.Modal Then Exit Sub
-        For Each openForm As Form In Application.OpenForms
-            If openForm IsNot Me Then openForm.Enabled = True
-        Next
     End Sub
 
 #Region "Navigation"

@@ -19,8 +19,10 @@ Public Class DocumentInfoTests
 
         Dim main As frmMain = MainWindowTests.MainWindow()
         MessageBoxAnswer.PumpUntil(Function() main.mainLoadSequence = 0)
-        ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
-        Assert.True(MessageBoxAnswer.PumpUntil(Function() rtfFileName = textFile))
+        ' Opened as Transcription > Open does once its dialog has answered (not through the registry, which other
+        ' running copies of the program read too)
+        GetType(frmMain).GetMethod("OpenFileTextHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {textFile, False})
+        Assert.Equal(textFile, rtfFileName)
 
         ' What the user does in the dialog, once it is up
         Using dialogTimer As New Timer With {.Interval = 100}

@@ -38,7 +38,8 @@ Friend NotInheritable Class MessageBoxAnswer
     End Sub
 End Class
 
-' The licence and support dialog as Help > licence opens it: on the licence tab, with the licence read.
+' The licence and support dialog as Help > licence opens it: on the licence tab, with the licence read. It is closed
+' as the user closes it, which starts the main window's timer again (LicenceInitialize stops it).
 Partial Public Class LicenceTests
 
     Private Shared Function LicenceDialog() As frmIncidentReport
@@ -64,6 +65,7 @@ Partial Public Class LicenceTests
             ' A box that is not full hides the button again
             report.txtKey3.Text = "LMN"
             Assert.False(report.btnKeyValidate.Visible)
+            report.Close()
         End Using
         mainLicence_V2015 = Nothing
     End Sub
@@ -89,6 +91,7 @@ Partial Public Class LicenceTests
                 Assert.Equal({apiMessages_1487}, answers.Texts)
                 Assert.Equal("", Registry.GetValue(Root, "user2", Nothing))
                 Assert.Equal(apiMessages_1396, report.lblLicenceStatus.Text)
+                report.Close()
             End Using
         End Using
         mainLicence_V2015 = Nothing
@@ -118,6 +121,7 @@ Partial Public Class LicenceTests
             Assert.False(report.btnNext.Enabled)
             report.btnPrevious.PerformClick()
             Assert.Equal(2, report.tabMain.SelectedIndex)
+            report.Close()
         End Using
     End Sub
 
@@ -162,6 +166,7 @@ Partial Public Class LicenceTests
                     Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Count > 0))
                     Assert.Equal(MailReport(Nothing), answers.Texts(0))
                     Assert.StartsWith("REQUEST jeanne@example.org", File.ReadAllLines(Directory.GetFiles(folder, "*.eml").Single).First(Function(l) l.StartsWith("Subject:")).Substring(9))
+                    report.Close()
                 End Using
             End Using
             Using answers As New MessageBoxAnswer, report As frmIncidentReport = LicenceDialog()
@@ -170,6 +175,7 @@ Partial Public Class LicenceTests
                 report.btnRequestByMail.PerformClick()
                 Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Any(Function(t) t.StartsWith(apiMessages_1467))))
                 Assert.Contains("userComments_0=Mon commentaire", Clipboard.GetText())
+                report.Close()
             End Using
         Finally
             Global.Champollion.My.MySettings.Default.LicenceServerSmtp = savedSmtp
@@ -206,6 +212,7 @@ Partial Public Class LicenceTests
                     report.lstAttachedFiles.Items.Add(New ListViewItem(Path.GetFileName(attached)) With {.Tag = attached})
                     report.btnReportSend.PerformClick()
                     Assert.True(MessageBoxAnswer.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0 AndAlso answers.Texts.Count > 0))
+                    report.Close()
                 End Using
             End Using
             Dim received As String = File.ReadAllText(Directory.GetFiles(folder, "*.eml").Single)
