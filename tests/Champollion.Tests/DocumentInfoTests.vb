@@ -18,7 +18,7 @@ Public Class DocumentInfoTests
         File.WriteAllText(textFile, "{\rtf1{\*\chpmetadata " & FormTests.MetaData(author, "Mariage civil", "12/03/1788") & "}\ansi premiere ligne\par}")
 
         Dim main As frmMain = MainWindowTests.MainWindow()
-        MessageBoxAnswer.PumpUntil(Function() main.mainLoadSequence = 0)
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         ' Opened as Transcription > Open does once its dialog has answered (not through the registry, which other
         ' running copies of the program read too)
         GetType(frmMain).GetMethod("OpenFileTextHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {textFile, False})

@@ -23,16 +23,6 @@ Friend NotInheritable Class MessageBoxAnswer
         Next
     End Sub
 
-    ' Lets the forms' workers and timers run until done is true (15 s at most).
-    Public Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until done() OrElse watch.ElapsedMilliseconds > 15000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return done()
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         answerTimer.Dispose()
     End Sub
@@ -42,6 +32,12 @@ End Class
 ' as the user closes it, which starts the main window's timer again (LicenceInitialize stops it).
 Partial Public Class LicenceTests
 
+    Private Shared Function LicenceDialogOfARequest() As frmIncidentReport
+        Request(Date.Now)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Return LicenceDialog()
+    End Function
+
     Private Shared Function LicenceDialog() As frmIncidentReport
         Dim report As New frmIncidentReport
         report.Show()
@@ -50,12 +46,17 @@ Partial Public Class LicenceTests
         Return report
     End Function
 
+    ' The licence server stand-in, which the licence read asks (and which refuses every key)
+    Private Shared Function LicenceServer() As StandIn
+        Dim server As New StandIn("licence_server.py")
+        Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"
+        Return server
+    End Function
+
     <Fact>
     Public Sub APastedKeyFillsTheFiveBoxes()
         SetLanguages(languages.english)
-        Request(Date.Now)
-        mainLicence_V2015 = LicenceCheck_V2015()
-        Using report As frmIncidentReport = LicenceDialog()
+        Using server As StandIn = LicenceServer(), report As frmIncidentReport = LicenceDialogOfARequest()
             report.btnLicenceInput.PerformClick()
             report.txtKey1.Focus()
             report.txtKey1.Paste("abcde-FGHJK-LMNPQ-RSTUV-WX12O3")
@@ -73,11 +74,8 @@ Partial Public Class LicenceTests
     <Fact>
     Public Sub ATypedKeyIsRefusedByTheLicenceCheckAndTheUserToldSo()
         SetLanguages(languages.english)
-        Using server As New StandIn("licence_server.py"), answers As New MessageBoxAnswer
-            Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"
-            Request(Date.Now)
-            mainLicence_V2015 = LicenceCheck_V2015()
-            Using report As frmIncidentReport = LicenceDialog()
+        Using server As StandIn = LicenceServer(), answers As New MessageBoxAnswer
+            Using report As frmIncidentReport = LicenceDialogOfARequest()
                 report.btnLicenceInput.PerformClick()
                 report.txtKey1.Focus()
                 For Each keyPart As String In {"abcde", "FGHJK", "LMNPQ", "RSTUV", "WX123"}
@@ -93,6 +91,20 @@ Partial Public Class LicenceTests
                 Assert.Equal(apiMessages_1396, report.lblLicenceStatus.Text)
                 report.Close()
             End Using
+        End Using
+        mainLicence_V2015 = Nothing
+    End Sub
+
+    ' The licence request warns that a new name voids the licence: the boxes filled from the licence are no new name.
+    <Fact>
+    Public Sub OnlyANameOtherThanTheLicencesCountsAsModified()
+        Using server As StandIn = LicenceServer(), report As frmIncidentReport = LicenceDialogOfARequest()
+            Assert.False(fieldsAreModified)
+            report.txtSurname.Text = "Champion"
+            Assert.True(fieldsAreModified)
+            report.txtSurname.Text = "Champ"
+            Assert.False(fieldsAreModified)
+            report.Close()
         End Using
         mainLicence_V2015 = Nothing
     End Sub
@@ -158,12 +170,11 @@ Partial Public Class LicenceTests
         ObfuscateString()
         mainLicence_V2015 = Nothing
         Try
-            Using server As New StandIn("licence_server.py"), sink As New StandIn("smtp_sink.py", "--host " & host & " --port 587 --dir """ & folder & """"), answers As New MessageBoxAnswer
-                Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"
+            Using server As StandIn = LicenceServer(), sink As New StandIn("smtp_sink.py", "--host " & host & " --port 587 --dir """ & folder & """"), answers As New MessageBoxAnswer
                 Using report As frmIncidentReport = LicenceDialog()
                     RequestFill(report)
                     report.btnRequestByMail.PerformClick()
-                    Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Count > 0))
+                    Assert.True(MainWindowTests.PumpUntil(Function() answers.Texts.Count > 0))
                     Assert.Equal(MailReport(Nothing), answers.Texts(0))
                     Assert.StartsWith("REQUEST jeanne@example.org", File.ReadAllLines(Directory.GetFiles(folder, "*.eml").Single).First(Function(l) l.StartsWith("Subject:")).Substring(9))
                     report.Close()
@@ -173,7 +184,7 @@ Partial Public Class LicenceTests
                 RequestFill(report)
                 report.txtComments.Text = "Mon commentaire"
                 report.btnRequestByMail.PerformClick()
-                Assert.True(MessageBoxAnswer.PumpUntil(Function() answers.Texts.Any(Function(t) t.StartsWith(apiMessages_1467))))
+                Assert.True(MainWindowTests.PumpUntil(Function() answers.Texts.Any(Function(t) t.StartsWith(apiMessages_1467))))
                 Assert.Contains("userComments_0=Mon commentaire", Clipboard.GetText())
                 report.Close()
             End Using
@@ -211,7 +222,7 @@ Partial Public Class LicenceTests
                     ' As btnAddFile lists a file chosen
                     report.lstAttachedFiles.Items.Add(New ListViewItem(Path.GetFileName(attached)) With {.Tag = attached})
                     report.btnReportSend.PerformClick()
-                    Assert.True(MessageBoxAnswer.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0 AndAlso answers.Texts.Count > 0))
+                    Assert.True(MainWindowTests.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0 AndAlso answers.Texts.Count > 0))
                     report.Close()
                 End Using
             End Using
