@@ -37,6 +37,11 @@ Partial Public Class frmMain
         RullerRefresh()
     End Sub
 
+    ''' <summary>La description du document : les informations de la transcription (frmDocumentInfo).</summary>
+    Private Sub btnDocDescription_All_Click(sender As Object, e As EventArgs) Handles btnDocDescription_All.Click, btnDocDescription_Essential.Click, btnDocDescription_File.Click, btnDocDescription_Links.Click
+        mnuDocInfo_Click(sender, e)
+    End Sub
+
     Private Sub mnuTranscriptionExternalEditor_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionExternalEditor.Click
         btnRtfExternalEditor_Click(sender, e)
     End Sub
