@@ -148,6 +148,10 @@ Partial Public Class frmMain
         If rtfIsDirty Then textName &= " *"
         lblMediaName.Text = mediaName
         lblTextName.Text = textName
+        ' La description du document est celle d'une transcription : ses boutons servent dès qu'une est ouverte
+        For Each docButton As ToolStripButton In {btnDocDescription_All, btnDocDescription_Essential, btnDocDescription_File, btnDocDescription_Links}
+            docButton.Enabled = (thisRtfFileName <> noTranscription)
+        Next
         Me.Text = appName & " - " & mediaName & " - " & textName
     End Sub
 #End Region
