@@ -78,6 +78,7 @@ Partial Public Class frmMain
         btnShowMarkers_All.Enabled = markerCount > 0
         btnShowMarkers_MarkersShow.Enabled = markerCount > 0
         btnMarkerDelete_MarkersModify.Enabled = hasMarker
+        MarkerFormatDisplay()
     End Sub
 
     ''' <summary>
@@ -111,19 +112,21 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>Montre ou cache les repères de l'image.</summary>
-    Private Sub btnMarkers_Click(sender As Object, e As EventArgs)
+    Private Sub btnMarkers_Click(sender As Object, e As EventArgs) Handles btnMarkers_All.Click, btnMarkers_MarkersShow.Click, btnMarkers_MarkersModify.Click, btnMarkers_MarkerFrame.Click
         markersHidden = Not markersHidden
         btnMarkers_All.Checked = Not markersHidden
         btnMarkers_MarkersShow.Checked = Not markersHidden
+        btnMarkers_MarkersModify.Checked = Not markersHidden
+        btnMarkers_MarkerFrame.Checked = Not markersHidden
         pnlMain.Refresh()
         refreshMarkersTimer = 0
     End Sub
 
     ''' <summary>
     ''' Ajoute un repère (texte et numéro de ligne des champs de la barre) à la suite du dernier, lié
-    ''' à la transcription ouverte.
+    ''' à la transcription ouverte ; le fichier de repères est écrit.
     ''' </summary>
-    Private Sub btnMarkerAdd_MarkersModify_Click(sender As Object, e As EventArgs)
+    Private Sub btnMarkerAdd_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerAdd_MarkersModify.Click
         If IsNothing(pnlMain.GetImage()) Then Exit Sub
         Dim newIndex As Integer = If(IsNothing(markersList), 0, markersList.Length)
         Dim markerText As String = txtMarker_MarkersModify.Text
@@ -139,12 +142,7 @@ Partial Public Class frmMain
         ReDim Preserve markersList(newIndex)
         markersList(newIndex) = newMarker
         currentMarker = newIndex
-        markerModification = True
-        markerModified = True
-        thisMarkerDisplay(currentMarker)
-        btnLinkTextToMarkersUpdate(markersList)
-        pnlMain.Refresh()
-        refreshMarkersTimer = 0
+        MarkersChanged()
     End Sub
 #End Region
 
