@@ -318,14 +318,19 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnMarkerFontColor_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerFontColor_MarkersModify.Click
+    ''' <summary>Une couleur du repère courant, choisie dans dlgColorDialog : getColor la lit, setColor l'écrit.</summary>
+    Private Sub MarkerColorChoose(getColor As Func(Of markerItem, Color), setColor As Action(Of markerItem, Color))
         Dim thisMarker As markerItem = CurrentMarkerItem()
         If IsNothing(thisMarker) Then Exit Sub
-        dlgColorDialog.Color = thisMarker.fontColor
+        dlgColorDialog.Color = getColor(thisMarker)
         If dlgColorDialog.ShowDialog() = DialogResult.OK Then
-            thisMarker.fontColor = dlgColorDialog.Color
+            setColor(thisMarker, dlgColorDialog.Color)
             MarkersChanged()
         End If
+    End Sub
+
+    Private Sub btnMarkerFontColor_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerFontColor_MarkersModify.Click
+        MarkerColorChoose(Function(m) m.fontColor, Sub(m, c) m.fontColor = c)
     End Sub
 
     ''' <summary>La police et la couleur d'écriture du repère courant passent à tous les repères.</summary>
@@ -384,23 +389,11 @@ Partial Public Class frmMain
 
 #Region "tabMarkers frame"
     Private Sub btnLineColor_MarkerFrame_Click(sender As Object, e As EventArgs) Handles btnLineColor_MarkerFrame.Click
-        Dim thisMarker As markerItem = CurrentMarkerItem()
-        If IsNothing(thisMarker) Then Exit Sub
-        dlgColorDialog.Color = thisMarker.lineColor
-        If dlgColorDialog.ShowDialog() = DialogResult.OK Then
-            thisMarker.lineColor = dlgColorDialog.Color
-            MarkersChanged()
-        End If
+        MarkerColorChoose(Function(m) m.lineColor, Sub(m, c) m.lineColor = c)
     End Sub
 
     Private Sub btnBackGroundColor_MarkerFrame_Click(sender As Object, e As EventArgs) Handles btnBackGroundColor_MarkerFrame.Click
-        Dim thisMarker As markerItem = CurrentMarkerItem()
-        If IsNothing(thisMarker) Then Exit Sub
-        If thisMarker.backColor.A > 0 Then dlgColorDialog.Color = thisMarker.backColor
-        If dlgColorDialog.ShowDialog() = DialogResult.OK Then
-            thisMarker.backColor = dlgColorDialog.Color
-            MarkersChanged()
-        End If
+        MarkerColorChoose(Function(m) m.backColor, Sub(m, c) m.backColor = c)
     End Sub
 
     ''' <summary>Un fond blanc au repère courant, ou plus de fond.</summary>

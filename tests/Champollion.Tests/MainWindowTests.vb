@@ -12,7 +12,7 @@ Public Class MainWindowTests
     End Function
 
     ' Lets the window's timers and workers run until done is true (10 s at most).
-    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+    Friend Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do Until done() OrElse watch.ElapsedMilliseconds > 10000
             Application.DoEvents()

@@ -8,19 +8,41 @@ Public Class MarkerHandlersTests
     ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-hd-" & Guid.NewGuid.ToString("N"))
     ReadOnly main As frmMain
     WithEvents answerTimer As New Timer With {.Interval = 100}
+    ReadOnly workers As New PumpedContext
+
+    ' Mono's forms context hands every worker's end to the first thread that made one: the tests may
+    ' run on another. The workers started here (the ink of each image opened) end where Pump runs them.
+    Private Class PumpedContext
+        Inherits Threading.SynchronizationContext
+        ReadOnly posted As New Concurrent.ConcurrentQueue(Of Action)
+
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            posted.Enqueue(Sub() d(state))
+        End Sub
+
+        Public Function Pump() As Boolean
+            Dim work As Action = Nothing
+            While posted.TryDequeue(work)
+                work()
+            End While
+            Return True
+        End Function
+    End Class
 
     Public Sub New()
-        ' The workers started here (the ink of each image opened) end on this thread, which pumps them
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(workers)
         Directory.CreateDirectory(folder)
         frmMain.InterfaceLanguageSet()
         main = Global.Champollion.My.MyProject.Forms.frmMain
         If Not main.Visible Then main.Show()
-        PumpUntil(Function() main.mainLoadSequence = 0)
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         answerTimer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        PumpUntil(Function() Not main.bgwInkLocator.IsBusy)
+        MainWindowTests.PumpUntil(Function() workers.Pump() AndAlso Not main.bgwInkLocator.IsBusy)
+        WindowsFormsSynchronizationContext.AutoInstall = True
         answerTimer.Dispose()
         For Each image As String In Directory.GetFiles(folder, "*.png")
             RegistrySlotRewrite(image, True)
@@ -38,15 +60,6 @@ Public Class MarkerHandlersTests
         Next
     End Sub
 
-    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until done() OrElse watch.ElapsedMilliseconds > 10000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return done()
-    End Function
-
     ' A white page with black bars (x 100..299) at the given tops, 20 rows high.
     Private Function Page(name As String, ParamArray barTops() As Integer) As String
         Dim file As String = Path.Combine(folder, name)
@@ -62,9 +75,9 @@ Public Class MarkerHandlersTests
         Return file
     End Function
 
-    ' The ink worker of the image opened must end within the test, on its thread
+    ' The ink worker of the image opened ends within the test (a next image would wait for it)
     Private Sub InkDone()
-        Assert.True(PumpUntil(Function() Not main.bgwInkLocator.IsBusy))
+        Assert.True(MainWindowTests.PumpUntil(Function() workers.Pump() AndAlso Not main.bgwInkLocator.IsBusy))
     End Sub
 
     Private Shared Function Saved(image As String) As markerItem()
@@ -80,7 +93,7 @@ Public Class MarkerHandlersTests
         Dim text As String = Path.Combine(folder, "acte.rtf")
         File.WriteAllText(text, "{\rtf1\ansi premiere ligne\par deuxieme ligne\par troisieme ligne\par}")
         ChpExt.ChpExtUtils.RegistrySet("mediaRemote", text)
-        Assert.True(PumpUntil(Function() rtfFileName = text))
+        Assert.True(MainWindowTests.PumpUntil(Function() rtfFileName = text))
         main.OpenGivenMedia(image)
         InkDone()
 
