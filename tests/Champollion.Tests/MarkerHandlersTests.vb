@@ -114,7 +114,7 @@ Public Class MarkerHandlersTests
         Assert.Equal(inFile.text, Assert.Single(main.markersList).text)
         Assert.Equal(2, main.markersList(0).isLineNumber)
         Assert.Equal(inFile.text, main.txtMarker_MarkersShow.Text)
-        Assert.True(main.btnOpenLinkedText_MarkersShow.Enabled)
+        Assert.Equal("acte.rtf", main.lblMarkerStatus_MarkersShow.Text)
         main.btnTextNew_All.PerformClick()
     End Sub
 
