@@ -316,14 +316,14 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
             projectFile.Read(headFileImage, 0, limit)
 
             ' copy header
-            Dim headerStream As New FileStream(dlgProjectDestination.SelectedPath + "\hdr", FileMode.Create)
+            Dim headerStream As New FileStream(Path.Combine(dlgProjectDestination.SelectedPath, "hdr"), FileMode.Create)
             ' FileMode.Create replaces any existing "hdr" file in the destination. The copy is
             ' only used to split the header into lines and is deleted straight away.
             headerStream.Write(headFileImage, 0, limit)
             headerStream.Close()
 
-            Dim headerLines() As String = File.ReadAllLines(dlgProjectDestination.SelectedPath + "\hdr")
-            Kill(dlgProjectDestination.SelectedPath + "\hdr")
+            Dim headerLines() As String = File.ReadAllLines(Path.Combine(dlgProjectDestination.SelectedPath, "hdr"))
+            Kill(Path.Combine(dlgProjectDestination.SelectedPath, "hdr"))
 
 
             Dim headerFileInfo As FileInfo
@@ -334,12 +334,12 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
             For Each thisParam In headerLines
                 If Mid(thisParam, 1, 5) = "text=" Then
                     headerFileInfo = New FileInfo(Mid(thisParam, 6))
-                    tempPath = dlgProjectDestination.SelectedPath + "\" + headerFileInfo.Name
+                    tempPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + headerFileInfo.Name
                     headerFileInfo = New FileInfo(tempPath)
                     If headerFileInfo.Exists Then warningMessage += vbTab + tempPath + vbCrLf
                 End If
                 If Mid(thisParam, 1, 6) = "image=" Then
-                    tempPath = dlgProjectDestination.SelectedPath + "\" + Path.GetFileName(Mid(thisParam, 7))
+                    tempPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + Path.GetFileName(Mid(thisParam, 7))
                     headerFileInfo = New FileInfo(tempPath)
                     If headerFileInfo.Exists Then warningMessage += vbTab + tempPath + vbCrLf
                 End If
@@ -379,7 +379,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 End If
                 If Mid(thisParam, 1, 11) = "textLength=" Then
                     itemLen = Val(Mid(thisParam, 12))
-                    importOnPalm = dlgProjectDestination.SelectedPath + "\" + importedRtf
+                    importOnPalm = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedRtf
                     ExtractFileFromStream(projectFile, itemLen, importOnPalm)
                     importReport = apiMessages_946 + importOnPalm + vbCrLf
                 End If
@@ -394,15 +394,15 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                     ' Only the first image's path is kept. That image is opened once the import is
                     ' accepted.
                     If importedImageFullPath = "" Then
-                        importedImageFullPath = dlgProjectDestination.SelectedPath + "\" + importedImage
+                        importedImageFullPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedImage
                     End If
-                    ExtractFileFromStream(projectFile, itemLen, dlgProjectDestination.SelectedPath + "\" + importedImage)
+                    ExtractFileFromStream(projectFile, itemLen, dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedImage)
                     ' store image path
-                    imagesList.Add(dlgProjectDestination.SelectedPath + "\" + importedImage)
+                    imagesList.Add(dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedImage)
                 End If
                 If Mid(thisParam, 1, 16) = "backImageLength=" Then
                     itemLen = Val(Mid(thisParam, 17))
-                    tempPath = dlgProjectDestination.SelectedPath + "\" + importedBackupImage + Format(imageIterator, "000")
+                    tempPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedBackupImage + Format(imageIterator, "000")
                     headerFileInfo = New FileInfo(tempPath)
                     ' An older temporary file is deleted even when the length is 0. This way a
                     ' zero length always means no file for that image.
@@ -413,7 +413,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 End If
                 If Mid(thisParam, 1, 14) = "markersLength=" Then
                     itemLen = Val(Mid(thisParam, 15))
-                    tempPath = dlgProjectDestination.SelectedPath + "\" + importedMarkers + Format(imageIterator, "000")
+                    tempPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedMarkers + Format(imageIterator, "000")
                     headerFileInfo = New FileInfo(tempPath)
                     If headerFileInfo.Exists Then headerFileInfo.Delete()
                     If itemLen <> 0 Then
@@ -422,7 +422,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 End If
                 If Mid(thisParam, 1, 18) = "backMarkersLength=" Then
                     itemLen = Val(Mid(thisParam, 19))
-                    tempPath = dlgProjectDestination.SelectedPath + "\" + importedBackupMarkers + Format(imageIterator, "000")
+                    tempPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedBackupMarkers + Format(imageIterator, "000")
                     headerFileInfo = New FileInfo(tempPath)
                     If headerFileInfo.Exists Then headerFileInfo.Delete()
                     If itemLen <> 0 Then
@@ -457,21 +457,21 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 Dim markersFound As Boolean = False
 
                 ' handle MARKERS FILE COPY / RENAME
-                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + "\" + importedMarkers + Format(imageIterator, "000"))
+                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedMarkers + Format(imageIterator, "000"))
                 targetMarkerFile = ""
                 ' Marker files still point at the exporting machine's text path. They are
                 ' rewritten to point at the extracted text and to this image.
                 If headerFileInfo.Exists Then
-                    ReplacePointedFileInMarkers(headerFileInfo.FullName, oldRtfFile, dlgProjectDestination.SelectedPath + "\" + importedRtf, thisIMage)
+                    ReplacePointedFileInMarkers(headerFileInfo.FullName, oldRtfFile, dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedRtf, thisIMage)
                     markersFound = True
                     targetMarkerFile = headerFileInfo.FullName
                 End If
 
                 operationSuccessfull = False
-                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + "\" + importedBackupMarkers + Format(imageIterator, "000"))
+                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedBackupMarkers + Format(imageIterator, "000"))
                 backupMarkerFilw = ""
                 If headerFileInfo.Exists Then
-                    ReplacePointedFileInMarkers(headerFileInfo.FullName, oldRtfFile, dlgProjectDestination.SelectedPath + "\" + importedRtf, thisIMage)
+                    ReplacePointedFileInMarkers(headerFileInfo.FullName, oldRtfFile, dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedRtf, thisIMage)
                     operationSuccessfull = True
                     backupMarkerFilw = headerFileInfo.FullName
                 End If
@@ -481,8 +481,9 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 ' After this call, slotStr is used as the registry slot for this image.
                 Dim markerFile As String = RetrieveMarkerFile(thisIMage, slotStr)
                 ' Any existing key for this slot is deleted first, so values from a file that used
-                ' the slot before do not survive.
-                If Not IsNothing(ChpExtUtils.RegistryFileSlotRead(CInt(Val(slotStr)), "file", "*")) Then Registry.CurrentUser.DeleteSubKeyTree("Software\Champollion\media\" & slotStr)
+                ' the slot before do not survive. Mono's GetValue gives the default for a missing key,
+                ' so a missing key is let pass.
+                If Not IsNothing(ChpExtUtils.RegistryFileSlotRead(CInt(Val(slotStr)), "file", "*")) Then Registry.CurrentUser.DeleteSubKeyTree("Software\Champollion\media\" & slotStr, False)
                 ChpExtUtils.RegistryFileSlotWrite(CInt(Val(slotStr)), "file", thisIMage)
 
                 importReport &= apiMessages_947 + thisIMage
@@ -517,7 +518,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 End If
 
                 ' Image BACKUP
-                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + "\" + importedBackupImage + Format(imageIterator, "000"))
+                headerFileInfo = New FileInfo(dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedBackupImage + Format(imageIterator, "000"))
                 If headerFileInfo.Exists Then
                     Dim thisBackup As String
                     importReport &= apiMessages_951 + vbCrLf

@@ -255,49 +255,7 @@ Partial Public Class frmMain
             subSlices = Nothing
 
             'OK we have to make something for these entries who do not concern the image processing
-            If btnLeaveSettings.Visible Then
-                extSlContrastSimple.value = 0
-                extSlBandWidth.Visible = False
-                rdContrastSimple.Checked = True
-                cmbCtrSingleLaw.SelectedIndex = 0
-
-                ' The flag is raised while the six ink and paper sliders are zeroed and lowered
-                ' right after. Anything that checks noInkMixUpdate therefore sees the resets as
-                ' one batch.
-                noInkMixUpdate = True
-                extSlInkMix.value = 0
-                extSlPaperMix.value = 0
-                eslInkBorder_Ext.value = 0
-                eslInkEdge_Ext.value = 0
-                eslInkPlain_Ext.value = 0
-                eslPaperRatio.value = 0
-                noInkMixUpdate = False
-
-                extSlContrastSimple.value = 0
-                extSlLuminosity.value = 0
-                extSlSaturation.value = 0
-                extSlBandWidth.value = 50
-
-                trbCombinedContrast.Value = 0
-                trbFilter.Value = 0
-                trbLumOffset.Value = 0
-
-                lblFilterNeutral.Font = New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
-                lblLightNeutral.Font = New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
-                lblContrastNeutral.Font = New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
-
-                chkInvert.Checked = False
-                chkGradesValues.Checked = False
-                cmbShadesValue.Visible = False
-
-                chkFilterAdvanced.Checked = False
-                chkFilterApply.Checked = False
-                chkContrastByZones.Checked = False
-                eSlFilterRadius.Visible = False
-                eSlFilterSelectivity.Visible = False
-                cmbFilterChoice.SelectedIndex = 0
-
-            End If
+            If btnLeaveSettings.Visible Then ImageSettingsReset()
 
             'Reset zoom ratio to 100% (except if field "Zoom locked" has been checked)
             If Not zoomLocked Then

@@ -72,6 +72,7 @@ Partial Public Class frmMain
         mnuMainDisplayNormal_All.Checked = (compareMode = 0)
         mnuMainDisplayNormal_Disposition.Checked = (compareMode = 0)
         mnuMainDisplayNormal_Settings.Checked = (compareMode = 0)
+        mnuMainDisplayVCompare_Essential.Checked = (compareMode = 1)
         mnuMainDisplayVCompare_All.Checked = (compareMode = 1)
         mnuMainDisplayVCompare_Disposition.Checked = (compareMode = 1)
         mnuMainDisplayVCompare_Settings.Checked = (compareMode = 1)
@@ -90,15 +91,15 @@ Partial Public Class frmMain
         refreshMarkersTimer = 0
     End Sub
 
-    Private Sub mnuMainDisplayNormal_All_Click(sender As Object, e As EventArgs)
+    Private Sub mnuMainDisplayNormal_All_Click(sender As Object, e As EventArgs) Handles mnuMainDisplayNormal_All.Click
         DisplayModeSet(0)
     End Sub
 
-    Private Sub mnuMainDisplayVCompare_All_Click(sender As Object, e As EventArgs)
+    Private Sub mnuMainDisplayVCompare_All_Click(sender As Object, e As EventArgs) Handles mnuMainDisplayVCompare_All.Click
         DisplayModeSet(1)
     End Sub
 
-    Private Sub mnuMainDisplayHCompare_All_Click(sender As Object, e As EventArgs)
+    Private Sub mnuMainDisplayHCompare_All_Click(sender As Object, e As EventArgs) Handles mnuMainDisplayHCompare_All.Click
         DisplayModeSet(2)
     End Sub
 

@@ -196,10 +196,12 @@ Partial Public Class frmMain
                 End Try
             End If
 
-            frmZoom.HideZoomPanel()
             ' The zoom glass is hidden on every move and redrawn only when Ctrl is up, so holding
-            ' Ctrl keeps it hidden.
-            If Not .CtrlKeyDown Then ZoomGlassRefresh(tE)
+            ' Ctrl keeps it hidden. A locked glass keeps what it shows.
+            If Not mnuZoomGlassLock.Checked Then
+                frmZoom.HideZoomPanel()
+                If Not .CtrlKeyDown Then ZoomGlassRefresh(tE)
+            End If
 
             ' Colour picking runs before the selector and marker code and returns, so a picking
             ' click never moves a marker. txtColor was set from the pixel under the pointer

@@ -186,7 +186,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnImageExternalEditor_All_Click(sender As Object, e As EventArgs)
+    Private Sub btnImageExternalEditor_All_Click(sender As Object, e As EventArgs) Handles btnImageExternalEditor_All.Click
 
         If modMain.appIsLocked Then
             MsgBox(apiMessages_794, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Nothing)

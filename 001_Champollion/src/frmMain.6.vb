@@ -320,7 +320,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 #Region "Media List Handlers"
-    Private Sub advancedMediaList_LoadMedia(ByVal filename As String)
+    Private Sub advancedMediaList_LoadMedia(ByVal filename As String) Handles advancedMediaList.LoadMedia
 
         advancedMediaList.Hide()
 
@@ -334,10 +334,10 @@ Partial Public Class frmMain
         markersList = Nothing
 
         'rebuild Media List
-        Dim slashPos As Integer = InStrRev(filename, "\")
+        Dim slashPos As Integer = InStrRev(filename, Path.DirectorySeparatorChar)
         If slashPos <> 0 Then
-            ' mediaDir keeps the trailing backslash, e.g. "C:\a\b.jpg" gives "C:\a\", and the
-            ' comparison below uses the same form. A name without a backslash leaves mediaDir
+            ' mediaDir keeps the trailing separator, e.g. "C:\a\b.jpg" gives "C:\a\", and the
+            ' comparison below uses the same form. A name without a separator leaves mediaDir
             ' unchanged.
             mediaDir = Mid(filename, 1, slashPos) 'memorize current directory under mediaDir variable
         End If
@@ -346,7 +346,7 @@ Partial Public Class frmMain
         If Not IsNothing(mediaList) Then
             ' The list is rebuilt only when its first entry lies in another directory than the
             ' chosen file.
-            slashPos = InStrRev(mediaList(0).filePath, "\") 'check if mediaList is in the same Directory as the select media new file
+            slashPos = InStrRev(mediaList(0).filePath, Path.DirectorySeparatorChar) 'check if mediaList is in the same Directory as the select media new file
             If slashPos <> 0 Then
                 If mediaDir <> Mid(mediaList(0).filePath, 1, slashPos) Then
                     MediaListBuild(mediaList, mediaDir) 'extract mediaList from current Directory
@@ -367,7 +367,7 @@ Partial Public Class frmMain
         LoadNewImage(filename, True, False)
 
     End Sub
-    Private Sub advancedMediaList_LoadText(ByVal filename As String)
+    Private Sub advancedMediaList_LoadText(ByVal filename As String) Handles advancedMediaList.LoadText
         Dim extraFiles(0) As String
 
         advancedMediaList.Hide() 'MediaList Component goes out of sight

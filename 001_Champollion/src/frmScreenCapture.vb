@@ -21,7 +21,12 @@ Public Class frmScreenCapture
         Dim zoneShown As Boolean = zoneForm.Visible
         ' The zone's own window is taken off the screen while the screen is read.
         zoneForm.Hide()
-        Application.DoEvents()
+        ' The windows it covered are drawn again before the screen is read.
+        Dim redraw As Stopwatch = Stopwatch.StartNew()
+        While redraw.ElapsedMilliseconds < 150
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
         Dim capture As New Bitmap(zone.Width, zone.Height)
         Using g As Graphics = Graphics.FromImage(capture)
             g.CopyFromScreen(zone.Location, Point.Empty, zone.Size)
