@@ -411,7 +411,15 @@ Public Class mediaView
     End Sub
 
     Private Sub pnlView_UsrMouseWheel(e As MouseEventArgs) Handles pnlView.UsrMouseWheel
+        ' Taken here: it does not go on to the view below (once is enough)
+        If TypeOf e Is HandledMouseEventArgs Then CType(e, HandledMouseEventArgs).Handled = True
         RaiseEvent UsrMouseWheel(e)
+    End Sub
+
+    ' The wheel also comes to the view itself when it has the focus (Mono sends it to the focus
+    ' wherever the pointer is): it counts only with the pointer over the view.
+    Private Sub mediaView_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
+        If ClientRectangle.Contains(PointToClient(Cursor.Position)) Then RaiseEvent UsrMouseWheel(e)
     End Sub
 
     Private Sub mediaView_ContextMenuStripChanged(sender As Object, e As EventArgs) Handles Me.ContextMenuStripChanged

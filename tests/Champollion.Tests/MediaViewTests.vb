@@ -211,6 +211,17 @@ Public Class MediaViewTests
         main.mnuMainDisplayNormal_Essential.PerformClick()
         Assert.False(main.pnlCompare.Visible)
 
+        ' The wheel over the image (it comes to the view, which has the focus): manual zoom, then 6 % a notch
+        Cursor.Position = main.pnlMain.PointToScreen(New Point(main.pnlMain.Width \ 2, main.pnlMain.Height \ 2))
+        Dim wheel As Reflection.MethodInfo = GetType(Control).GetMethod("OnMouseWheel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        wheel.Invoke(main.pnlMain, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)})
+        Assert.True(main.rdZoomMan.Checked)
+        Dim ratio As Decimal = main.hScrZoomRatio.value
+        wheel.Invoke(main.pnlMain, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)})
+        Assert.Equal(ratio + 6, main.hScrZoomRatio.value)
+        Assert.Equal(CSng((ratio + 6) / 100), main.pnlMain.GetZoomRatio())
+        main.rdAutoZoom.Checked = True
+
         ' The image above the text, then beside it again at the splitter's former place
         Dim besidePlace As Integer = main.sContMain.SplitterDistance
         main.btnMainSplitHorizontal_Essential.PerformClick()
