@@ -288,6 +288,9 @@ Partial Public Class frmMain
         btnZoomGlass_All.Checked = frmZoom.Visible
         btnZoomGlass_Disposition.Checked = frmZoom.Visible
         mnuZoomGlassDisplay.Checked = frmZoom.Visible
+        ' Le verrou n'est offert (menu de l'image) que loupe ouverte ; elle se rouvre déverrouillée
+        mnuZoomGlassLock.Visible = frmZoom.Visible
+        If Not frmZoom.Visible And mnuZoomGlassLock.Checked Then mnuZoomGlassLock_Click(mnuZoomGlassLock, EventArgs.Empty)
     End Sub
 
     ''' <summary>Verrouillée, la loupe garde la vue qu'elle montre quand le pointeur bouge (frmMain.3.vb).</summary>

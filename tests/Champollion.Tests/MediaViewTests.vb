@@ -222,6 +222,14 @@ Public Class MediaViewTests
         Assert.Equal(CSng((ratio + 6) / 100), main.pnlMain.GetZoomRatio())
         main.rdAutoZoom.Checked = True
 
+        ' The zoom glass: shown, its lock offered; hidden again, unlocked
+        main.mnuZoomGlassDisplay.PerformClick()
+        Assert.True(main.frmZoom.Visible And main.mnuZoomGlassLock.Available)
+        main.mnuZoomGlassLock.PerformClick()
+        Assert.True(main.mnuZoomGlassLock.Checked)
+        main.btnZoomGlass_Essential.PerformClick()
+        Assert.False(main.frmZoom.Visible Or main.mnuZoomGlassLock.Checked)
+
         ' The image above the text, then beside it again at the splitter's former place
         Dim besidePlace As Integer = main.sContMain.SplitterDistance
         main.btnMainSplitHorizontal_Essential.PerformClick()
