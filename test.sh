@@ -13,6 +13,7 @@ for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champ
   for f in xunit.console.exe xunit.console.exe.config xunit.runner.utility.net452.dll xunit.runner.reporters.net452.dll; do
     cp -u "$(dirname "$runner")/$f" "$(dirname "$dll")/"
   done
-  xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow || status=1
+  # A test that hangs (a window left waiting) fails the run instead of holding it
+  timeout 1500 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow || status=1
 done
 exit $status

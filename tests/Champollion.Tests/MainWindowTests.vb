@@ -4,7 +4,10 @@ Public Class MainWindowTests
 
     ' The main window as the program makes it: the start-up sets the interface language, then the
     ' default instance is created and shown (My.MyApplication.OnCreateMainForm, Run).
+    ' The test runs as on the program's own thread (Application.Run): the workers end through the forms'
+    ' context, not through the test's, which would wait for them once the test is over.
     Friend Shared Function MainWindow() As frmMain
+        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
         frmMain.InterfaceLanguageSet()
         Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
         If Not main.Visible Then main.Show()
