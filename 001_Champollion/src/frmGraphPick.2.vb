@@ -254,6 +254,8 @@ Partial Public Class frmGraphPick
         Me.currentInkTrajectory = Nothing
         ' Called with Nothing for both arguments, so that handler must not rely on sender or e.
         btnStatus_Click(Nothing, Nothing)
+        ' The undo sets of the extract left would apply to the next one.
+        UndoClear()
 
         ' A fresh GraphicExtract must be in place before FieldsDisplay, so the field list shows
         ' the empty extract rather than the previous one.

@@ -17,11 +17,13 @@ Partial Public Class frmGraphPick
             lvFields.Items(doItem).StateImageIndex = 0
             lvFields.Items(doItem).Tag = doItem
 
-            If Len(GetFieldDisplayName(gExtract.fieldsAlias(doItem))) = 0 Then
+            ' A field of the user's own (no known alias) shows the title it was given.
+            displayName = GetFieldDisplayName(gExtract.fieldsAlias(doItem))
+            If Len(displayName) = 0 Then
                 displayName = gExtract.fieldDisplayName(doItem)
             End If
 
-            lvFields.Items(doItem).SubItems.Add(GetFieldDisplayName(gExtract.fieldsAlias(doItem)))
+            lvFields.Items(doItem).SubItems.Add(displayName)
 
             ' In the content column, green means filled, orange means a known field that is empty,
             ' pink means a mandatory field that is empty, and cyan means calculated or any other
@@ -147,6 +149,8 @@ Partial Public Class frmGraphPick
         Dim tmpExtract As GraphicExtract
 
         tmpExtract = ptExtract
+        ' The undo sets of the ink replaced would apply to the new one.
+        UndoClear()
         ' Only ink and geometry are replaced; the field values already entered are kept.
         gExtract.inkWorkSpace = tmpExtract.inkWorkSpace
         gExtract.inkSource = tmpExtract.inkSource

@@ -338,8 +338,9 @@ Partial Public Class frmGraphPick
             End If
 
             ' Starting a new stroke drops the redo branch. With 5 entries and index 2, entries 3
-            ' and 4 are removed and the index becomes 3, the new count. An index of -1 skips this
-            ' trimming.
+            ' and 4 are removed and the index stays on entry 2, the newest one left; the stroke's
+            ' own entry, if it changes a pixel, is pushed on mouse up. An index of -1 (all undone)
+            ' leaves the trimming to that push.
             If currentUndoIndex > -1 Then
                 If Not IsNothing(undoStack) Then
                     'Remove all next undo items if we changed branch
@@ -347,7 +348,7 @@ Partial Public Class frmGraphPick
                         Console.WriteLine("Removed undo item at position {0}", undoStack.Count - 1)
                         undoStack.RemoveAt(undoStack.Count - 1)
                     End While
-                    currentUndoIndex = undoStack.Count
+                    currentUndoIndex = undoStack.Count - 1
                 End If
             End If
             pnlExtractView_MouseHovered(e, tE)
@@ -574,14 +575,13 @@ Partial Public Class frmGraphPick
         If Not IsNothing(currentUndoAction) Then
             If currentUndoAction.Count > 0 Then
                 'Add the undo item to the undo stack
-                If IsNothing(undoStack) Then undoStack = New List(Of List(Of undoItem))
                 ' The entries are copied into a new list before currentUndoAction is cleared, so
                 ' the pushed entry keeps them. A stroke that changed no pixel pushes nothing.
                 Dim undoDump(currentUndoAction.Count - 1) As undoItem
                 currentUndoAction.CopyTo(undoDump)
                 Dim newAction As New List(Of undoItem)
                 newAction.AddRange(undoDump)
-                undoStack.Add(newAction)
+                UndoSetPush(newAction)
                 currentUndoAction.Clear()
                 btnUndo.Enabled = True
             End If

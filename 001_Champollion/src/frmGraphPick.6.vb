@@ -62,8 +62,7 @@ Partial Public Class frmGraphPick
             newUndoItem.clientRectangle = New Rectangle(gExtract.clientRectangle.Left, gExtract.clientRectangle.Top, gExtract.clientRectangle.Width, gExtract.clientRectangle.Height)
             Dim undoList As List(Of undoItem) = New List(Of undoItem)
             undoList.Add(newUndoItem)
-            If IsNothing(undoStack) Then undoStack = New List(Of List(Of undoItem))
-            undoStack.Add(undoList)
+            UndoSetPush(undoList)
             btnUndo.Enabled = True
 
             Dim newBitmap As Bitmap = gExtract.image.Clone(New Rectangle(minI, minJ, maxI - minI, maxJ - minJ), Imaging.PixelFormat.Format24bppRgb)
@@ -106,47 +105,67 @@ Partial Public Class frmGraphPick
 
         If Not IsNothing(undoStack) AndAlso undoStack.Count > 0 Then
             ' -1 means no undo has run yet since the list was built, so undoing starts at the
-            ' newest entry. Entries are never removed; only the index moves down.
+            ' newest entry. Entries are never removed here; only the index moves down.
             If currentUndoIndex = -1 Then currentUndoIndex = undoStack.Count - 1
-            Dim revertList As List(Of undoItem) = undoStack(currentUndoIndex)
-
-            Dim revertAll As Boolean = False
-            ' A single item flagged as whole data restores the full image set. Any other list
-            ' holds per-pixel workspace edits.
-            If revertList.Count = 1 AndAlso revertList(0).isAWholeData Then revertAll = True
-
-            If revertAll Then
-                gExtract.image = revertList(0).image.Clone()
-                gExtract.inkSource = revertList(0).inkSource.clone()
-                gExtract.inkWorkSpace = revertList(0).inkWorkspace.clone
-                gExtract.offset = New Point(gExtract.offset.X - revertList(0).offset.X, gExtract.offset.Y - revertList(0).offset.Y)
-                gExtract.clientRectangle = revertList(0).clientRectangle
-
-                If Not IsNothing(inkTrajectory) Then
-                    For Each ThisStroke In inkTrajectory
-                        For Each inkNode In ThisStroke
-                            inkNode.x += revertList(0).offset.X
-                            inkNode.y += revertList(0).offset.Y
-                        Next
-                    Next
-                    inkPathMustRefresh = True
-                End If
-            Else
-                ' Each pixel edit writes back its stored previous workspace value.
-                For Each itm In revertList
-                    gExtract.inkWorkSpace(itm.x, itm.y) = itm.preValue
-                Next
-            End If
+            UndoSetApply(undoStack(currentUndoIndex), 1)
             currentUndoIndex -= 1
             ' Index -1 after stepping down means the oldest entry has been undone.
             If currentUndoIndex = -1 Then btnUndo.Enabled = False
+            RedoAvailable(1)
             hScrInkMix_ValueChosen(Nothing, Nothing)
         End If
 
     End Sub
 
-    Private Sub btnRecord_Click(sender As Object, e As EventArgs) Handles btnRecord.Click
+    ''' <summary>
+    ''' Puts back the state an undo set holds and keeps the state it replaces in the set, so that
+    ''' applying the set again (redo, direction -1) swaps it back.
+    ''' </summary>
+    Private Sub UndoSetApply(revertList As List(Of undoItem), direction As Integer)
+        ' A single item flagged as whole data restores the full image set. Any other list
+        ' holds per-pixel workspace edits.
+        If revertList.Count = 1 AndAlso revertList(0).isAWholeData Then
+            Dim item As undoItem = revertList(0)
+            Dim image As Bitmap = gExtract.image, inkSource As GreyBitmap = gExtract.inkSource
+            Dim inkWorkSpace As GreyBitmap = gExtract.inkWorkSpace, clientRectangle As Rectangle = gExtract.clientRectangle
+            gExtract.image = item.image
+            gExtract.inkSource = item.inkSource
+            gExtract.inkWorkSpace = item.inkWorkspace
+            gExtract.offset = New Point(gExtract.offset.X - direction * item.offset.X, gExtract.offset.Y - direction * item.offset.Y)
+            gExtract.clientRectangle = item.clientRectangle
+            item.image = image
+            item.inkSource = inkSource
+            item.inkWorkspace = inkWorkSpace
+            item.clientRectangle = clientRectangle
 
+            If Not IsNothing(inkTrajectory) Then
+                For Each ThisStroke In inkTrajectory
+                    For Each inkNode In ThisStroke
+                        inkNode.x += direction * item.offset.X
+                        inkNode.y += direction * item.offset.Y
+                    Next
+                Next
+                inkPathMustRefresh = True
+            End If
+        Else
+            ' Each pixel edit writes back its stored value and keeps the one it replaces.
+            For Each itm In revertList
+                Dim replaced As Integer = gExtract.inkWorkSpace(itm.x, itm.y)
+                gExtract.inkWorkSpace(itm.x, itm.y) = itm.preValue
+                itm.preValue = replaced
+            Next
+        End If
+    End Sub
+
+    Private Sub btnRecord_Click(sender As Object, e As EventArgs) Handles btnRecord.Click
+        ' The field being edited goes into the extract (the text editor, or else the person or
+        ' place editor, which a click beside them commits); the window keeps the extract.
+        If rtbInput.Visible Then
+            txtInput_LostFocus(rtbInput, EventArgs.Empty)
+        Else
+            lvFields_MouseDown(lvFields, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+        End If
+        Me.Close()
     End Sub
 
     Private Sub btnInkTrajectory_Click(sender As Object, e As EventArgs) Handles btnInkTrajectory.Click
@@ -167,8 +186,7 @@ Partial Public Class frmGraphPick
                                                    gExtract.inkWorkSpace, New Point(0, 0))
         Dim undoList As List(Of undoItem) = New List(Of undoItem)
         undoList.Add(newUndoItem)
-        If IsNothing(undoStack) Then undoStack = New List(Of List(Of undoItem))
-        undoStack.Add(undoList)
+        UndoSetPush(undoList)
 
         Dim i As Integer, j As Integer
         For i = 0 To gExtract.inkWorkSpace.width - 1

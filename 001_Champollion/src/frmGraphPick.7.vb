@@ -563,6 +563,7 @@ Partial Public Class frmGraphPick
 
         tabInfo.Visible = True
         pnlEllipse.Visible = False
+        backInkTrajectory = Nothing
 
     End Sub
 
@@ -570,6 +571,13 @@ Partial Public Class frmGraphPick
 
         tabInfo.Visible = True
         pnlEllipse.Visible = False
+        ' The strokes saved when the editor opened come back, with the node edited.
+        If Not IsNothing(backInkTrajectory) Then
+            inkTrajectory = backInkTrajectory
+            backInkTrajectory = Nothing
+            inkPathMustRefresh = True
+            pnlExtractView.Refresh()
+        End If
 
     End Sub
 

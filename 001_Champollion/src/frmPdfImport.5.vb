@@ -325,6 +325,8 @@ Partial Public Class frmPdfImport
             navPDFPreview.Navigate("file:///" & filename & pdfCommands)
             tabPreview.SelectedIndex = 0
 
+        Else
+            PdfFirstPagePreview(lvPdfList.SelectedItems(0))
         End If
 
     End Sub

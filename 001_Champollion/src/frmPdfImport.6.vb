@@ -57,7 +57,8 @@ Partial Public Class frmPdfImport
             TrvFilesNodesDisplayRefresh()
 
             btnPdfBatchRemove_Click(Nothing, Nothing)
-            Shell("explorer " & baseName, AppWinStyle.NormalFocus)
+            ' The folder in the system's file manager (Explorer on Windows).
+            frmOnlineHelp.ExternalReaderOpen(baseName)
         End If
     End Sub
 
