@@ -99,7 +99,7 @@ Partial Public Class frmLanguagesDictionnary
         Dim webIndex = 0
         For Each menuItemsIter In btnWebSearch.DropDownItems
             If menuItemsIter.Checked Then
-                RegistrySubSet("windows", "languagesearch", CStr(webIndex))
+                WindowsSet("languagesearch", webIndex)
             End If
             webIndex = webIndex + 1
         Next

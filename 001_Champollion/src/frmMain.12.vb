@@ -11,7 +11,7 @@ Private Sub btnDiagnostics_Click(sender As Object, e As System.EventArgs) Handle
     frmMarkersList.ShowDialog()
 End Sub
 
-Private Sub advancedMediaList_ModifiedDirectory(directoryName As String)
+Private Sub advancedMediaList_ModifiedDirectory(directoryName As String) Handles advancedMediaList.ModifiedDirectory
 
     ' RunWorkerAsync throws if the worker is still busy, so wait here. DoEvents keeps the UI
     ' pumping so the running job can complete.

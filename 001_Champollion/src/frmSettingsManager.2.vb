@@ -237,10 +237,10 @@ Partial Public Class frmSettingsManager
     ' Rename the current settings
     Private Sub txtTitle_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.Validated
 
-        ' Title modification in settings selection mode : Rename the settings 
-        If mode = 1 Then
+        ' Title modification in settings selection or management mode : Rename the settings 
+        If mode = 1 Or mode = 3 Then
             ' A black title counts as valid. Any other color leads to the retry prompt instead of
-            ' a rename. Renaming happens only in mode 1.
+            ' a rename. Renaming happens in the modes that list the presets, 1 and 3.
             If txtTitle.ForeColor = Color.Black Then
                 Dim newFile As String
 
