@@ -208,6 +208,8 @@ Partial Public Class frmGraphPick
     Private Sub frmGraphPick_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         splMain.Width = Me.Width - 24
         splMain.Height = Me.Height - 94
+        ' The split panels take the new size (Mono sizes them only when it lays the split out).
+        splMain.PerformLayout()
 
         grpExtract.Width = splMain.Panel1.Width - 8
         grpExtract.Height = splMain.Panel1.Height - 8
@@ -596,10 +598,8 @@ Partial Public Class frmGraphPick
         If selectedItem > -1 Then
             curTopItem = lvFields.TopItem.Index
             If (tStripInputFont.Visible) Then
-                ' rtfContent is the string that DrawSubItem renders into rich-text cells, so it
-                ' has to follow every RTF commit.
+                ' The field keeps the RTF, which DrawSubItem renders into its cell.
                 gExtract.fieldsContent(lvFields.Items(selectedItem).Tag) = rtbInput.Rtf
-                rtfContent = rtbInput.Rtf
             Else
                 lvFields.Items(selectedItem).SubItems(2).Text = rtbInput.Text
 
@@ -637,14 +637,15 @@ Partial Public Class frmGraphPick
     Private Sub lvFields_DrawSubItem(sender As Object, e As DrawListViewSubItemEventArgs) Handles lvFields.DrawSubItem
         Dim rtfOrig As Point
 
-        ' Rich-text cells are painted as a bitmap of ITEM_HEIGHT pixels rendered from rtbCopy.
+        ' Rich-text cells are painted as a bitmap of ITEM_HEIGHT pixels rendered from rtbCopy,
+        ' which takes the field's own content (empty until the field is first entered).
         ' When no bitmap is produced, only the background is drawn.
         If (gExtract.fieldsStatus(lvFields.Items(e.ItemIndex).Tag) = GraphicExtractFieldStatus.special_rtf) And (e.ColumnIndex = 2) Then
             e.DrawBackground()
 
             rtfOrig = lvFields.Items(e.ItemIndex).SubItems(e.ColumnIndex).Bounds.Location
             rtbCopy.Width = Me.Width
-            rtbCopy.Rtf = rtfContent
+            rtbCopy.Rtf = gExtract.fieldsContent(lvFields.Items(e.ItemIndex).Tag)
             rtbCopy.BackColor = lvFields.Items(e.ItemIndex).SubItems(e.ColumnIndex).BackColor
             rtfTobmp = RtbToBitmap(rtbCopy, rtbCopy.Width, ITEM_HEIGHT)
 

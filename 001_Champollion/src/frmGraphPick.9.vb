@@ -2,6 +2,16 @@ Partial Public Class frmGraphPick
     Inherits System.Windows.Forms.Form
 
 #Region "Extract"
+    ''' <summary>
+    ''' The layout is made again once the window is up. The first Resize, while the window is
+    ''' built, gives the split less height than its splitter distance, and the split keeps that
+    ''' proportion (Mono): the extract and the fields share its height again, as designed.
+    ''' </summary>
+    Private Sub frmGraphPick_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        splMain.SplitterDistance = (splMain.Height - splMain.SplitterWidth) \ 2
+        frmGraphPick_Resize(sender, e)
+    End Sub
+
     ''' <summary>True while the window holds a picked extract (until Cancel drops it).</summary>
     Public Function HasExtract() As Boolean
         Return Not IsNothing(gExtract.image)

@@ -2,7 +2,7 @@ Imports Champollion
 
 Public Class PdfImportTests
     ''' <summary>A one-page PDF drawing one JPEG image, with a classic cross-reference table.</summary>
-    Private Shared Sub PdfWrite(fileName As String, jpeg() As Byte)
+    Friend Shared Sub PdfWrite(fileName As String, jpeg() As Byte)
         Dim latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
         Dim content As String = "q 24 0 0 16 0 0 cm /Im1 Do Q"
         Dim objects() As String = {"<< /Type /Catalog /Pages 2 0 R >>", "<< /Type /Pages /Kids [3 0 R] /Count 1 >>",
