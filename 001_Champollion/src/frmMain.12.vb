@@ -27,7 +27,7 @@ Private Sub advancedMediaList_ModifiedDirectory(directoryName As String) Handles
         Dim myDirectory As New System.IO.FileInfo(mediaList(0).filePath)
 
         ' Rebuilding can leave mediaList as Nothing, so it is tested again below.
-        MediaListBuild(mediaList, myDirectory.DirectoryName + "\")
+        MediaListBuild(mediaList, myDirectory.DirectoryName + Path.DirectorySeparatorChar)
         If IsNothing(mediaList) Then
             ResetToNoImage()
         Else

@@ -15,8 +15,8 @@ Partial Public Class frmMediaList
     ''' it has changed their folder, the list reads it again and the main window is told.
     ''' </summary>
     Private Sub btnFileManager_Click(sender As Object, e As EventArgs) Handles btnFileManager.Click
-        Dim rows As IEnumerable(Of ListViewItem) = If(lvMedia.SelectedItems.Count > 1, lvMedia.SelectedItems, lvMedia.Items).Cast(Of ListViewItem)()
-        Dim files As List(Of String) = rows.Select(Function(row) CStr(row.Tag)).ToList()
+        Dim rows As IEnumerable = If(lvMedia.SelectedItems.Count > 1, CType(lvMedia.SelectedItems, IEnumerable), lvMedia.Items)
+        Dim files As List(Of String) = rows.Cast(Of ListViewItem).Select(Function(row) CStr(row.Tag)).ToList()
         If files.Count = 0 Then Exit Sub
         Dim folder As String = Path.GetDirectoryName(files(0))
         Using manager As New frmFileManager

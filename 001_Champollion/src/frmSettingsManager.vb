@@ -51,8 +51,9 @@ Partial Public Class frmSettingsManager
 
     Private Sub frmSettingsManager_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not IsNothing(frmMask) Then frmMask.Hide()
-        ' Closing the window counts as Cancel, the same as btnCancel.
-        If e.CloseReason = CloseReason.UserClosing Then answer = MsgBoxResult.Cancel
+        ' Closing the window counts as Cancel, the same as btnCancel. A window that Load, Process
+        ' or Ok hid keeps its answer (Mono closes a dialog once hidden).
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then answer = MsgBoxResult.Cancel
     End Sub
 
     Private Sub frmSettingsManager_Load(sender As Object, e As EventArgs) Handles MyBase.Load

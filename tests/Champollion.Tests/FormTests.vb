@@ -53,32 +53,6 @@ Public Class FormTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub RenameMovesTheFilesAndTheirMarkerFiles()
-        Dim media As String = Path.Combine(folder, "page.png")
-        File.WriteAllText(media, "image")
-        WriteMarkersForMediaFile(media, {New markerItem("Acte")}, False)
-
-        Using manager As New frmFileManager
-            manager.fileList = New List(Of String) From {media}
-            manager.Show()
-            manager.rdFileRename.Checked = True
-            manager.txtPrefix.Text = "new_"
-            manager.btnRenamePreview.PerformClick()
-            While manager.bgwListBuild.IsBusy
-                Application.DoEvents()
-            End While
-            manager.btnDoProcess.PerformClick()
-
-            Dim renamed As String = Path.Combine(folder, "new_1.png")   ' numbered from 1 after the prefix
-            Dim slot As String = ""
-            Assert.True(File.Exists(renamed) And Not File.Exists(media))
-            Assert.True(manager.GetModifiedDirectory())
-            Assert.Contains("picture=" & renamed, File.ReadAllLines(RetrieveMarkerFile(renamed, slot)))
-            RegistrySlotRewrite(renamed, True)
-        End Using
-    End Sub
-
 End Class
 
 Partial Public Class LicenceTests
@@ -192,33 +166,6 @@ Partial Public Class DatabaseTests
         Finally
             mainLanguage = savedLanguage
         End Try
-    End Sub
-
-End Class
-
-Partial Public Class PdfImportTests
-
-    <Fact>
-    Public Sub PdfImportCountsTheImagesOfTheChosenFolder()
-        SetLanguages(languages.english)
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(folder)
-        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
-            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
-            PdfWrite(Path.Combine(folder, "registre.pdf"), ms.ToArray())
-        End Using
-
-        Using import As New frmPdfImport
-            Dim folderNode As TreeNode = import.usrFolders.trvFolders.Nodes.Add(folder, "registre")
-            import.Show()
-            import.usrFolders.trvFolders.SelectedNode = folderNode
-            Dim timeLimit As Date = Now.AddSeconds(10)
-            While (import.lvPdfList.Items.Count = 0 OrElse import.lvPdfList.Items(0).SubItems(1).Text = "?") AndAlso Now < timeLimit
-                Application.DoEvents()
-            End While
-            Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
-        End Using
-        Directory.Delete(folder, True)
     End Sub
 
 End Class

@@ -29,10 +29,13 @@ Public Class MainWindowToolsTests
             If openForm.GetType.Name.Contains("MessageBox") Then openForm.DialogResult = DialogResult.No
             If openForm.GetType.Name.Contains("FileDialog") Then openForm.DialogResult = DialogResult.OK
         Next
-        If Not IsNothing(dialogAction) AndAlso Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then
-            Dim action As Action = dialogAction
+        ' Not while a dialog loads (its Load may let the timer tick before it is up)
+        If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod().Name = "OnLoad") Then Exit Sub
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+        If Not IsNothing(dialogAction) AndAlso Not IsNothing(dialog) Then
+            ' Posted, not run in the tick: the timer then goes on answering the dialog's own messages
+            dialog.BeginInvoke(dialogAction)
             dialogAction = Nothing
-            action()
         End If
     End Sub
 
@@ -40,7 +43,7 @@ Public Class MainWindowToolsTests
         Return MainWindowTests.PumpUntil(done)
     End Function
 
-    ' The main window with an image of the test open: white, a black stroke at (110..129, 90..99).
+    ' The main window with the images of the test (its first open): white, a black stroke at (110..129, 90..99).
     Private Function MainWindowWithImage(ParamArray names() As String) As frmMain
         For Each name As String In names
             Using page As New Bitmap(300, 200)
@@ -53,7 +56,7 @@ Public Class MainWindowToolsTests
         Next
         Dim main As frmMain = MainWindowTests.MainWindow()
         PumpUntil(Function() main.mainLoadSequence = 0)
-        main.LoadNewImage(Path.Combine(folder, names(0)))
+        main.OpenGivenMedia(Path.Combine(folder, names(0)))
         Return main
     End Function
 
@@ -116,6 +119,151 @@ Public Class MainWindowToolsTests
         pick.btnCancel.PerformClick()
         Assert.False(pick.Visible Or pick.HasExtract())
         Assert.True(main.pnlMain.scrollEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub APdfChosenFromTheMainWindowIsPreviewedThenImportedAsPagesAndImages()
+        Dim pdfFile As String = Path.Combine(folder, "registre.pdf"), output As String = Path.Combine(folder, "out")
+        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            PdfImportTests.PdfWrite(pdfFile, ms.ToArray())
+        End Using
+        Directory.CreateDirectory(output)
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        ' The file dialog opens on the PDF (answerTimer answers Open)
+        main.dlgPdfImport.FileName = pdfFile
+        main.btnPdfImport_Essential.PerformClick()
+
+        ' The folder is listed, the file counted then queued: its page and its image
+        Dim import As frmPdfImport = Global.Champollion.My.MyProject.Forms.frmPdfImport
+        Assert.True(PumpUntil(Function() import.trvFilesToBeExtracted.Nodes.Count = 1))
+        Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
+        ' Its preview: the first page, composed by the parser
+        import.lvPdfList.Items(0).Selected = True
+        Assert.Equal(New Point(24, 16), import.pnlMedia.GetImageSize())
+
+        import.chkKeepDestinationPath.Checked = False
+        import.txtDestinationPath.Text = output
+        import.btnImport.PerformClick()
+        ' Done, the queue emptied (the folder then opens through the shell)
+        Assert.True(PumpUntil(Function() Not import.bgwImageExtract.IsBusy AndAlso import.trvFilesToBeExtracted.Nodes.Count = 0))
+        Assert.Equal({"registre_001.jpg", "registre_P001.jpg"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        import.Close()
+    End Sub
+
+    <Fact>
+    Public Sub APresetSavedFromTheImageToolsLoadsBackOntoThem()
+        Dim main As frmMain = MainWindowWithImage("page.png")
+        Dim preset As String = "f23-" & Guid.NewGuid.ToString("N")
+        Dim presetFile As String = Path.Combine(GetDataPath(), "settings", preset & ".set")
+        Dim manager As frmSettingsManager = Global.Champollion.My.MyProject.Forms.frmSettingsManager
+        main.extSlLuminosity.value = 20
+        main.chkInvert.Checked = True
+        Try
+            dialogAction = Sub()
+                               manager.txtTitle.Text = preset
+                               manager.txtDescription.Text = "Lumière du soir"
+                               manager.btnOk.PerformClick()
+                           End Sub
+            main.btnSaveSettings.PerformClick()
+            Assert.StartsWith("Lumière du soir" & Chr(8), File.ReadAllText(presetFile, Text.Encoding.Default))
+
+            main.extSlLuminosity.value = 0
+            main.chkInvert.Checked = False
+            dialogAction = Sub()
+                               manager.lvSettingsList.FindItemWithText(preset).Selected = True
+                               manager.btnLoad.PerformClick()
+                           End Sub
+            main.btnLoadSettings.PerformClick()
+            Assert.Equal({20D, 1D}, {main.extSlLuminosity.value, If(main.chkInvert.Checked, 1D, 0D)})
+            ' The image is processed with them: the white page turns dark
+            Assert.True(PumpUntil(Function() Not main.bGWImgProcess.IsBusy AndAlso main.GetImgProcess().luminosityValue = 40))
+            Assert.True(main.GetImgProcess().videoInvert)
+            Assert.True(PumpUntil(Function() PixelAt(main.pnlMain, 10, 10).R < 128))
+        Finally
+            File.Delete(presetFile)
+            main.extSlLuminosity.value = 0
+            main.chkInvert.Checked = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FilesOfTheMediaListRenamedWithAPrefixAndNumbersKeepTheirMarkers()
+        Dim main As frmMain = MainWindowWithImage("a.png", "b.png")
+        For Each name As String In {"a.png", "b.png"}
+            WriteMarkersForMediaFile(Path.Combine(folder, name), {New markerItem("repère " & name)}, False)
+        Next
+        main.mnuMediaList_All.PerformClick()
+        Dim list As frmMediaList = main.advancedMediaList
+        dialogAction = Sub()
+                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
+                           manager.rdFileRename.Checked = True
+                           manager.txtPrefix.Text = "acte_"
+                           manager.btnRenamePreview.PerformClick()
+                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
+                           manager.btnDoProcess.PerformClick()
+                       End Sub
+        list.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+
+        Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png")}
+        Assert.Equal(renamed, Directory.GetFiles(folder).OrderBy(Function(f) f))
+        For Each name As Integer In {0, 1}
+            Dim slot As String = ""
+            Dim markers As String = File.ReadAllText(RetrieveMarkerFile(renamed(name), slot))
+            Assert.Contains("picture=" & renamed(name), markers)
+            Assert.Contains("repère " & {"a.png", "b.png"}(name), markers)
+            RegistrySlotRewrite(renamed(name), True)
+        Next
+        ' The list and the main window show the new names, the media shown too
+        Assert.Equal({"acte_1.png", "acte_2.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
+        Assert.StartsWith("acte_1.png", main.lblMediaName.Text)
+        list.Hide()
+    End Sub
+
+End Class
+
+Partial Public Class LicenceTests
+
+    <Fact>
+    Public Sub ALanguageAddedInTheDictionaryIsFoundBySearchAndKeepsItsEarlierVersion()
+        SetLanguages(languages.english)
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        ' A licence requested, in its trial: the dictionary adds entries
+        Request(Date.Now)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), kept As String = database & ".f23"
+        File.Copy(database, kept, True)
+        Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
+        Try
+            ' The button shows in developer run mode
+            main.runMode = runModes.developpement
+            main.SetFormLanguage()
+            main.btnVocabulary_Essential.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
+
+            Dim name As String = "zzf" & Guid.NewGuid.ToString("N").Substring(0, 6)
+            dictionary.btnAdd.PerformClick()
+            dictionary.txtLanguageName.Text = name
+            dictionary.btnSaveEntry.PerformClick()
+            dictionary.txtSearch.Text = name
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count = 1 AndAlso dictionary.lvLanguages.Items(0).Text.ToLower = name))
+
+            ' Saved again with notes: the entry as it was stands in its history, as version 1
+            dictionary.lvLanguages.Items(0).Selected = True
+            MainWindowTests.PumpUntil(Function() dictionary.txtLanguageName.Text.ToLower = name)
+            dictionary.rtbNotes.Text = "parlée au nord"
+            dictionary.btnSaveEntry.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvEntryHistory.Items.Count = 1))
+            Assert.Equal({"1", name}, {dictionary.lvEntryHistory.Items(0).Text, dictionary.lvEntryHistory.Items(0).SubItems(2).Text.ToLower})
+        Finally
+            dictionary.Hide()
+            File.Copy(kept, database, True)
+            File.Delete(kept)
+            main.runMode = runModes.release
+            main.SetFormLanguage()
+            mainLicence_V2015 = Nothing
+        End Try
     End Sub
 
 End Class
