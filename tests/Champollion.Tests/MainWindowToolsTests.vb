@@ -8,29 +8,44 @@ Public Class MainWindowToolsTests
     Implements IDisposable
 
     ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-f23-" & Guid.NewGuid.ToString("N"))
-    WithEvents answerTimer As New Timer With {.Interval = 100}
+    Shared answerTimer As Timer
     ''' <summary>What the test does in the next modal window that opens (a dialog of the program).</summary>
     Shared dialogAction As Action
 
     Public Sub New()
         Directory.CreateDirectory(folder)
         SetLanguages(languages.english)
-        answerTimer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        answerTimer.Dispose()
-        dialogAction = Nothing
+        DialogsLeft()
         Directory.Delete(folder, True)
     End Sub
 
-    Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
+    ''' <summary>
+    ''' From now on the program's message boxes are answered No, its file dialogs Open, and dialogAction
+    ''' runs in its next dialog. The timer ticks on the thread that starts it: the test's own.
+    ''' </summary>
+    Friend Shared Sub DialogsAnswered()
+        DialogsLeft()
+        answerTimer = New Timer With {.Interval = 100}
+        AddHandler answerTimer.Tick, AddressOf AnswerTick
+        answerTimer.Start()
+    End Sub
+
+    Friend Shared Sub DialogsLeft()
+        If Not IsNothing(answerTimer) Then answerTimer.Dispose()
+        answerTimer = Nothing
+        dialogAction = Nothing
+    End Sub
+
+    Private Shared Sub AnswerTick(sender As Object, e As EventArgs)
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
             If openForm.GetType.Name.Contains("MessageBox") Then openForm.DialogResult = DialogResult.No
             If openForm.GetType.Name.Contains("FileDialog") Then openForm.DialogResult = DialogResult.OK
         Next
         ' Not while a dialog loads (its Load may let the timer tick before it is up)
-        If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod().Name = "OnLoad") Then Exit Sub
+        If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod()?.Name = "OnLoad") Then Exit Sub
         Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
         If Not IsNothing(dialogAction) AndAlso Not IsNothing(dialog) Then
             ' Posted, not run in the tick: the timer then goes on answering the dialog's own messages
@@ -54,6 +69,7 @@ Public Class MainWindowToolsTests
                 page.Save(Path.Combine(folder, name), Imaging.ImageFormat.Png)
             End Using
         Next
+        DialogsAnswered()
         Dim main As frmMain = MainWindowTests.MainWindow()
         PumpUntil(Function() main.mainLoadSequence = 0)
         main.OpenGivenMedia(Path.Combine(folder, names(0)))
@@ -129,6 +145,7 @@ Public Class MainWindowToolsTests
             PdfImportTests.PdfWrite(pdfFile, ms.ToArray())
         End Using
         Directory.CreateDirectory(output)
+        DialogsAnswered()
         Dim main As frmMain = MainWindowTests.MainWindow()
         ' The file dialog opens on the PDF (answerTimer answers Open)
         main.dlgPdfImport.FileName = pdfFile
@@ -227,6 +244,7 @@ Partial Public Class LicenceTests
     <Fact>
     Public Sub ALanguageAddedInTheDictionaryIsFoundBySearchAndKeepsItsEarlierVersion()
         SetLanguages(languages.english)
+        MainWindowToolsTests.DialogsAnswered()
         Dim main As frmMain = MainWindowTests.MainWindow()
         MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         ' A licence requested, in its trial: the dictionary adds entries
@@ -263,6 +281,7 @@ Partial Public Class LicenceTests
             main.runMode = runModes.release
             main.SetFormLanguage()
             mainLicence_V2015 = Nothing
+            MainWindowToolsTests.DialogsLeft()
         End Try
     End Sub
 
