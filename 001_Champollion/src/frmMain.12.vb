@@ -11,7 +11,7 @@ Private Sub btnDiagnostics_Click(sender As Object, e As System.EventArgs) Handle
     frmMarkersList.ShowDialog()
 End Sub
 
-Private Sub advancedMediaList_ModifiedDirectory(directoryName As String)
+Private Sub advancedMediaList_ModifiedDirectory(directoryName As String) Handles advancedMediaList.ModifiedDirectory
 
     ' RunWorkerAsync throws if the worker is still busy, so wait here. DoEvents keeps the UI
     ' pumping so the running job can complete.
@@ -27,7 +27,7 @@ Private Sub advancedMediaList_ModifiedDirectory(directoryName As String)
         Dim myDirectory As New System.IO.FileInfo(mediaList(0).filePath)
 
         ' Rebuilding can leave mediaList as Nothing, so it is tested again below.
-        MediaListBuild(mediaList, myDirectory.DirectoryName + "\")
+        MediaListBuild(mediaList, myDirectory.DirectoryName + Path.DirectorySeparatorChar)
         If IsNothing(mediaList) Then
             ResetToNoImage()
         Else

@@ -1,0 +1,288 @@
+Imports System.Reflection
+Imports Champollion
+Imports Champollion.modMain
+
+' The pick, PDF import, presets, dictionary and file manager windows as the main window's buttons open them.
+' Message boxes are answered No, the file dialogs Open.
+Public Class MainWindowToolsTests
+    Implements IDisposable
+
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-f23-" & Guid.NewGuid.ToString("N"))
+    Shared answerTimer As Timer
+    ''' <summary>What the test does in the next modal window that opens (a dialog of the program).</summary>
+    Shared dialogAction As Action
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        SetLanguages(languages.english)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DialogsLeft()
+        Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' From now on the program's message boxes are answered No, its file dialogs Open, and dialogAction
+    ''' runs in its next dialog. The timer ticks on the thread that starts it: the test's own.
+    ''' </summary>
+    Friend Shared Sub DialogsAnswered()
+        DialogsLeft()
+        answerTimer = New Timer With {.Interval = 100}
+        AddHandler answerTimer.Tick, AddressOf AnswerTick
+        answerTimer.Start()
+    End Sub
+
+    Friend Shared Sub DialogsLeft()
+        If Not IsNothing(answerTimer) Then answerTimer.Dispose()
+        answerTimer = Nothing
+        dialogAction = Nothing
+    End Sub
+
+    Private Shared Sub AnswerTick(sender As Object, e As EventArgs)
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If openForm.GetType.Name.Contains("MessageBox") Then openForm.DialogResult = DialogResult.No
+            If openForm.GetType.Name.Contains("FileDialog") Then openForm.DialogResult = DialogResult.OK
+        Next
+        ' Not while a dialog loads (its Load may let the timer tick before it is up)
+        If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod()?.Name = "OnLoad") Then Exit Sub
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+        If Not IsNothing(dialogAction) AndAlso Not IsNothing(dialog) Then
+            ' Posted, not run in the tick: the timer then goes on answering the dialog's own messages
+            dialog.BeginInvoke(dialogAction)
+            dialogAction = Nothing
+        End If
+    End Sub
+
+    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+        Return MainWindowTests.PumpUntil(done)
+    End Function
+
+    ' The main window with the images of the test (its first open): white, a black stroke at (110..129, 90..99).
+    Private Function MainWindowWithImage(ParamArray names() As String) As frmMain
+        For Each name As String In names
+            Using page As New Bitmap(300, 200)
+                Using g As Graphics = Graphics.FromImage(page)
+                    g.Clear(Color.White)
+                    g.FillRectangle(Brushes.Black, 110, 90, 20, 10)
+                End Using
+                page.Save(Path.Combine(folder, name), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        DialogsAnswered()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        PumpUntil(Function() main.mainLoadSequence = 0)
+        main.OpenGivenMedia(Path.Combine(folder, names(0)))
+        Return main
+    End Function
+
+    ' A pointer event on an image view, at a point of its image (events go to the inner panel as the mouse sends them).
+    Private Shared Sub Pointer(view As mediaView, kind As String, button As MouseButtons, imagePoint As Point)
+        Dim ratio As Single = view.GetZoomRatio()
+        Dim offset As Point = If(view.zoomMode = mediaView.ZoomAreaMethod.absolute, Point.Empty, view.GetAutoZoomOffset())
+        Dim e As New MouseEventArgs(button, 0, CInt(offset.X + (imagePoint.X + 0.5) * ratio), CInt(offset.Y + (imagePoint.Y + 0.5) * ratio), 0)
+        Assert.Equal(imagePoint, view.GetActualPosition(e.Location))
+        GetType(Control).GetMethod("On" & kind, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view.pnlView, {e})
+    End Sub
+
+    Private Shared Function PixelAt(view As mediaView, x As Integer, y As Integer) As Color
+        Using shown As Bitmap = view.GetBitmapClone()
+            Return shown.GetPixel(x, y)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AZoneDrawnOnTheImageIsPickedAndItsInkErasedThenBroughtBack()
+        Dim main As frmMain = MainWindowWithImage("page.png")
+        ' The menu comes on once the ink map of the image is computed.
+        Assert.True(PumpUntil(Function() main.mnuGraphicPeek.Enabled))
+        main.lblPaperColor.BackColor = Color.White
+        main.lblInkPlain.BackColor = Color.Blue
+        main.mnuGraphicPeek.PerformClick()
+        Dim pick As frmGraphPick = main.graphPick
+        Assert.True(pick.Visible)
+
+        ' A zone drawn with the button held, closed by a move with the button up
+        pick.btnGraphPick.PerformClick()
+        For Each corner As Point In {New Point(100, 80), New Point(139, 80), New Point(139, 109), New Point(100, 109)}
+            Pointer(main.pnlMain, "MouseMove", MouseButtons.Left, corner)
+        Next
+        Pointer(main.pnlMain, "MouseMove", MouseButtons.None, New Point(120, 95))
+        Assert.True(pick.btnGraphMemorize.Enabled)
+        pick.btnGraphMemorize.PerformClick()
+
+        ' The extract is the zone: the stroke at (10..29, 10..19), the paper around it
+        Assert.Equal(New Size(40, 30), pick.pnlExtractView.GetBitmapClone().Size)
+        Assert.Equal({Color.Black.ToArgb(), Color.White.ToArgb()}, {PixelAt(pick.pnlExtractView, 15, 15).ToArgb(), PixelAt(pick.pnlExtractView, 5, 5).ToArgb()})
+
+        ' An erase stroke (right button) over the ink: shown half paper, half page, as the tool mixes them.
+        pick.mnuInkEraseThin.PerformClick()
+        Pointer(pick.pnlExtractView, "MouseDown", MouseButtons.Right, New Point(14, 15))
+        Pointer(pick.pnlExtractView, "MouseMove", MouseButtons.Right, New Point(18, 15))
+        PumpUntil(Function() PixelAt(pick.pnlExtractView, 16, 15).R > 100)
+        Pointer(pick.pnlExtractView, "MouseUp", MouseButtons.Right, New Point(18, 15))
+        Dim erased As Color = PixelAt(pick.pnlExtractView, 16, 15)
+        Assert.Equal({128, 128, 128}, {CInt(erased.R), CInt(erased.G), CInt(erased.B)})
+
+        ' Undo: the inner ink again (its blue over the page); redo: erased again
+        pick.btnUndo.PerformClick()
+        Assert.Equal(Color.FromArgb(0, 0, 128).ToArgb(), PixelAt(pick.pnlExtractView, 16, 15).ToArgb())
+        Assert.Equal(Color.FromArgb(0, 0, 128).ToArgb(), PixelAt(pick.pnlExtractView, 25, 15).ToArgb())
+        pick.btnRedo.PerformClick()
+        Assert.Equal(erased.ToArgb(), PixelAt(pick.pnlExtractView, 16, 15).ToArgb())
+
+        ' Cancel drops the extract; the window hides and the main window's pointer is its own again
+        pick.btnCancel.PerformClick()
+        Assert.False(pick.Visible Or pick.HasExtract())
+        Assert.True(main.pnlMain.scrollEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub APdfChosenFromTheMainWindowIsPreviewedThenImportedAsPagesAndImages()
+        Dim pdfFile As String = Path.Combine(folder, "registre.pdf"), output As String = Path.Combine(folder, "out")
+        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            PdfImportTests.PdfWrite(pdfFile, ms.ToArray())
+        End Using
+        Directory.CreateDirectory(output)
+        DialogsAnswered()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        ' The file dialog opens on the PDF (answerTimer answers Open)
+        main.dlgPdfImport.FileName = pdfFile
+        main.btnPdfImport_Essential.PerformClick()
+
+        ' The folder is listed, the file counted then queued: its page and its image
+        Dim import As frmPdfImport = Global.Champollion.My.MyProject.Forms.frmPdfImport
+        Assert.True(PumpUntil(Function() import.trvFilesToBeExtracted.Nodes.Count = 1))
+        Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
+        ' Its preview: the first page, composed by the parser
+        import.lvPdfList.Items(0).Selected = True
+        Assert.Equal(New Point(24, 16), import.pnlMedia.GetImageSize())
+
+        import.chkKeepDestinationPath.Checked = False
+        import.txtDestinationPath.Text = output
+        import.btnImport.PerformClick()
+        ' Done, the queue emptied (the folder then opens through the shell)
+        Assert.True(PumpUntil(Function() Not import.bgwImageExtract.IsBusy AndAlso import.trvFilesToBeExtracted.Nodes.Count = 0))
+        Assert.Equal({"registre_001.jpg", "registre_P001.jpg"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        import.Close()
+    End Sub
+
+    <Fact>
+    Public Sub APresetSavedFromTheImageToolsLoadsBackOntoThem()
+        Dim main As frmMain = MainWindowWithImage("page.png")
+        Dim preset As String = "f23-" & Guid.NewGuid.ToString("N")
+        Dim presetFile As String = Path.Combine(GetDataPath(), "settings", preset & ".set")
+        Dim manager As frmSettingsManager = Global.Champollion.My.MyProject.Forms.frmSettingsManager
+        main.extSlLuminosity.value = 20
+        main.chkInvert.Checked = True
+        Try
+            dialogAction = Sub()
+                               manager.txtTitle.Text = preset
+                               manager.txtDescription.Text = "Lumière du soir"
+                               manager.btnOk.PerformClick()
+                           End Sub
+            main.btnSaveSettings.PerformClick()
+            Assert.StartsWith("Lumière du soir" & Chr(8), File.ReadAllText(presetFile, Text.Encoding.Default))
+
+            main.extSlLuminosity.value = 0
+            main.chkInvert.Checked = False
+            dialogAction = Sub()
+                               manager.lvSettingsList.FindItemWithText(preset).Selected = True
+                               manager.btnLoad.PerformClick()
+                           End Sub
+            main.btnLoadSettings.PerformClick()
+            Assert.Equal({20D, 1D}, {main.extSlLuminosity.value, If(main.chkInvert.Checked, 1D, 0D)})
+            ' The image is processed with them: the white page turns dark
+            Assert.True(PumpUntil(Function() Not main.bGWImgProcess.IsBusy AndAlso main.GetImgProcess().luminosityValue = 40))
+            Assert.True(main.GetImgProcess().videoInvert)
+            Assert.True(PumpUntil(Function() PixelAt(main.pnlMain, 10, 10).R < 128))
+        Finally
+            File.Delete(presetFile)
+            main.extSlLuminosity.value = 0
+            main.chkInvert.Checked = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FilesOfTheMediaListRenamedWithAPrefixAndNumbersKeepTheirMarkers()
+        Dim main As frmMain = MainWindowWithImage("a.png", "b.png")
+        For Each name As String In {"a.png", "b.png"}
+            WriteMarkersForMediaFile(Path.Combine(folder, name), {New markerItem("repère " & name)}, False)
+        Next
+        main.mnuMediaList_All.PerformClick()
+        Dim list As frmMediaList = main.advancedMediaList
+        dialogAction = Sub()
+                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
+                           manager.rdFileRename.Checked = True
+                           manager.txtPrefix.Text = "acte_"
+                           manager.btnRenamePreview.PerformClick()
+                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
+                           manager.btnDoProcess.PerformClick()
+                       End Sub
+        list.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+
+        Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png")}
+        Assert.Equal(renamed, Directory.GetFiles(folder).OrderBy(Function(f) f))
+        For Each name As Integer In {0, 1}
+            Dim slot As String = ""
+            Dim markers As String = File.ReadAllText(RetrieveMarkerFile(renamed(name), slot))
+            Assert.Contains("picture=" & renamed(name), markers)
+            Assert.Contains("repère " & {"a.png", "b.png"}(name), markers)
+            RegistrySlotRewrite(renamed(name), True)
+        Next
+        ' The list and the main window show the new names, the media shown too
+        Assert.Equal({"acte_1.png", "acte_2.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
+        Assert.StartsWith("acte_1.png", main.lblMediaName.Text)
+        list.Hide()
+    End Sub
+
+End Class
+
+Partial Public Class LicenceTests
+
+    <Fact>
+    Public Sub ALanguageAddedInTheDictionaryIsFoundBySearchAndKeepsItsEarlierVersion()
+        SetLanguages(languages.english)
+        MainWindowToolsTests.DialogsAnswered()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        ' A licence requested, in its trial: the dictionary adds entries
+        Request(Date.Now)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), kept As String = database & ".f23"
+        File.Copy(database, kept, True)
+        Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
+        Try
+            ' The button shows in developer run mode
+            main.runMode = runModes.developpement
+            main.SetFormLanguage()
+            main.btnVocabulary_Essential.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
+
+            Dim name As String = "zzf" & Guid.NewGuid.ToString("N").Substring(0, 6)
+            dictionary.btnAdd.PerformClick()
+            dictionary.txtLanguageName.Text = name
+            dictionary.btnSaveEntry.PerformClick()
+            dictionary.txtSearch.Text = name
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count = 1 AndAlso dictionary.lvLanguages.Items(0).Text.ToLower = name))
+
+            ' Saved again with notes: the entry as it was stands in its history, as version 1
+            dictionary.lvLanguages.Items(0).Selected = True
+            MainWindowTests.PumpUntil(Function() dictionary.txtLanguageName.Text.ToLower = name)
+            dictionary.rtbNotes.Text = "parlée au nord"
+            dictionary.btnSaveEntry.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvEntryHistory.Items.Count = 1))
+            Assert.Equal({"1", name}, {dictionary.lvEntryHistory.Items(0).Text, dictionary.lvEntryHistory.Items(0).SubItems(2).Text.ToLower})
+        Finally
+            dictionary.Hide()
+            File.Copy(kept, database, True)
+            File.Delete(kept)
+            main.runMode = runModes.release
+            main.SetFormLanguage()
+            mainLicence_V2015 = Nothing
+            MainWindowToolsTests.DialogsLeft()
+        End Try
+    End Sub
+
+End Class
