@@ -58,7 +58,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>Montre ou cache la boîte à outils de l'image.</summary>
-    Private Sub btnShowTools_All_Click(sender As Object, e As EventArgs)
+    Private Sub btnShowTools_All_Click(sender As Object, e As EventArgs) Handles btnShowTools_All.Click
         ' Sans image les outils n'ont rien à traiter
         If IsNothing(pnlMain.GetImage()) Then Exit Sub
         pnlTools.Visible = Not pnlTools.Visible

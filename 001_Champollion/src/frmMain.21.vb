@@ -137,9 +137,12 @@ Partial Public Class frmMain
             ChpExtUtils.LogAddEntry("Exception in bGWImgProcess: " & e.Error.Message, 1)
         ElseIf Not IsNothing(e.Result) And Not imgProcessPending Then
             Dim processed() As Byte = DirectCast(e.Result, Byte())
+            ' Le mélange des encres et l'histogramme « après » partent de l'image traitée
+            clonedCache = processed
             pnlMain.SetImageFromCache(processed)
             pnlMain.ImgRefresh()
-            ContrastDisplay(imgProcess)
+            If InkMixIsSet() Then extSlInkMix_ValueChosen(sender, e)
+            ContrastDisplay(workingImgProcess)
             refreshMarkersTimer = 0
 
             Dim histParam As New histoParam

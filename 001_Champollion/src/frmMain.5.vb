@@ -356,6 +356,7 @@ Partial Public Class frmMain
         Else
             chkChromaScaleSymetrize.Visible = False
         End If
+        ChromaScaleDisplay()
         ProcessImageHandle()
     End Sub
     Private Sub mnuCtrSaveAs_Click(sender As Object, e As EventArgs) Handles mnuCtrSaveAs.Click

@@ -308,7 +308,7 @@ Partial Public Class frmMain
 
     ' Settings tab interface
     ' ----------------------
-    Private Sub btnAutoExposure_All_Click(sender As Object, e As EventArgs)
+    Private Sub btnAutoExposure_All_Click(sender As Object, e As EventArgs) Handles btnAutoExposure_All.Click
         btnAutoExposure_Click(sender, e)
     End Sub
     Private Sub btnAutoExposure_Settings_Click(sender As Object, e As EventArgs) Handles btnAutoExposure_Settings.Click

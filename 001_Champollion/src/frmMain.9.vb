@@ -9,7 +9,7 @@ Imports ChpExt
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub HeuristicDebug_findBest(sliceRef As Integer, itemRef As Integer, maxSliceSpan As Integer, maxHorizontalSpan As Integer, targetMode As Integer, targetHeuristic As Single)
+    Private Sub HeuristicDebug_findBest(sliceRef As Integer, itemRef As Integer, maxSliceSpan As Integer, maxHorizontalSpan As Integer, targetMode As Integer, targetHeuristic As Single) Handles HeuristicDebug.findBest
         ' A maxHorizontalSpan of 250 gives a limit of 2.5 on rawDistanceHeuristic.
         Dim maxVerticalSpan As Single = maxHorizontalSpan / 100
         ' These sentinels lie far outside any heuristic value, so the first candidate in range
@@ -95,7 +95,7 @@ Partial Public Class frmMain
         Me.pnlMain.Refresh()
     End Sub
 
-    Private Sub HeuristicDebug_selectionChanged(sliceRef As Integer, itemRef As Integer, sliceNext As Integer, itemNext As Integer)
+    Private Sub HeuristicDebug_selectionChanged(sliceRef As Integer, itemRef As Integer, sliceNext As Integer, itemNext As Integer) Handles HeuristicDebug.selectionChanged
         Dim heuristic As New InkSegmentsHeuristic(subSlices, inkLocatorProcess.inkMap, scriptedLines)
         heuristic.MarkersResetHighLight()
         heuristic.ComputeHeuristic(New Point(sliceRef, itemRef), New Point(sliceNext, itemNext), Nothing, True)
@@ -104,9 +104,34 @@ Partial Public Class frmMain
         refreshMarkersTimer = 0 ' delay next update;
     End Sub
 
-    Private Sub HeuristicDebug_addNewSegment(sliceRef As Integer, itemRef As Integer, sliceNext As Integer, itemNext As Integer)
+    Private Sub HeuristicDebug_addNewSegment(sliceRef As Integer, itemRef As Integer, sliceNext As Integer, itemNext As Integer) Handles HeuristicDebug.addNewSegment
+        ' The next segment joins the written line of the reference one, or both start a new line.
+        Dim heuristic As New InkSegmentsHeuristic(subSlices, inkLocatorProcess.inkMap, scriptedLines)
+        heuristic.ComputeHeuristic(New Point(sliceRef, itemRef), New Point(sliceNext, itemNext), Nothing, False)
+        If IsNothing(heuristic.refSegment) Or IsNothing(heuristic.nextSegment) Then Exit Sub
+        Dim lineId As Integer = heuristic.refSegment.affectedToLine
+        If lineId = 0 Then lineId = If(IsNothing(scriptedLines), 1, UBound(scriptedLines) + 2)
+        If IsNothing(scriptedLines) Then ReDim scriptedLines(lineId - 1)
+        If UBound(scriptedLines) < lineId - 1 Then ReDim Preserve scriptedLines(lineId - 1)
+        If IsNothing(scriptedLines(lineId - 1)) Then scriptedLines(lineId - 1) = New oneScriptedLineItem With {.lineId = lineId}
+        If IsNothing(scriptedLines(lineId - 1).markers) Then scriptedLines(lineId - 1).markers = {heuristic.refSegment}
+        If Array.IndexOf(scriptedLines(lineId - 1).markers, heuristic.nextSegment) < 0 Then
+            ReDim Preserve scriptedLines(lineId - 1).markers(UBound(scriptedLines(lineId - 1).markers) + 1)
+            scriptedLines(lineId - 1).markers(UBound(scriptedLines(lineId - 1).markers)) = heuristic.nextSegment
+        End If
+        heuristic.refSegment.affectedToLine = lineId
+        heuristic.nextSegment.affectedToLine = lineId
+        heuristic.refSegment.linkedToNext = True
+        heuristic.nextSegment.linkedToPrevious = True
+
+        HeuristicDebug.ResultDispaly(heuristic)
+        heuristic.MarkersResetHighLight()
+        heuristic.refSegment.highlight = 1
+        heuristic.nextSegment.highlight = 2
+        refreshMarkersTimer = 0
+        Me.pnlMain.Refresh()
     End Sub
-    Private Sub btnInkEdgeColorModify_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkEdgeColorModify_Click(sender As System.Object, e As System.EventArgs) Handles btnInkEdgeColorModify.Click
         dlgColorDialog.Color = lblInkEdge.BackColor
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             lblInkEdge.BackColor = dlgColorDialog.Color
@@ -117,7 +142,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnPaperColor_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnPaperColor_Click(sender As System.Object, e As System.EventArgs) Handles btnPaperColor.Click
         dlgColorDialog.Color = lblPaperColor.BackColor
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             lblPaperColor.BackColor = dlgColorDialog.Color
@@ -240,11 +265,11 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnShowInkProgress_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnShowInkProgress_Click(sender As System.Object, e As System.EventArgs) Handles btnShowInkProgress.Click
         lstInkProgress.Visible = Not lstInkProgress.Visible
     End Sub
 
-    Private Sub btnInkSettings_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnInkSettings.Click
         InkAdvancedParameters.SetThumbnail(thumbNailBitmap)
         InkAdvancedParameters.Show()
         ' Lets the settings form finish showing before the zoom ratio is set.
@@ -253,12 +278,12 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub btnInkAdvancedSettings_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkAdvancedSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnInkAdvancedSettings.Click
         btnInkSettings_Click(sender, e)
     End Sub
 
 
-    Private Sub extSlInkMix_ValueChosen(sender As Object, e As System.EventArgs)
+    Private Sub extSlInkMix_ValueChosen(sender As Object, e As System.EventArgs) Handles extSlInkMix.ValueChosen
         Dim tempCache As Byte()
         Dim bgColor As Color() = New Color(4) {}
         Dim ratioArray(4) As Single
@@ -335,16 +360,16 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub extSlInkPath_ValueChosen(sender As System.Object, e As System.EventArgs)
+    Private Sub extSlInkPath_ValueChosen(sender As System.Object, e As System.EventArgs) Handles extSlInkPath.ValueChosen
         Me.extSlInkMix_ValueChosen(sender, e)
     End Sub
 
-    Private Sub extSlPaperMix_ValueChosen(sender As Object, e As System.EventArgs)
+    Private Sub extSlPaperMix_ValueChosen(sender As Object, e As System.EventArgs) Handles extSlPaperMix.ValueChosen
         Me.extSlInkMix_ValueChosen(sender, e)
     End Sub
 
 
-    Private Sub btnInkBorderColorModify_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkBorderColorModify_Click(sender As System.Object, e As System.EventArgs) Handles btnInkBorderColorModify.Click
         dlgColorDialog.Color = lblInkBorder.BackColor
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             lblInkBorder.BackColor = dlgColorDialog.Color
@@ -353,7 +378,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnInkPlainColorModify_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkPlainColorModify_Click(sender As System.Object, e As System.EventArgs) Handles btnInkPlainColorModify.Click
         dlgColorDialog.Color = lblInkPlain.BackColor
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             lblInkPlain.BackColor = dlgColorDialog.Color
@@ -362,7 +387,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnInkUnify_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkUnify_Click(sender As System.Object, e As System.EventArgs) Handles btnInkUnify.Click
         ' Border and edge take the plain ink colour, then all three are mirrored to the extended
         ' panel.
         lblInkBorder.BackColor = lblInkPlain.BackColor
@@ -373,7 +398,7 @@ Partial Public Class frmMain
         Me.extSlInkMix_ValueChosen(sender, e)
     End Sub
 
-    Private Sub btnInkShade_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnInkShade_Click(sender As System.Object, e As System.EventArgs) Handles btnInkShade.Click
         Dim Rouge As Integer = lblInkPlain.BackColor.R
         Dim Vert As Integer = lblInkPlain.BackColor.G
         Dim Bleu As Integer = lblInkPlain.BackColor.B
@@ -392,7 +417,7 @@ Partial Public Class frmMain
         Me.extSlInkMix_ValueChosen(sender, e)
     End Sub
 
-    Private Sub InkAdvancedParameters_inkRedo(parameters() As Integer)
+    Private Sub InkAdvancedParameters_inkRedo(parameters() As Integer) Handles InkAdvancedParameters.inkRedo
         Dim slot As String = ""
         Dim paramString As String
         Dim index As Integer
@@ -415,7 +440,7 @@ Partial Public Class frmMain
         InkMapProcessLaunch(parameters)
     End Sub
 
-    Private Sub InkAdvancedParameters_Preview(parameters() As Integer)
+    Private Sub InkAdvancedParameters_Preview(parameters() As Integer) Handles InkAdvancedParameters.Preview
         Dim paramGrd As New ImgProcessParameters
         Dim workingBuffer As Byte()
         Dim imgOffset As Int32
@@ -585,19 +610,19 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub lblInkEdge_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub lblInkEdge_Click(sender As System.Object, e As System.EventArgs) Handles lblInkEdge.Click
         Me.btnInkEdgeColorModify_Click(sender, e)
     End Sub
 
-    Private Sub lblInkBorder_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub lblInkBorder_Click(sender As System.Object, e As System.EventArgs) Handles lblInkBorder.Click
         Me.btnInkBorderColorModify_Click(sender, e)
     End Sub
 
-    Private Sub lblInkPlain_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub lblInkPlain_Click(sender As System.Object, e As System.EventArgs) Handles lblInkPlain.Click
         Me.btnInkPlainColorModify_Click(sender, e)
     End Sub
 
-    Private Sub lblPaperColor_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub lblPaperColor_Click(sender As System.Object, e As System.EventArgs) Handles lblPaperColor.Click
         Me.btnPaperColor_Click(sender, e)
     End Sub
 

@@ -140,7 +140,7 @@ Partial Public Class frmMain
     Dim ctrX As Integer
     Dim ctrY As Integer
     Dim nodeToBeDeleted As Integer
-    Public imgListFakeColors As ImageList
+    Public imgListFakeColors As ImageList = FakeColorsBuild()
 
     Dim mediaDir As String
     ''' <summary>

@@ -572,11 +572,16 @@ Partial Public Class usrImageSettings
     ''' of the picture are filled.
     ''' </summary>
     Public Sub DisplayChromaScale()
+        pctPeriodicScale.Image = ChromaScaleDraw(cmbShadesValue.SelectedIndex, extSlScalePeriod.value, chkChromaScaleSymetrize.Checked, pctPeriodicScale.Size)
+    End Sub
+
+    ''' <summary>The scale of DisplayChromaScale at the given size (the main window draws its own with it).</summary>
+    Friend Shared Function ChromaScaleDraw(scaleIndex As Integer, period As Decimal, symmetrize As Boolean, scaleSize As Size) As Bitmap
 
         ' Needs a selected entry in cmbShadesValue, and the chosen image must be at least 256
         ' pixels wide and 2 pixels high, since row 1 and columns 0 to 255 are read.
-        Dim myBitmap As Bitmap = CType(frmMain.imgListFakeColors.Images(cmbShadesValue.SelectedIndex), System.Drawing.Bitmap)
-        Dim realBitmap As New Bitmap(pctPeriodicScale.Width, pctPeriodicScale.Height)
+        Dim myBitmap As Bitmap = CType(frmMain.imgListFakeColors.Images(scaleIndex), System.Drawing.Bitmap)
+        Dim realBitmap As New Bitmap(scaleSize.Width, scaleSize.Height)
         Using g As Graphics = Graphics.FromImage(realBitmap)
 
             Dim PixelColor As Color
@@ -590,7 +595,7 @@ Partial Public Class usrImageSettings
             reverse = False
 
             For i As Integer = 0 To 255
-                If chkChromaScaleSymetrize.Checked = True Then   ' double
+                If symmetrize = True Then   ' double
                     ' A drop in i1 means it wrapped past 255. With symmetrize on, each wrap flips
                     ' the reading direction, so the scale runs up and then back down instead of
                     ' jumping.
@@ -612,12 +617,11 @@ Partial Public Class usrImageSettings
                 g.DrawLine(myPen, i, 0, i, realBitmap.Height)
                 ' i1 advances by the period modulo 256. With a period of 3, i1 runs 0, 3, ...,
                 ' 255, then 2. A period of 0 repeats the first colour across the whole scale.
-                i1 = Convert.ToInt32((i1 + extSlScalePeriod.value) Mod 256)
+                i1 = Convert.ToInt32((i1 + period) Mod 256)
             Next
-            pctPeriodicScale.Image = realBitmap
         End Using
-
-    End Sub
+        Return realBitmap
+    End Function
 
     Private Sub chkGeometryPreview_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkGeometryPreview.CheckedChanged
         If passiveMode Then Exit Sub
