@@ -388,18 +388,11 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub lblShadeEnlightSelectedColorShow_Click(sender As Object, e As EventArgs) Handles lblShadeEnlightSelectedColorShow.Click
-        dlgColorDialog.Color = lblShadeEnlightSelectedColorShow.BackColor
+    Private Sub lblShadeEnlightSelectedColorShow_Click(sender As Object, e As EventArgs) Handles lblShadeEnlightSelectedColorShow.Click, lblShadeEnlightEnlightColorShow.Click
+        Dim colorLabel As Label = DirectCast(sender, Label)
+        dlgColorDialog.Color = colorLabel.BackColor
         If dlgColorDialog.ShowDialog = DialogResult.OK Then
-            lblShadeEnlightSelectedColorShow.BackColor = dlgColorDialog.Color
-            ProcessImageHandle()
-        End If
-    End Sub
-
-    Private Sub lblShadeEnlightEnlightColorShow_Click(sender As Object, e As EventArgs) Handles lblShadeEnlightEnlightColorShow.Click
-        dlgColorDialog.Color = lblShadeEnlightEnlightColorShow.BackColor
-        If dlgColorDialog.ShowDialog = DialogResult.OK Then
-            lblShadeEnlightEnlightColorShow.BackColor = dlgColorDialog.Color
+            colorLabel.BackColor = dlgColorDialog.Color
             ProcessImageHandle()
         End If
     End Sub
@@ -414,10 +407,9 @@ Partial Public Class frmMain
         ProcessImageHandle()
     End Sub
 
-    ''' <summary>Le prochain clic sur l'image prend la couleur à éclaircir (pnlMain_MouseHovered, mode 1).</summary>
+    ''' <summary>Comme le prélèvement du papier, pour la couleur à éclaircir (pnlMain_MouseHovered, mode 1).</summary>
     Private Sub btnShadeEnlightColorPeek_Click(sender As Object, e As EventArgs) Handles btnShadeEnlightColorPeek.Click
-        pnlMain.Cursor = Cursors.Cross
-        pnlMain.scrollEnabled = False
+        btnInkPeek_Click(sender, e)
         inkPeekMode = 1
     End Sub
 #End Region
