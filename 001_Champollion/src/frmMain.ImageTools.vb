@@ -257,7 +257,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Lumière et couleurs"
-    Private Sub chkInvert_CheckedChanged(sender As Object, e As EventArgs) Handles chkInvert.CheckedChanged
+    Private Sub chkInvert_CheckedChanged(sender As Object, e As EventArgs) Handles chkInvert.CheckedChanged, chkContrastByZones.CheckedChanged
         ProcessImageHandle()
     End Sub
 
@@ -417,10 +417,6 @@ Partial Public Class frmMain
 #Region "Filtres et analyse"
     Private Sub eslEffectRatio_ValueChosen(sender As Object, e As EventArgs) Handles eslEffectRatio.ValueChosen, extSlFilterPasses.ValueChosen,
             extSlAutoLum.ValueChosen, extSlAutoCtr.ValueChosen
-        ProcessImageHandle()
-    End Sub
-
-    Private Sub chkContrastByZones_CheckedChanged(sender As Object, e As EventArgs) Handles chkContrastByZones.CheckedChanged
         ProcessImageHandle()
     End Sub
 

@@ -27,6 +27,8 @@ Public Class ImageToolsTests
     End Sub
 
     Private Function OpenPage() As frmMain
+        ' No file handed over by another run may replace the page while the test works on it
+        ChpExt.ChpExtUtils.RegistrySet("mediaRemote", "")
         Dim main As frmMain = MainWindowTests.MainWindow()
         MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         main.OpenGivenMedia(imageFile)
