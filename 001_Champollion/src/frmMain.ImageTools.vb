@@ -594,7 +594,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub toolSettings_settingsDefault() Handles toolSettings.settingsDefault
-        InvokeOnClick(btnSettingsDefault_Essential, EventArgs.Empty)
+        btnSettingsDefault_All_Click(Me, EventArgs.Empty)
     End Sub
 
     Private Sub toolSettings_tabChanged(tabNumber As Integer) Handles toolSettings.tabChanged
