@@ -880,6 +880,9 @@ Partial Public Class frmMain
         ' image toolbar
         lblAddImage.Text = apiMessages_1942 ' "Ajouter une image"
 
+        ' Les boutons d'aide dont le fichier existe dans cette langue
+        HelpButtonsDisplay()
+
     End Sub
 
 End Class

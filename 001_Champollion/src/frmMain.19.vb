@@ -1,4 +1,4 @@
-Imports System.ComponentModel
+﻿Imports System.ComponentModel
 Imports ChpExt
 
 Partial Public Class frmMain
@@ -56,8 +56,8 @@ Partial Public Class frmMain
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Langue de l'interface : relue ici, car la fenêtre peut être créée avant le démarrage
         InterfaceLanguageSet()
-        SetFormLanguage()
         HelpListBuild()
+        SetFormLanguage()
 
         ' Fenêtres flottantes, cachées ensemble (HideAll, HideAllPush / RestoreAllPop)
         topMostHandle = New TopMostClass(Me)

@@ -1,0 +1,181 @@
+Imports System.Reflection
+Imports Champollion
+Imports Champollion.modMain
+
+' The main window's own events (issue 14), on the window as the program creates it.
+Public Class MainWindowEventsTests
+    Implements IDisposable
+
+    Private Shared ReadOnly openedList As String = Path.Combine(Path.GetTempPath(), "chp-ha-" & Guid.NewGuid.ToString("N"), "opened.txt")
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-ha-" & Guid.NewGuid.ToString("N"))
+    WithEvents answerTimer As New Timer With {.Interval = 50}
+    Dim answer As DialogResult = DialogResult.No
+    ReadOnly asked As New HashSet(Of Form)
+
+    ' An xdg-open of the test's own, first in PATH, that writes down what it was asked to open.
+    Shared Sub New()
+        Dim binFolder As String = Path.GetDirectoryName(openedList)
+        Directory.CreateDirectory(binFolder)
+        Dim script As String = Path.Combine(binFolder, "xdg-open")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & openedList & "'" & vbLf)
+        Process.Start("chmod", "+x '" & script & "'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", binFolder & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        answerTimer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answerTimer.Dispose()
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' Message boxes get the test's answer.
+    Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If openForm.GetType.Name.Contains("MessageBox") Then
+                asked.Add(openForm)
+                openForm.DialogResult = answer
+            End If
+        Next
+    End Sub
+
+    Private Shared Function MainWindow() As frmMain
+        frmMain.InterfaceLanguageSet()
+        Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
+        If Not main.Visible Then main.Show()
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until main.mainLoadSequence = 0 OrElse watch.ElapsedMilliseconds > 10000
+            Application.DoEvents()
+        Loop
+        Return main
+    End Function
+
+    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until done() OrElse watch.ElapsedMilliseconds > 10000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return done()
+    End Function
+
+    ' A file dragged over the window and dropped, as the split container raises it; then the workers
+    ' it starts (links, ink, histograms, image) run to their end.
+    Private Shared Function DropFile(main As frmMain, fileName As String) As DragDropEffects
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {fileName})
+        Dim args As New DragEventArgs(data, 0, 10, 10, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+        For Each raise As String In {"OnDragEnter", "OnDragDrop"}
+            GetType(Control).GetMethod(raise, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.sContMain, {args})
+        Next
+        PumpUntil(Function() Not {main.bgwBuildListOfLinks, main.bgwInkLocator, main.bGWHisto, main.bGWImgProcess}.Any(Function(w) w.IsBusy))
+        Return args.Effect
+    End Function
+
+    Private Function NewText(name As String) As String
+        Dim textFile As String = Path.Combine(folder, name)
+        File.WriteAllText(textFile, "{\rtf1\ansi premiere ligne\par}")
+        Return textFile
+    End Function
+
+    <Fact>
+    Public Sub DroppedImageAndTextOpenAndTheTextFindsItsLinkedImage()
+        Dim imageFile As String = Path.Combine(folder, "page.png")
+        Using page As New Bitmap(120, 80)
+            page.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Dim textFile As String = NewText("acte.rtf")
+        Dim marker As New markerItem("ligne un")
+        marker.linkedToTranscription = textFile
+        WriteMarkersForMediaFile(imageFile, {marker}, False)
+        Try
+            Dim main As frmMain = MainWindow()
+            main.rtfIsDirty = False
+            Assert.Equal(DragDropEffects.Copy, DropFile(main, imageFile))
+            Assert.Equal(New Point(120, 80), main.pnlMain.GetImageSize())
+
+            ' The transcription opens as text, and the links worker lists the image its markers link from
+            DropFile(main, textFile)
+            Assert.Equal(textFile, rtfFileName)
+            Assert.True(main.btnOpenMatchingMedia.Enabled)
+            Assert.Equal({imageFile}, main.listOfImages)
+        Finally
+            RegistrySlotRewrite(imageFile, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpButtonsShowWhenTheirFileExistsAndOpenIt()
+        Dim main As frmMain = MainWindow()
+        Assert.True(main.btnHelp1.Available)
+        main.btnHelp1.PerformClick()
+        main.btnHelp.PerformClick()
+        Dim prefix As String = GetLanguagePrefix()
+        For Each helpFile In {prefix & "-0020.pdf", prefix & "-0038.pdf"}
+            Assert.True(PumpUntil(Function() File.Exists(openedList) AndAlso File.ReadAllText(openedList).Contains(Path.Combine(GetHelpPath(), helpFile))))
+        Next
+
+        ' A help file missing in the interface's language hides its button
+        helpList.Remove(prefix & "-0020.pdf")
+        main.HelpButtonsDisplay()
+        Assert.False(main.btnHelp1.Available)
+        HelpListBuild()
+        main.HelpButtonsDisplay()
+    End Sub
+
+    <Fact>
+    Public Sub LanguageChosenInTheOptionsRelabelsTheMenus()
+        Dim main As frmMain = MainWindow()
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Dim frenchLabel As String = main.mnuWebSite.Text
+        Dim languagePage As Integer = -1
+        Dim labels() As String = Nothing
+        Using tick As New Timer With {.Interval = 50}
+            AddHandler tick.Tick, Sub()
+                                      If Not report.Visible Then Exit Sub
+                                      tick.Stop()
+                                      languagePage = report.tabMain.SelectedIndex
+                                      GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(report.ubstEnglish, {EventArgs.Empty})
+                                      labels = {main.mnuLanguage.Text, main.mnuWebSite.Text}
+                                      report.btnMainCancel.PerformClick()
+                                  End Sub
+            tick.Start()
+            main.mnuLanguage.PerformClick()
+        End Using
+        Assert.Equal(0, languagePage)
+        Assert.Equal({"Language", "Web site of Champollion 2.0"}, labels)
+        ' Cancel puts the language back; the window and its timer go on
+        Assert.Equal(frenchLabel, main.mnuWebSite.Text)
+        Assert.True(main.tmrMain.Enabled And main.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWithUnsavedTextAsksFirstThenSavesIt()
+        Dim main As frmMain = MainWindow()
+        main.rtfIsDirty = False
+        Dim textFile As String = NewText("notes.rtf")
+        DropFile(main, textFile)
+        main.sContMain.Panel2.Controls.Find("rtfExtTranscript", False)(0).Text &= " et la suite"
+        main.rtfIsDirty = True
+
+        ' Cancel keeps the window and the text as they are
+        answer = DialogResult.Cancel
+        main.Close()
+        Assert.Single(asked)
+        Assert.False(main.IsDisposed)
+        Assert.True(main.rtfIsDirty)
+
+        ' Yes saves the text before the window closes (kept open here: the other tests share it)
+        answer = DialogResult.Yes
+        Dim keepOpen As FormClosingEventHandler = Sub(s, e) e.Cancel = True
+        AddHandler main.FormClosing, keepOpen
+        main.Close()
+        RemoveHandler main.FormClosing, keepOpen
+        Assert.Equal(2, asked.Count)
+        Assert.False(main.rtfIsDirty)
+        Assert.Contains("et la suite", File.ReadAllText(textFile))
+    End Sub
+
+End Class
