@@ -16,7 +16,7 @@ Public Class DialogTests
         modLanguages.SetLanguages(modLanguages.languages.french)
     End Sub
 
-    Private Shared Function WasOpened(fileName As String) As Boolean
+    Friend Shared Function WasOpened(fileName As String) As Boolean
         For i As Integer = 1 To 50
             If File.Exists(openedList) AndAlso File.ReadAllText(openedList).Contains(fileName) Then Return True
             Threading.Thread.Sleep(100)

@@ -6,21 +6,10 @@ Imports Champollion.modMain
 Public Class MainWindowEventsTests
     Implements IDisposable
 
-    Private Shared ReadOnly openedList As String = Path.Combine(Path.GetTempPath(), "chp-ha-" & Guid.NewGuid.ToString("N"), "opened.txt")
     ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-ha-" & Guid.NewGuid.ToString("N"))
     WithEvents answerTimer As New Timer With {.Interval = 50}
     Dim answer As DialogResult = DialogResult.No
     ReadOnly asked As New HashSet(Of Form)
-
-    ' An xdg-open of the test's own, first in PATH, that writes down what it was asked to open.
-    Shared Sub New()
-        Dim binFolder As String = Path.GetDirectoryName(openedList)
-        Directory.CreateDirectory(binFolder)
-        Dim script As String = Path.Combine(binFolder, "xdg-open")
-        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & openedList & "'" & vbLf)
-        Process.Start("chmod", "+x '" & script & "'").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", binFolder & ":" & Environment.GetEnvironmentVariable("PATH"))
-    End Sub
 
     Public Sub New()
         Directory.CreateDirectory(folder)
@@ -42,24 +31,15 @@ Public Class MainWindowEventsTests
         Next
     End Sub
 
+    ' The window as the program makes it (MainWindowTests), its start-up done.
     Private Shared Function MainWindow() As frmMain
-        frmMain.InterfaceLanguageSet()
-        Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
-        If Not main.Visible Then main.Show()
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until main.mainLoadSequence = 0 OrElse watch.ElapsedMilliseconds > 10000
-            Application.DoEvents()
-        Loop
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        PumpUntil(Function() main.mainLoadSequence = 0)
         Return main
     End Function
 
     Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until done() OrElse watch.ElapsedMilliseconds > 10000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return done()
+        Return MainWindowTests.PumpUntil(done)
     End Function
 
     ' A file dragged over the window and dropped, as the split container raises it; then the workers
@@ -108,14 +88,15 @@ Public Class MainWindowEventsTests
 
     <Fact>
     Public Sub HelpButtonsShowWhenTheirFileExistsAndOpenIt()
+        ' DialogTests' xdg-open, first in PATH, writes down what it was asked to open
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(DialogTests).TypeHandle)
         Dim main As frmMain = MainWindow()
         Assert.True(main.btnHelp1.Available)
         main.btnHelp1.PerformClick()
         main.btnHelp.PerformClick()
         Dim prefix As String = GetLanguagePrefix()
-        For Each helpFile In {prefix & "-0020.pdf", prefix & "-0038.pdf"}
-            Assert.True(PumpUntil(Function() File.Exists(openedList) AndAlso File.ReadAllText(openedList).Contains(Path.Combine(GetHelpPath(), helpFile))))
-        Next
+        Assert.True(DialogTests.WasOpened(Path.Combine(GetHelpPath(), prefix & "-0020.pdf")))
+        Assert.True(DialogTests.WasOpened(Path.Combine(GetHelpPath(), prefix & "-0038.pdf")))
 
         ' A help file missing in the interface's language hides its button
         helpList.Remove(prefix & "-0020.pdf")
@@ -129,7 +110,7 @@ Public Class MainWindowEventsTests
     Public Sub LanguageChosenInTheOptionsRelabelsTheMenus()
         Dim main As frmMain = MainWindow()
         Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
-        Dim frenchLabel As String = main.mnuWebSite.Text
+        Dim labelBefore As String = main.mnuWebSite.Text
         Dim languagePage As Integer = -1
         Dim labels() As String = Nothing
         Using tick As New Timer With {.Interval = 50}
@@ -147,7 +128,7 @@ Public Class MainWindowEventsTests
         Assert.Equal(0, languagePage)
         Assert.Equal({"Language", "Web site of Champollion 2.0"}, labels)
         ' Cancel puts the language back; the window and its timer go on
-        Assert.Equal(frenchLabel, main.mnuWebSite.Text)
+        Assert.Equal(labelBefore, main.mnuWebSite.Text)
         Assert.True(main.tmrMain.Enabled And main.Enabled)
     End Sub
 

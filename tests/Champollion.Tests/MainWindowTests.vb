@@ -4,7 +4,7 @@ Public Class MainWindowTests
 
     ' The main window as the program makes it: the start-up sets the interface language, then the
     ' default instance is created and shown (My.MyApplication.OnCreateMainForm, Run).
-    Private Shared Function MainWindow() As frmMain
+    Friend Shared Function MainWindow() As frmMain
         frmMain.InterfaceLanguageSet()
         Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
         If Not main.Visible Then main.Show()
@@ -12,7 +12,7 @@ Public Class MainWindowTests
     End Function
 
     ' Lets the window's timers and workers run until done is true (10 s at most).
-    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+    Friend Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do Until done() OrElse watch.ElapsedMilliseconds > 10000
             Application.DoEvents()
