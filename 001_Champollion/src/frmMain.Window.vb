@@ -187,8 +187,6 @@ Partial Public Class frmMain
         frmIncidentReport.SetTab(thisTab)
         frmIncidentReport.LicenceInitialize(mainLicence_V2015)
         frmIncidentReport.ShowDialog()
-        ' La fenêtre des options se referme en se cachant : Mono laisse alors cette fenêtre désactivée
-        Enabled = True
         RestoreTopMost()
         tmrMain.Enabled = True
     End Sub
