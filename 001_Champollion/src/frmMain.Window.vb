@@ -241,6 +241,10 @@ Partial Public Class frmMain
     Private Sub mnuAutoSetting_Click(sender As Object, e As EventArgs) Handles mnuAutoSetting.Click
         btnAutoExposure_Click(sender, e)
     End Sub
+
+    Private Sub mnuSettingsCancel_Click(sender As Object, e As EventArgs) Handles mnuSettingsCancel.Click
+        btnSettingsDefault_All_Click(sender, e)
+    End Sub
 #End Region
 
 End Class
