@@ -89,22 +89,27 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Images liées à la transcription ouverte : celles des emplacements du registre (media\NNNNNN)
-    ''' dont les repères la désignent, ou qui portent son nom (le lien implicite).
+    ''' qui portent son nom (le lien implicite) ou dont les repères (le fichier de l'emplacement) la
+    ''' désignent.
     ''' </summary>
     Private Sub bgwBuildListOfLinks_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgwBuildListOfLinks.DoWork
         Dim thisText As String = rtfFileName
         Dim links As New List(Of String)
-        If thisText <> noTranscription Then
-            Dim slot As Integer = 1
-            Dim mediaFile As String = CStr(ChpExtUtils.RegistryFileSlotRead(slot, "file", ""))
-            While mediaFile <> ""
-                If mediaFile <> "<free>" AndAlso FindMatchingTranscription(mediaFile, False).Contains(thisText, StringComparer.OrdinalIgnoreCase) Then
-                    links.Add(mediaFile)
+        Dim slot As Integer = 1
+        Dim mediaFile As String = CStr(ChpExtUtils.RegistryFileSlotRead(slot, "file", ""))
+        While mediaFile <> "" And thisText <> noTranscription
+            If mediaFile <> "<free>" Then
+                Dim markers() As markerItem = Nothing
+                Dim markerFile As String = CStr(ChpExtUtils.RegistryFileSlotRead(slot, "marker", ""))
+                Dim linked As Boolean = String.Compare(Path.ChangeExtension(mediaFile, ".rtf"), thisText, True) = 0
+                If Not linked AndAlso markerFile <> "" AndAlso File.Exists(markerFile) AndAlso MarkersReadFromFile(markers, markerFile, True) AndAlso Not IsNothing(markers) Then
+                    linked = FindAllLinkedTranscriptions(mediaFile, markers).Contains(thisText, StringComparer.OrdinalIgnoreCase)
                 End If
-                slot += 1
-                mediaFile = CStr(ChpExtUtils.RegistryFileSlotRead(slot, "file", ""))
-            End While
-        End If
+                If linked Then links.Add(mediaFile)
+            End If
+            slot += 1
+            mediaFile = CStr(ChpExtUtils.RegistryFileSlotRead(slot, "file", ""))
+        End While
         listOfImages = links
     End Sub
 
