@@ -47,7 +47,7 @@ Public Class quadrilateralSelection
     End Function
 
     ' Projective map of the unit square onto the vertices (Heckbert) : x = (a u + b v + c) / (g u + h v + 1)
-    Private Function SquareToQuad() As Double()
+    Friend Function SquareToQuad() As Double()
         Dim x0 As Double = vertices(0).X, y0 As Double = vertices(0).Y, x1 As Double = vertices(1).X, y1 As Double = vertices(1).Y
         Dim x2 As Double = vertices(2).X, y2 As Double = vertices(2).Y, x3 As Double = vertices(3).X, y3 As Double = vertices(3).Y
         Dim sx As Double = x0 - x1 + x2 - x3, sy As Double = y0 - y1 + y2 - y3

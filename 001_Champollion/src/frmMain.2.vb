@@ -75,6 +75,8 @@ Partial Public Class frmMain
 
             Call FileNamesUpdate(-1, rtfFileName)
             lblAddImage.Visible = False
+            ' The geometry of the previous picture is left (see btnGeometryCancel below)
+            If geometryModeOn Then ExitGeometryMode()
 
             ' A quick open skips disabling the media controls, so they keep their state while the
             ' new image loads.

@@ -168,6 +168,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UndoRedoButtonsUpdate()
+        ' En géométrie, les boutons suivent les étapes de la géométrie
+        If geometryModeOn Then GeometryUndoButtonsUpdate() : Exit Sub
         Dim canUndo As Boolean = Not IsNothing(imgProcessHistory) AndAlso imgProcessHistoryIndex > 0
         Dim canRedo As Boolean = Not IsNothing(imgProcessHistory) AndAlso imgProcessHistoryIndex < imgProcessHistory.Count - 1
         btnUndo.Enabled = canUndo
@@ -279,11 +281,14 @@ Partial Public Class frmMain
         If Not IsNothing(pctGeometryPreview.Image) Then pctGeometryPreview.Image.Dispose()
         pctGeometryPreview.Image = canvas
         pctGeometryPreview.Visible = True
+        GeometryUndoButtonsUpdate()
     End Sub
 
     ''' <summary>Quitte la géométrie : l'aperçu et la comparaison se referment, l'onglet précédent revient.</summary>
     Private Sub ExitGeometryMode()
         geometryModeOn = False
+        TrapezeSelectionEnd()
+        UndoRedoButtonsUpdate()
         btnGeometrySave.Enabled = False
         btnGeometrySaveAs.Enabled = False
         btnGeometryUndo.Enabled = False

@@ -22,6 +22,7 @@ Partial Public Class frmMain
         End If
         dlgPageSetup.Document = prnMainPrintDocument
         dlgPrint.Document = prnMainPrintDocument
+        PrintImagePrepare()
     End Sub
 
     ''' <summary>Aperçu avant impression de l'image (le même que celui du menu Image).</summary>
@@ -31,7 +32,7 @@ Partial Public Class frmMain
 
     ''' <summary>Imprime la transcription sur l'imprimante choisie.</summary>
     Private Sub mnuTranscriptPrint_Click(sender As Object, e As EventArgs)
-        If rtfFileName = noTranscription And rtfExtTranscript.TextLength = 0 Then Exit Sub
+        If whatToPrint = 2 And rtfFileName = noTranscription And rtfExtTranscript.TextLength = 0 Then Exit Sub
         HideAllTopMost()
         Try
             If dlgPrint.ShowDialog() = DialogResult.OK Then

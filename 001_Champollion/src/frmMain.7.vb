@@ -13,7 +13,7 @@ Partial Public Class frmMain
 
     ' Media File print preview
     ' ------------------------
-    Private Sub mnuMediaPrintPreview_Click(sender As Object, e As EventArgs)
+    Private Sub mnuMediaPrintPreview_Click(sender As Object, e As EventArgs) Handles mnuMediaPrintPreview.Click
         ' Document setup
         btnPrintDocument_All_Click(sender, e)
 
@@ -32,7 +32,7 @@ Partial Public Class frmMain
 
     ' Transcription print setup
     ' ------------------
-    Private Sub mnuTranscriptionPageSetup_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTranscriptionPageSetup_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionPageSetup.Click
         ' Call the commune sub
         btnPrintDialog_Click(sender, e)
 
@@ -40,7 +40,7 @@ Partial Public Class frmMain
         mnuTranscriptPageSetup_Click(sender, e)
     End Sub
     ' Transcription print preview
-    Private Sub mnuTranscriptionPrintPreview_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTranscriptionPrintPreview_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionPrintPreview.Click
         ' Call the commune sub
         btnPrintDialog_Click(sender, e)
 
@@ -49,7 +49,7 @@ Partial Public Class frmMain
     End Sub
 
     ' Transcription print
-    Private Sub mnuTranscriptionPrint_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionPrint.Click
+    Private Sub mnuTranscriptionPrint_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionPrintPrint.Click
         ' Call the commune sub
         btnPrintDialog_Click(sender, e)
 
@@ -102,10 +102,12 @@ Partial Public Class frmMain
 
     ' Print
     Private Sub btnPrintDialog_Essential_ButtonClick(sender As Object, e As EventArgs) Handles btnPrintDialog_Essential.Click
+        btnPrintDialog_Click(sender, e)
         mnuPrintPreview_Click(sender, e)
     End Sub
     Private Sub btnPrintDialog_All_ButtonClick(sender As Object, e As EventArgs) Handles btnPrintDialog_All.ButtonClick
         ' Both print buttons open the shared print preview.
+        btnPrintDialog_Click(sender, e)
         mnuPrintPreview_Click(sender, e)
     End Sub
 

@@ -648,10 +648,9 @@ Partial Public Class frmMain
             frmDocumentInfo.HeaderPreview()
 
             thisPrintPreview.SetPrintDocument(prnMainPrintDocument, 233)
-            ' The form is shown once so GetFlags can be read. It is then hidden because ShowDialog
-            ' fails on a form that is already visible.
+            ' GetFlags reads the option buttons, so the form is not shown first: shown then
+            ' hidden, it could no longer be closed once shown as a dialog (Mono).
             If thisPrintPreview.Visible = False Then
-                thisPrintPreview.Show()
                 printFlags = thisPrintPreview.GetFlags
             End If
             Me.Cursor = hCursor

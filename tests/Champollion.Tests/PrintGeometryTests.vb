@@ -1,0 +1,215 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports Champollion
+
+' Printing (issue 15) and geometry (issue 19) of the main window, through its buttons and menus.
+Public Class PrintGeometryTests
+    Implements IClassFixture(Of PrinterFixture)
+
+    Private Shared Function MainWindow() As frmMain
+        frmMain.InterfaceLanguageSet()
+        Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
+        If Not main.Visible Then main.Show()
+        PumpUntil(Function() main.mainLoadSequence = 0)
+        Return main
+    End Function
+
+    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until done() OrElse watch.ElapsedMilliseconds > 20000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return done()
+    End Function
+
+    ' The geometry tab of the tools, chosen as the user does, on a new image
+    Private Shared Function GeometryTab(imageFile As String) As frmMain
+        Dim main As frmMain = MainWindow()
+        main.LoadNewImage(imageFile)
+        Settle(main)
+        main.tabTools.SelectedTab = main.tabGeometry
+        Application.DoEvents()
+        Assert.True(main.btnSymetryH.CanSelect)
+        Return main
+    End Function
+
+    ' The window's workers done (their ends come back to the test's context, which waits for them)
+    Private Shared Sub Settle(main As frmMain)
+        Assert.True(PumpUntil(Function() Not (main.bGWImgProcess.IsBusy Or main.bgwInkLocator.IsBusy Or main.bGWHisto.IsBusy Or
+                                              main.bgwPrintSetup.IsBusy Or main.bgwGeometry.IsBusy Or main.bgwBuildListOfLinks.IsBusy)))
+    End Sub
+
+    Private Shared Function PrivateField(main As frmMain, name As String) As Object
+        Return GetType(frmMain).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main)
+    End Function
+
+    ' Clicks an item that opens the print preview, and closes the preview once it is up.
+    Private Shared Sub ClickThroughPreview(main As frmMain, item As ToolStripItem)
+        Using tick As New Timer With {.Interval = 100}
+            AddHandler tick.Tick, Sub()
+                                      If main.thisPrintPreview.Modal Then
+                                          tick.Stop()
+                                          main.thisPrintPreview.Close()
+                                      End If
+                                  End Sub
+            tick.Start()
+            item.PerformClick()
+        End Using
+    End Sub
+
+    ' What the printer gets: the pages the main document draws, as images (hundredths of an inch).
+    Private Shared Function PrintedPages(main As frmMain) As Bitmap()
+        Dim controller As New PreviewPrintController
+        Dim previous As PrintController = main.prnMainPrintDocument.PrintController
+        main.prnMainPrintDocument.PrintController = controller
+        main.prnMainPrintDocument.Print()
+        main.prnMainPrintDocument.PrintController = previous
+        Return controller.GetPreviewPageInfo().Select(Function(p) New Bitmap(p.Image)).ToArray()
+    End Function
+
+    Private Shared Function CountPixels(page As Bitmap, area As Rectangle, test As Func(Of Color, Boolean)) As Integer
+        Dim found As Integer = 0
+        For y As Integer = area.Top To area.Bottom - 1 Step 2
+            For x As Integer = area.Left To area.Right - 1 Step 2
+                If test(page.GetPixel(x, y)) Then found += 1
+            Next
+        Next
+        Return found
+    End Function
+
+    Private Shared Function NewImage(width As Integer, height As Integer, draw As Action(Of Graphics)) As String
+        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".png")
+        Using picture As New Bitmap(width, height)
+            Using g As Graphics = Graphics.FromImage(picture)
+                g.Clear(Color.White)
+                draw(g)
+            End Using
+            picture.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Return imageFile
+    End Function
+
+    <Fact>
+    Public Sub TranscriptionPrintsOnTwoPagesUnderTheDocumentHeader()
+        ' 70 blue lines of 14 points: more than a page
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim lines As String = String.Join("", Enumerable.Range(1, 70).Select(Function(i) "ligne " & i & "\par "))
+        File.WriteAllText(textFile, "{\rtf1\ansi{\colortbl;\red0\green0\blue255;}\cf1\fs28 " & lines & "}")
+        Dim main As frmMain = MainWindow()
+        ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
+        Assert.True(PumpUntil(Function() modMain.rtfFileName = textFile))
+
+        ' The Transcription menu's preview chooses the transcription and builds the header
+        ClickThroughPreview(main, main.mnuTranscriptionPrintPreview)
+        Assert.Contains(Path.GetFileNameWithoutExtension(textFile), Global.Champollion.My.MyProject.Forms.frmDocumentInfo.rtfPreview.Text)
+
+        Dim pages() As Bitmap = PrintedPages(main)
+        Assert.Equal(2, pages.Length)
+        Dim isBlue As Func(Of Color, Boolean) = Function(c) c.B > 150 And c.R < 100 And c.G < 100
+        Dim isBlack As Func(Of Color, Boolean) = Function(c) c.R < 60 And c.G < 60 And c.B < 60
+        Dim header As New Rectangle(100, 100, 627, 60)
+        ' The header in black on the first page only, the text in blue on both
+        Assert.True(CountPixels(pages(0), header, isBlack) > 20)
+        Assert.True(CountPixels(pages(0), New Rectangle(100, 160, 627, 800), isBlue) > 200)
+        Assert.Equal(0, CountPixels(pages(1), New Rectangle(100, 100, 627, 969), isBlack))
+        Assert.True(CountPixels(pages(1), New Rectangle(100, 100, 627, 200), isBlue) > 50)
+        ' Line numbers in the left margin
+        Assert.True(CountPixels(pages(1), New Rectangle(40, 100, 60, 200), Function(c) c.R < 200 And c.R = c.B) > 10)
+        Settle(main)
+        File.Delete(textFile)
+    End Sub
+
+    <Fact>
+    Public Sub MediaPrintsScaledToThePage()
+        ' Left half blue, right half red, 16 x 10 inches: it is shrunk to the page, centred
+        Dim imageFile As String = NewImage(1600, 1000, Sub(g)
+                                                           g.FillRectangle(Brushes.Blue, 0, 0, 800, 1000)
+                                                           g.FillRectangle(Brushes.Red, 800, 0, 800, 1000)
+                                                       End Sub)
+        Dim main As frmMain = MainWindow()
+        main.LoadNewImage(imageFile)
+        Settle(main)
+        ClickThroughPreview(main, main.mnuMediaPrintPreview)
+
+        Dim pages() As Bitmap = PrintedPages(main)
+        Assert.Single(pages)
+        ' 627 wide in the margins, so 392 high, from 388 to 780
+        Dim page As Bitmap = pages(0)
+        Assert.Equal(Color.Blue.ToArgb(), page.GetPixel(105, 584).ToArgb())
+        Assert.Equal(Color.Blue.ToArgb(), page.GetPixel(410, 400).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), page.GetPixel(420, 770).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), page.GetPixel(722, 584).ToArgb())
+        For Each outside As Point In {New Point(413, 370), New Point(413, 800), New Point(735, 584)}
+            Assert.Equal(Color.White.ToArgb(), page.GetPixel(outside.X, outside.Y).ToArgb())
+        Next
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <Fact>
+    Public Sub HorizontalSymmetryMirrorsImageAndMarkersAndUndoBringsThemBack()
+        Dim imageFile As String = NewImage(300, 200, Sub(g) g.FillRectangle(Brushes.Red, 0, 0, 100, 200))
+        Dim marker As New modMain.markerItem("repère")
+        marker.location = New Point(20, 30)
+        modMain.WriteMarkersForMediaFile(imageFile, {marker}, False)
+        Dim main As frmMain = GeometryTab(imageFile)
+        Dim shownMarker As Func(Of Point) = Function() DirectCast(PrivateField(main, "translatedMarkers"), modMain.markerItem())(0).location
+
+        main.btnSymetryH.PerformClick()
+        Using mirrored As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.Equal(Color.Red.ToArgb(), mirrored.GetPixel(250, 50).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), mirrored.GetPixel(50, 50).ToArgb())
+        End Using
+        Assert.Equal(New Point(279, 30), shownMarker())
+        Assert.True(main.btnUndo.Enabled)
+
+        main.btnUndo.PerformClick()
+        Using back As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.Equal(Color.Red.ToArgb(), back.GetPixel(50, 50).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), back.GetPixel(250, 50).ToArgb())
+        End Using
+        Assert.Equal(New Point(20, 30), shownMarker())
+        Assert.False(main.btnUndo.Enabled)
+
+        ' Redo steps forward again; cancel goes back to the original for good
+        main.btnRedo.PerformClick()
+        Assert.Equal(New Point(279, 30), shownMarker())
+        main.btnGeometryCancel.PerformClick()
+        Assert.Equal(New Point(20, 30), shownMarker())
+        Assert.False(main.btnRedo.Enabled)
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <Fact>
+    Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
+        ' A red trapezoid, wider at the bottom, on white
+        Dim corners() As Point = {New Point(120, 40), New Point(280, 40), New Point(360, 260), New Point(40, 260)}
+        Dim imageFile As String = NewImage(400, 300, Sub(g) g.FillPolygon(Brushes.Red, corners))
+        Dim main As frmMain = GeometryTab(imageFile)
+
+        ' First click puts a quadrilateral on the image; its corners are dragged onto the trapezoid's
+        main.btnTrapeze.PerformClick()
+        Dim selector As graphicSelector = DirectCast(PrivateField(main, "gSelector"), graphicSelector)
+        Assert.Equal(4, selector.vertices.Count)
+        selector.vertices = corners.ToList()
+        main.btnTrapeze.PerformClick()
+        Assert.True(PumpUntil(Function() Not main.bgwGeometry.IsBusy AndAlso main.btnTrapeze.Enabled))
+
+        Using corrected As Bitmap = main.pnlCompare.GetBitmapClone()
+            ' Sides of 160 and 320 wide, 233 high: a rectangle 240 x 233, red to its edges
+            Assert.InRange(corrected.Width, 238, 242)
+            Assert.InRange(corrected.Height, 231, 235)
+            For Each inside As Point In {New Point(4, 4), New Point(corrected.Width - 5, 4), New Point(4, corrected.Height - 5),
+                                         New Point(corrected.Width - 5, corrected.Height - 5), New Point(corrected.Width \ 2, corrected.Height \ 2)}
+                Dim c As Color = corrected.GetPixel(inside.X, inside.Y)
+                Assert.True(c.R > 200 And c.G < 60 And c.B < 60, inside.ToString() & " " & c.ToString())
+            Next
+        End Using
+        Assert.Null(PrivateField(main, "gSelector"))
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+End Class
