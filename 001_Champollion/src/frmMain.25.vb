@@ -10,6 +10,7 @@ Partial Public Class frmMain
     Private Sub btnPrintDialog_Click(sender As Object, e As EventArgs)
         whatToPrint = 2
         prnMainPrintDocument.DocumentName = If(rtfFileName = noTranscription, appName, Path.GetFileName(rtfFileName))
+        PrinterRefresh()
         dlgPageSetup.Document = prnMainPrintDocument
         dlgPrint.Document = prnMainPrintDocument
     End Sub
@@ -20,6 +21,7 @@ Partial Public Class frmMain
         If Not IsNothing(mediaList) AndAlso mediaIndex >= 0 AndAlso mediaIndex <= UBound(mediaList) Then
             prnMainPrintDocument.DocumentName = Path.GetFileName(mediaList(mediaIndex).filePath)
         End If
+        PrinterRefresh()
         dlgPageSetup.Document = prnMainPrintDocument
         dlgPrint.Document = prnMainPrintDocument
         PrintImagePrepare()

@@ -89,6 +89,16 @@ Partial Public Class frmMain
 
 #Region "Impression : préparation"
     ''' <summary>
+    ''' Mono fixe l'imprimante du document (et de sa mise en page) à sa création : sans imprimante
+    ''' alors, il prend celle qui a été installée depuis.
+    ''' </summary>
+    Private Sub PrinterRefresh()
+        If prnMainPrintDocument.PrinterSettings.IsValid Then Exit Sub
+        prnMainPrintDocument.PrinterSettings = New PrinterSettings
+        prnMainPrintDocument.DefaultPageSettings = New PageSettings(prnMainPrintDocument.PrinterSettings)
+    End Sub
+
+    ''' <summary>
     ''' Prépare l'impression de l'image ouverte : une copie de l'image affichée, et la même avec ses
     ''' repères, faite en arrière-plan (bgwPrintSetup) pendant que l'utilisateur règle l'impression.
     ''' </summary>
@@ -161,9 +171,6 @@ Partial Public Class frmMain
         If whatToPrint <> 1 And Not thisPrintPreview.Visible And rtfFileName <> noTranscription Then
             Dim thisDocument As New docInfoItem(rtfFileName, rtfExtTranscript.metaData)
             thisDocument.pageWidth = GetPageWidth(True)
-            While bgwBuildListOfLinks.IsBusy
-                My.Application.DoEvents()
-            End While
             thisDocument.listOfLinkedImages = listOfImages
             frmDocumentInfo.SetDocInformation(thisDocument)
             frmDocumentInfo.HeaderPreview()
@@ -184,9 +191,9 @@ Partial Public Class frmMain
     ''' avec ses repères avec l'option 8.
     ''' </summary>
     Private Sub MediaPagePrint(e As PrintPageEventArgs)
-        While bgwPrintSetup.IsBusy
-            My.Application.DoEvents()
-        End While
+        ' L'image se prépare en arrière-plan : on l'attend sans traiter de messages (l'aperçu
+        ' redemanderait ses pages pendant qu'on les dessine)
+        Threading.SpinWait.SpinUntil(Function() Not IsNothing(printMarkedImage) Or Not bgwPrintSetup.IsBusy, 10000)
         Dim picture As Bitmap = If((printFlags And 8) <> 0, printMarkedImage, printImage)
         e.HasMorePages = False
         If IsNothing(picture) Then Exit Sub

@@ -36,26 +36,40 @@ Public Class PrintGeometryTests
 
     ' The window's workers done (their ends come back to the test's context, which waits for them)
     Private Shared Sub Settle(main As frmMain)
-        Assert.True(PumpUntil(Function() Not (main.bGWImgProcess.IsBusy Or main.bgwInkLocator.IsBusy Or main.bGWHisto.IsBusy Or
-                                              main.bgwPrintSetup.IsBusy Or main.bgwGeometry.IsBusy Or main.bgwBuildListOfLinks.IsBusy)))
+        Dim workers As New Dictionary(Of String, ComponentModel.BackgroundWorker) From {
+            {"img", main.bGWImgProcess}, {"ink", main.bgwInkLocator}, {"histo", main.bGWHisto}, {"print", main.bgwPrintSetup},
+            {"geometry", main.bgwGeometry}, {"links", main.bgwBuildListOfLinks}}
+        PumpUntil(Function() Not workers.Values.Any(Function(w) w.IsBusy))
+        Assert.Equal("", String.Join(" ", workers.Where(Function(w) w.Value.IsBusy).Select(Function(w) w.Key)))
     End Sub
 
     Private Shared Function PrivateField(main As frmMain, name As String) As Object
         Return GetType(frmMain).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main)
     End Function
 
-    ' Clicks an item that opens the print preview, and closes the preview once it is up.
+    ' Clicks an item that opens the print preview, and closes the preview once it is up. A message
+    ' (the preview's own report of a page that failed) is closed and fails the test.
     Private Shared Sub ClickThroughPreview(main As frmMain, item As ToolStripItem)
+        Dim message As String = ""
         Using tick As New Timer With {.Interval = 100}
             AddHandler tick.Tick, Sub()
-                                      If main.thisPrintPreview.Modal Then
-                                          tick.Stop()
-                                          main.thisPrintPreview.Close()
-                                      End If
+                                      For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          If openForm.GetType.Name.Contains("MessageBox") Then
+                                              message &= String.Join(" ", openForm.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(openForm)))
+                                              openForm.DialogResult = DialogResult.OK
+                                          End If
+                                      Next
+                                      If main.thisPrintPreview.Modal Then main.thisPrintPreview.Close()
                                   End Sub
             tick.Start()
             item.PerformClick()
         End Using
+        Assert.Equal("", message)
+    End Sub
+
+    ' The test printer, once its daemon (PrinterFixture) has loaded it
+    Private Shared Sub PrinterReady()
+        Assert.True(PumpUntil(Function() New PrinterSettings().IsValid))
     End Sub
 
     ' What the printer gets: the pages the main document draws, as images (hundredths of an inch).
@@ -97,6 +111,7 @@ Public Class PrintGeometryTests
         Dim lines As String = String.Join("", Enumerable.Range(1, 70).Select(Function(i) "ligne " & i & "\par "))
         File.WriteAllText(textFile, "{\rtf1\ansi{\colortbl;\red0\green0\blue255;}\cf1\fs28 " & lines & "}")
         Dim main As frmMain = MainWindow()
+        PrinterReady()
         ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
         Assert.True(PumpUntil(Function() modMain.rtfFileName = textFile))
 
@@ -128,6 +143,7 @@ Public Class PrintGeometryTests
                                                            g.FillRectangle(Brushes.Red, 800, 0, 800, 1000)
                                                        End Sub)
         Dim main As frmMain = MainWindow()
+        PrinterReady()
         main.LoadNewImage(imageFile)
         Settle(main)
         ClickThroughPreview(main, main.mnuMediaPrintPreview)
