@@ -16,7 +16,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>Ce qui s'imprime est l'image ouverte (whatToPrint 1).</summary>
-    Private Sub btnPrintDocument_All_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrintDocument_All_Click(sender As Object, e As EventArgs) Handles btnPrintDocument_All.Click
         whatToPrint = 1
         If Not IsNothing(mediaList) AndAlso mediaIndex >= 0 AndAlso mediaIndex <= UBound(mediaList) Then
             prnMainPrintDocument.DocumentName = Path.GetFileName(mediaList(mediaIndex).filePath)

@@ -6,21 +6,11 @@ Imports Champollion
 Public Class PrintGeometryTests
     Implements IClassFixture(Of PrinterFixture)
 
+    ' The main window as the program makes it, its start-up done
     Private Shared Function MainWindow() As frmMain
-        frmMain.InterfaceLanguageSet()
-        Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
-        If Not main.Visible Then main.Show()
-        PumpUntil(Function() main.mainLoadSequence = 0)
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         Return main
-    End Function
-
-    Private Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until done() OrElse watch.ElapsedMilliseconds > 20000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return done()
     End Function
 
     ' The geometry tab of the tools, chosen as the user does, on a new image
@@ -39,7 +29,7 @@ Public Class PrintGeometryTests
         Dim workers As New Dictionary(Of String, ComponentModel.BackgroundWorker) From {
             {"img", main.bGWImgProcess}, {"ink", main.bgwInkLocator}, {"histo", main.bGWHisto}, {"print", main.bgwPrintSetup},
             {"geometry", main.bgwGeometry}, {"links", main.bgwBuildListOfLinks}}
-        PumpUntil(Function() Not workers.Values.Any(Function(w) w.IsBusy))
+        MainWindowTests.PumpUntil(Function() Not workers.Values.Any(Function(w) w.IsBusy))
         Assert.Equal("", String.Join(" ", workers.Where(Function(w) w.Value.IsBusy).Select(Function(w) w.Key)))
     End Sub
 
@@ -69,7 +59,7 @@ Public Class PrintGeometryTests
 
     ' The test printer, once its daemon (PrinterFixture) has loaded it
     Private Shared Sub PrinterReady()
-        Assert.True(PumpUntil(Function() New PrinterSettings().IsValid))
+        Assert.True(MainWindowTests.PumpUntil(Function() New PrinterSettings().IsValid))
     End Sub
 
     ' What the printer gets: the pages the main document draws, as images (hundredths of an inch).
@@ -113,7 +103,7 @@ Public Class PrintGeometryTests
         Dim main As frmMain = MainWindow()
         PrinterReady()
         ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
-        Assert.True(PumpUntil(Function() modMain.rtfFileName = textFile))
+        Assert.True(MainWindowTests.PumpUntil(Function() modMain.rtfFileName = textFile))
 
         ' The Transcription menu's preview chooses the transcription and builds the header
         ClickThroughPreview(main, main.mnuTranscriptionPrintPreview)
@@ -211,7 +201,7 @@ Public Class PrintGeometryTests
         Assert.Equal(4, selector.vertices.Count)
         selector.vertices = corners.ToList()
         main.btnTrapeze.PerformClick()
-        Assert.True(PumpUntil(Function() Not main.bgwGeometry.IsBusy AndAlso main.btnTrapeze.Enabled))
+        Assert.True(MainWindowTests.PumpUntil(Function() Not main.bgwGeometry.IsBusy AndAlso main.btnTrapeze.Enabled))
 
         Using corrected As Bitmap = main.pnlCompare.GetBitmapClone()
             ' Sides of 160 and 320 wide, 233 high: a rectangle 240 x 233, red to its edges
