@@ -89,10 +89,12 @@ Partial Public Class frmMain
 
 #Region "Impression : préparation"
     ''' <summary>
-    ''' Mono fixe l'imprimante du document (et de sa mise en page) à sa création : sans imprimante
-    ''' alors, il prend celle qui a été installée depuis.
+    ''' Le document imprime sur l'imprimante : l'aperçu de Mono lui laisse le sien (qui ne fait que
+    ''' des images). Mono fixe aussi l'imprimante du document (et de sa mise en page) à sa création :
+    ''' sans imprimante alors, il prend celle qui a été installée depuis.
     ''' </summary>
     Private Sub PrinterRefresh()
+        prnMainPrintDocument.PrintController = New StandardPrintController
         If prnMainPrintDocument.PrinterSettings.IsValid Then Exit Sub
         prnMainPrintDocument.PrinterSettings = New PrinterSettings
         prnMainPrintDocument.DefaultPageSettings = New PageSettings(prnMainPrintDocument.PrinterSettings)
@@ -256,9 +258,7 @@ Partial Public Class frmMain
                 Loop
                 Dim runText As String = text.Substring(runStart, runEnd - runStart).TrimEnd(ControlChars.Cr, ControlChars.Lf)
                 If runText.Length > 0 Then
-                    Using runBrush As New SolidBrush(If(runColor.IsEmpty, Color.Black, runColor))
-                        e.Graphics.DrawString(runText, runFont, runBrush, e.MarginBounds.Left + lefts(runStart - firstChars(morePage)) * scale, y, StringFormat.GenericTypographic)
-                    End Using
+                    PrintText(e.Graphics, runText, runFont, If(runColor.IsEmpty, Color.Black, runColor), New RectangleF(e.MarginBounds.Left + lefts(runStart - firstChars(morePage)) * scale, y, e.MarginBounds.Width, e.MarginBounds.Height), StringAlignment.Near)
                 End If
                 runStart = runEnd
             Loop
@@ -266,12 +266,25 @@ Partial Public Class frmMain
             Dim firstChar As Integer = firstChars(line)
             If (printFlags And 64) <> 0 AndAlso firstChar >= printHeaderLength AndAlso (firstChar = printHeaderLength OrElse text(firstChar - 1) = ControlChars.Lf) Then
                 Dim number As String = CStr(text.Substring(printHeaderLength, firstChar - printHeaderLength).Count(Function(c) c = ControlChars.Lf) + 1)
-                e.Graphics.DrawString(number, box.Font, Brushes.Gray, e.MarginBounds.Left - e.Graphics.MeasureString(number & " ", box.Font).Width, y)
+                PrintText(e.Graphics, number, box.Font, Color.Gray, New RectangleF(0, y, e.MarginBounds.Left - 8, e.MarginBounds.Height), StringAlignment.Far)
             End If
         Next
         morePage = lastLine
         Return lastLine < lineCount
     End Function
+
+    ''' <summary>
+    ''' Du texte en contours dans la zone (centièmes de pouce, l'unité de la page) : l'impression de
+    ''' Mono place DrawString en points au lieu de l'unité de la page.
+    ''' </summary>
+    Private Sub PrintText(g As Graphics, text As String, textFont As Font, textColor As Color, area As RectangleF, alignment As StringAlignment)
+        Using outline As New Drawing2D.GraphicsPath, textBrush As New SolidBrush(textColor), format As New StringFormat(StringFormat.GenericTypographic)
+            format.Alignment = alignment
+            format.FormatFlags = format.FormatFlags Or StringFormatFlags.NoWrap
+            outline.AddString(text, textFont.FontFamily, CInt(textFont.Style), textFont.SizeInPoints * 100 / 72, area, format)
+            g.FillPath(textBrush, outline)
+        End Using
+    End Sub
 #End Region
 
 End Class

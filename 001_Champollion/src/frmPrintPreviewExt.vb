@@ -46,7 +46,10 @@ Public Class frmPrintPreviewExt
     End Sub
 
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
-        If Not IsNothing(ppcPreview.Document) Then ppcPreview.Document.Print()
+        If IsNothing(ppcPreview.Document) Then Exit Sub
+        ' The preview leaves its own controller on the document (Mono), which only makes images
+        ppcPreview.Document.PrintController = New StandardPrintController
+        ppcPreview.Document.Print()
     End Sub
 
     Private Sub PagesLayout_Click(sender As Object, e As EventArgs) Handles btnOnePage.Click, btnTwoPagesH.Click, btnTwoPagesV.Click, btnFourPages.Click
