@@ -10,18 +10,21 @@ Partial Public Class frmMain
     Private Sub btnPrintDialog_Click(sender As Object, e As EventArgs)
         whatToPrint = 2
         prnMainPrintDocument.DocumentName = If(rtfFileName = noTranscription, appName, Path.GetFileName(rtfFileName))
+        PrinterRefresh()
         dlgPageSetup.Document = prnMainPrintDocument
         dlgPrint.Document = prnMainPrintDocument
     End Sub
 
     ''' <summary>Ce qui s'imprime est l'image ouverte (whatToPrint 1).</summary>
-    Private Sub btnPrintDocument_All_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrintDocument_All_Click(sender As Object, e As EventArgs) Handles btnPrintDocument_All.Click
         whatToPrint = 1
         If Not IsNothing(mediaList) AndAlso mediaIndex >= 0 AndAlso mediaIndex <= UBound(mediaList) Then
             prnMainPrintDocument.DocumentName = Path.GetFileName(mediaList(mediaIndex).filePath)
         End If
+        PrinterRefresh()
         dlgPageSetup.Document = prnMainPrintDocument
         dlgPrint.Document = prnMainPrintDocument
+        PrintImagePrepare()
     End Sub
 
     ''' <summary>Aperçu avant impression de l'image (le même que celui du menu Image).</summary>
@@ -31,7 +34,7 @@ Partial Public Class frmMain
 
     ''' <summary>Imprime la transcription sur l'imprimante choisie.</summary>
     Private Sub mnuTranscriptPrint_Click(sender As Object, e As EventArgs)
-        If rtfFileName = noTranscription And rtfExtTranscript.TextLength = 0 Then Exit Sub
+        If whatToPrint = 2 And rtfFileName = noTranscription And rtfExtTranscript.TextLength = 0 Then Exit Sub
         HideAllTopMost()
         Try
             If dlgPrint.ShowDialog() = DialogResult.OK Then
