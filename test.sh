@@ -7,13 +7,19 @@ runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.ex
 export MONO_IOMAP=all
 # The socket of the tests' printer (PrinterFixture), known from the start: the CUPS library reads it only once.
 export CUPS_SERVER="${TMPDIR:-/tmp}/chp-cups-$$.sock"
+# Mono's file dialogs open on the desktop folder, and stop on a message when it is missing
+mkdir -p "$HOME/Desktop"
 status=0
 for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champollion.Tests/bin/Debug/net48/Champollion.Tests.dll; do
   # The runner runs from beside the tests: Application.StartupPath is then the folder that holds the program's files.
   for f in xunit.console.exe xunit.console.exe.config xunit.runner.utility.net452.dll xunit.runner.reporters.net452.dll; do
     cp -u "$(dirname "$runner")/$f" "$(dirname "$dll")/"
   done
-  # A test that hangs (a window left waiting) fails the run instead of holding it
-  timeout 1500 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow || status=1
+  # A test that hangs (a window left waiting) fails the run instead of holding it. Mono may then fail at its exit,
+  # in the finalizers of the forms left open: the results file tells whether every test passed.
+  results="$(dirname "$dll")/results.xml"
+  rm -f "$results"
+  timeout 1500 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" || true
+  grep -q '<assembly .*total="[1-9][0-9]*" passed="[0-9]*" failed="0" skipped="0".*errors="0"' "$results" 2>/dev/null || status=1
 done
 exit $status

@@ -8,7 +8,7 @@ Public Class ControlTests
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(thisControl, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub SliderReportsEachMoveAndOneChoiceWithinItsBounds()
         Using slider As New extSlider()
             slider.minimum = -5
@@ -39,7 +39,7 @@ Public Class ControlTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub MediaViewShowsZoomsAndMapsTheImage()
         Using form As New Form(), view As New mediaView(), drawn As New Bitmap(400, 100)
             view.Size = New Size(200, 100)
@@ -78,7 +78,7 @@ Public Class ControlTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub SelectorTellsInsideFromOutsideAndStaysInTheImage()
         ' An L-shaped outline: (15, 15) lies in its notch, outside.
         Dim zone As New graphicSelector()
@@ -94,7 +94,7 @@ Public Class ControlTests
         Assert.Equal(New Point(20, 5), zone.vertices(1))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HiddenWindowsComeBackAsTheyWere()
         Using host As New Form(), shown As New Form(), hidden As New Form()
             Dim windows As New TopMostClass(host)

@@ -15,7 +15,7 @@ Public Class DatabaseTests
         Return dbConnection
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub ATownIsFoundByPartOfItsNameWithItsZipCode()
         CitiesDataBaseRead()
         Dim found As List(Of Integer) = FindMatchingCities(cities, "saint-ét")
@@ -26,7 +26,7 @@ Public Class DatabaseTests
         Assert.Equal({3}, dbFindMatchingCities("saint-etienne"))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ASearchForNoTownFindsNone()
         CitiesDataBaseRead()
         DatabaseUpgrade()
@@ -36,7 +36,7 @@ Public Class DatabaseTests
     End Sub
 
     ' The first start moves the media slots of the registry into the database copied from Resources.
-    <Fact>
+    <UIFact>
     Public Sub MarkersOfTheMediaSlotsAreStoredInTheNewDatabase()
         Dim media As String = Path.Combine(Path.GetTempPath(), "chp-d1-" & Guid.NewGuid.ToString("N") & ".png")
         Dim marker As New markerItem("Acte n°12, l'église")
@@ -66,7 +66,7 @@ Public Class DatabaseTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub DictionaryQueriesInJetSqlRunWithAReaderOpen()
         Dim dbConnection As Object = ShippedDatabaseOpen("chpVocabulary.mdb")
         Dim families = SQL_ExecuteQuery("SELECT languageID,languageName,languageFamily FROM dbLanguages WHERE languageEntryVersion=0 AND languagelanguageID = 'fra' ORDER BY languageNameUCD ASC", dbConnection)

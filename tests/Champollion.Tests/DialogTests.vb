@@ -24,7 +24,7 @@ Public Class DialogTests
         Return False
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub HelpButtonsFindTheirFileAndSetHelpOpensIt()
         HelpListBuild()
         Assert.Contains("fr-0011.pdf", helpList)
@@ -36,7 +36,7 @@ Public Class DialogTests
         Assert.True(WasOpened(Path.Combine(GetHelpPath(), "fr-0011.pdf")))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub EulaModeRecordsTheAnswer()
         Dim eula As String = Path.Combine(Path.GetDirectoryName(openedList), "eula.pdf")
         Using help As New frmOnlineHelp
@@ -46,7 +46,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TextSearchReplacesTheWordsOfTheBoxAndKeepsTheirFormat()
         Using box As New RichTextBox, search As New frmTextSearch
             box.Text = "Le chat dort." & vbLf & "Un Chat, deux chats."
@@ -66,7 +66,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TextSearchReplaceFindsThenReplacesOnlyInTheSelection()
         Using box As New RichTextBox, search As New frmTextSearch
             box.Text = "ab ab ab ab"
@@ -92,7 +92,7 @@ Public Class DialogTests
         Return New List(Of String) From {id, name, "fra", notes, "False", code, UCase(name), family, "2018_01_01_00_00_00_000", "lif", "ind", "0", "0", "@2018-1"}
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub LanguagePickReturnsTheChosenEntry()
         Dim rows As New List(Of List(Of String)) From {LanguageRow("4", "occitan", "oci", "roa", ""), LanguageRow("7", "catalan", "cat", "roa", ""), LanguageRow("9", "breton", "bre", "cel", "")}
         Using pick As New frmLanguagePick
@@ -111,7 +111,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub LanguageCompareMergesTheFieldsChosenIntoTheFirstEntry()
         Using compare As New frmLanguageCompare
             compare.SetEntries(LanguageRow("4", "occitan", "oci", "roa", "premier"), LanguageRow("12", "langue d'oc", "oc", "fra", "second"), Nothing, Nothing)
@@ -126,7 +126,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub CitiesDictionnaryFindsATownOfTheShippedDataAndHandsItBack()
         modDatabase.CitiesDataBaseRead()
         Using dictionary As New frmCitiesDictionnary
@@ -143,7 +143,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub CitiesDictionnaryAddsANewPlaceToTheUserPlaces()
         Dim userFile As String = Path.Combine(Path.GetDirectoryName(openedList), "usrCities.chp")
         Dim userPlaces As New modDatabase.dataBaseChunk(modDatabase.HEADERTYPE_PLACE)

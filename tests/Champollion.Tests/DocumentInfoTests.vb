@@ -8,7 +8,7 @@ Public Class DocumentInfoTests
         SetLanguages(languages.english)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub DocInfoMenuShowsTheTranscriptionsInformationAndKeepsWhatIsSavedInItsMetadata()
         Dim author As New authorInformations
         Dim textFile As String = Path.Combine(Path.GetTempPath(), "f1-" & Guid.NewGuid().ToString("N") & ".rtf")
@@ -63,7 +63,7 @@ Public Class DocumentInfoTests
         File.Delete(textFile)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub NotesBoldAndJustifyChangeTheSelectionOnly()
         Using info As New frmDocumentInfo
             info.Show()
@@ -85,7 +85,7 @@ Public Class DocumentInfoTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HeaderSetupShowsTheTitleAndOnlyTheCategoriesAskedFor()
         Using info As New frmDocumentInfo
             info.SetDocInformation(New docInfoItem(Path.Combine(Path.GetTempPath(), "Acte Dupont.rtf"), FormTests.MetaData(New authorInformations, "Mariage civil", "")))

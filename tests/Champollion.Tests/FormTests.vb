@@ -34,7 +34,7 @@ Public Class FormTests
         Return String.Concat(String.Join(Chr(8), fields).Select(Function(c) Hex(AscW(c)).PadLeft(2, "0"c)))
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub PrintHeaderShowsTheTitleTypeAndAuthorsOfTheTranscription()
         Dim author As New authorInformations
         author.fields(0) = "Champ"
@@ -57,7 +57,7 @@ End Class
 
 Partial Public Class LicenceTests
 
-    <Fact>
+    <UIFact>
     Public Sub LicenceTabShowsTheTrialOfARequest()
         SetLanguages(languages.english)
         Using licenceServer As New StandIn("licence_server.py")
@@ -84,7 +84,7 @@ End Class
 
 Partial Public Class FormTests
 
-    <Fact>
+    <UIFact>
     Public Sub SettingsPresetIsListedThenShownWithItsDescription()
         Dim settingsFolder As String = Path.Combine(GetDataPath(), "settings")
         Dim preset As String = "m1b-" & Guid.NewGuid.ToString("N")
@@ -104,7 +104,7 @@ Partial Public Class FormTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub GraphicExtractKeepsTheInkInsideItsBoundary()
         Dim extract As New GraphicExtract
         extract.image = New Bitmap(20, 20)
@@ -124,7 +124,7 @@ Partial Public Class FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ImageSettingsSendGeometryCommandsUnlessPassive()
         Dim commands As New List(Of Integer())
         Using settings As New usrImageSettings
@@ -140,7 +140,7 @@ End Class
 
 Partial Public Class DatabaseTests
 
-    <Fact>
+    <UIFact>
     Public Sub DictionaryListsTheLanguagesWhoseNameBeginsWithTheSearch()
         Dim savedLanguage As languages = mainLanguage
         mainLanguage = languages.english

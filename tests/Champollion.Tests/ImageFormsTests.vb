@@ -4,7 +4,7 @@ Imports Champollion.modMain
 ' The windows of the image tools (issue W1), made and driven as frmMain and usrImageSettings do.
 Public Class ImageFormsTests
 
-    <Fact>
+    <UIFact>
     Public Sub AContrastLawSavedUnderItsNameIsListedAndLoadsBack()
         Dim lawName As String = "w1b-" & Guid.NewGuid.ToString("N")
         Dim current As New ImgProcessParameters
@@ -46,7 +46,7 @@ Public Class ImageFormsTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TheHeuristicWindowAsksForSegmentsFromItsReferenceAndShowsTheAnswer()
         Dim asked As New List(Of String)
         Dim selections As Integer = 0
@@ -78,7 +78,7 @@ Public Class ImageFormsTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TheInkParametersGivenBackAreTheOnesSetAndRedoCarriesTheUsersChanges()
         Dim redone() As Integer = Nothing
         Dim previewed() As Integer = Nothing
@@ -112,7 +112,7 @@ Public Class ImageFormsTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ThePreviewStepsThroughItsListOfMedias()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)

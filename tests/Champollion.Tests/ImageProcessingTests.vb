@@ -29,7 +29,7 @@ Public Class ImageProcessingTests
         Return {buffer(p + 2), buffer(p + 1), buffer(p)}
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub LuminosityOffsetMovesLevelsAndClips()
         Dim settings As ImgProcessParameters = Nothing
         Dim source() As Byte = GreyRow({10, 100, 240}, settings)
@@ -42,7 +42,7 @@ Public Class ImageProcessingTests
         Assert.Equal({0, 70, 210}, {result(0), result(3), result(6)}.Select(Function(b) CInt(b)).ToArray())
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ContrastMapsThroughItsLawAndInverts()
         Dim settings As ImgProcessParameters = Nothing
         Dim source() As Byte = GreyRow({0, 100, 255}, settings)
@@ -57,7 +57,7 @@ Public Class ImageProcessingTests
         Assert.Equal({245, 195, 118}, {result(0), result(3), result(6)}.Select(Function(b) CInt(b)).ToArray())
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ContrastRebuildsItsLawFromChangedSettings()
         ' The ink preview sets a law and a value and applies it without building the law itself
         Dim settings As ImgProcessParameters = Nothing
@@ -69,7 +69,7 @@ Public Class ImageProcessingTests
         Assert.Equal({128, 181}, {result(0), result(3)}.Select(Function(b) CInt(b)).ToArray())
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub SaturationZeroTurnsColoursGrey()
         Dim picture As New Bitmap(1, 1)
         picture.SetPixel(0, 0, Color.FromArgb(200, 100, 30))
@@ -79,7 +79,7 @@ Public Class ImageProcessingTests
         Assert.Equal({110, 110, 110}, Level(source, 0))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ZonesEvenOutAShadedPage()
         Dim levels(39) As Integer
         For x As Integer = 0 To 39
@@ -96,7 +96,7 @@ Public Class ImageProcessingTests
         Assert.Equal(140, Level(source, 39)(0))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub SmoothingRemovesADotAndKeepsAnEdge()
         Dim levels() As Integer = {200, 200, 20, 200, 200, 50, 50, 50}
         Dim settings As ImgProcessParameters = Nothing
@@ -109,7 +109,7 @@ Public Class ImageProcessingTests
         Assert.Equal({200, 200, 200, 50, 50, 50}, {2, 3, 4, 5, 6, 7}.Select(Function(x) CInt(result(x * 3))).ToArray())
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HistogramCountsTheDrawnPixels()
         Dim picture As New Bitmap(10, 2)
         Using gr As Graphics = Graphics.FromImage(picture)
@@ -129,7 +129,7 @@ Public Class ImageProcessingTests
         Assert.Equal({6, 14}, {Reds(70), Reds(85)})
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub InkMapMarksStrokesNotPaper()
         Dim picture As New Bitmap(120, 60)
         Using gr As Graphics = Graphics.FromImage(picture)
@@ -166,7 +166,7 @@ Public Class ImageProcessingTests
         Assert.Equal(Level(buffer, 80, 45, stride), Level(mixed, 80, 45, stride))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TopHatFindsStrokesOnShadedPaper()
         ' Paper darkening from left to right : only the local paper level tells the ink apart
         Dim picture As New Bitmap(120, 40)
@@ -188,7 +188,7 @@ Public Class ImageProcessingTests
         Next
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub PresetReadsBackTheSameSettings()
         Dim settings As New ImgProcessParameters With {
             .contrastMode = 1, .contrastStepMode = 2, .luminosityValue = -24, .videoInvert = True, .chromaScale = 2,

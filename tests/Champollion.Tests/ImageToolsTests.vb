@@ -48,7 +48,7 @@ Public Class ImageToolsTests
         GetType(Control).GetMethod(eventMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(thisControl, {e})
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub LightAndContrastTrackBarsInvertAndNeutralLabelsChangeTheShownImage()
         Dim main As frmMain = OpenPage()
         Assert.Equal(100, CInt(Shown(main, 110).R))
@@ -77,7 +77,7 @@ Public Class ImageToolsTests
         Assert.Equal(Color.Red.ToArgb, Shown(main, 210).ToArgb)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub InkEstimationRedoneFromItsSettingsRunsToItsEndAndTheInkMixKeepsTheProcessedImage()
         Dim main As frmMain = OpenPage()
         main.tabTools.SelectedTab = main.tabInk
@@ -97,7 +97,7 @@ Public Class ImageToolsTests
         main.tabTools.SelectedTab = main.tabEssential
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ToolWindowCommandsChangeTheImageAsTheMainTools()
         Dim main As frmMain = OpenPage()
         main.frmSettingsExt.Show()

@@ -1,7 +1,7 @@
 Imports Champollion
 
 Public Class LanguageTests
-    <Fact>
+    <UIFact>
     Public Sub SetLanguagesSwitchesTheInterfaceTexts()
         modLanguages.SetLanguages(modLanguages.languages.french)
         Assert.Equal("La licence de Champollion n'est pas valide!", apiMessages_794)

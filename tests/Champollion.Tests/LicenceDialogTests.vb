@@ -53,7 +53,7 @@ Partial Public Class LicenceTests
         Return server
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub APastedKeyFillsTheFiveBoxes()
         SetLanguages(languages.english)
         Using server As StandIn = LicenceServer(), report As frmIncidentReport = LicenceDialogOfARequest()
@@ -71,7 +71,7 @@ Partial Public Class LicenceTests
         mainLicence_V2015 = Nothing
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ATypedKeyIsRefusedByTheLicenceCheckAndTheUserToldSo()
         SetLanguages(languages.english)
         Using server As StandIn = LicenceServer(), answers As New MessageBoxAnswer
@@ -96,7 +96,7 @@ Partial Public Class LicenceTests
     End Sub
 
     ' The licence request warns that a new name voids the licence: the boxes filled from the licence are no new name.
-    <Fact>
+    <UIFact>
     Public Sub OnlyANameOtherThanTheLicencesCountsAsModified()
         Using server As StandIn = LicenceServer(), report As frmIncidentReport = LicenceDialogOfARequest()
             Assert.False(fieldsAreModified)
@@ -109,7 +109,7 @@ Partial Public Class LicenceTests
         mainLicence_V2015 = Nothing
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TheCommentCounterCountsDownTheCharactersLeft()
         SetLanguages(languages.english)
         Using report As New frmIncidentReport
@@ -122,7 +122,7 @@ Partial Public Class LicenceTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub NextAndPreviousGoThroughTheFourTabs()
         Using report As frmIncidentReport = LicenceDialog()
             report.SetTab(frmIncidentReport.tabList.tabLanguage)
@@ -138,7 +138,7 @@ Partial Public Class LicenceTests
     End Sub
 
     ' Help > licence shows the dialog modal; closing it (it hides) gives the main window back.
-    <Fact>
+    <UIFact>
     Public Sub ClosingTheLicenceDialogGivesTheMainWindowBack()
         Dim main As frmMain = MainWindowTests.MainWindow()
         Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
@@ -160,7 +160,7 @@ Partial Public Class LicenceTests
     ''' The request by mail reaches the mail server (a sink on port 587 of a loopback address of its own) and
     ''' the user is told; with no server there, the user is told how to mail it and the data is on the clipboard.
     ''' </summary>
-    <Fact>
+    <UIFact>
     Public Sub ALicenceRequestIsMailedAndTheUserToldOfTheOutcome()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
         Dim host As String = "127.31." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
@@ -204,7 +204,7 @@ Partial Public Class LicenceTests
         report.txtMailAddressControl.Text = "jeanne@example.org"
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ASupportReportReachesTheMailServerWithItsAttachment()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
         Dim host As String = "127.32." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)

@@ -46,7 +46,7 @@ Public Class LicenceTests
         Return cryptedStamp
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub AFreshMachineIsInTrialUntilItsOldestTimeStampIsTooOld()
         Assert.Null(LicenceCheck_V2015())
         Assert.False(appIsLocked)
@@ -71,7 +71,7 @@ Public Class LicenceTests
         Assert.True(appIsLocked)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub AKeyTypedByTheUserIsRefusedByTheLicenceServer()
         Using server As New StandIn("licence_server.py")
             Global.Champollion.My.MySettings.Default.LicenceServerUrl = "http://127.0.0.1:" & server.Port & "/licence"

@@ -29,7 +29,7 @@ Public Class MailTests
         Return thisMail
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub AMailArrivesInTheSinkWithItsSubjectRecipientsAndAttachment()
         Dim attached As String = Path.Combine(folder, "session.log")
         File.WriteAllText(attached, "log line")
@@ -47,7 +47,7 @@ Public Class MailTests
         Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("log line")), received)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ASendToAServerThatIsNotThereReportsTheError()
         Dim closed As New TcpListener(Net.IPAddress.Loopback, 0)
         closed.Start()

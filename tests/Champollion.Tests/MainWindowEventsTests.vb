@@ -60,7 +60,7 @@ Public Class MainWindowEventsTests
         Return textFile
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub DroppedImageAndTextOpenAndTheTextFindsItsLinkedImage()
         Dim imageFile As String = Path.Combine(folder, "page.png")
         Using page As New Bitmap(120, 80)
@@ -86,7 +86,7 @@ Public Class MainWindowEventsTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HelpButtonsShowWhenTheirFileExistsAndOpenIt()
         ' DialogTests' xdg-open, first in PATH, writes down what it was asked to open
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(DialogTests).TypeHandle)
@@ -106,7 +106,7 @@ Public Class MainWindowEventsTests
         main.HelpButtonsDisplay()
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub LanguageChosenInTheOptionsRelabelsTheMenus()
         Dim main As frmMain = MainWindow()
         Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
@@ -132,7 +132,7 @@ Public Class MainWindowEventsTests
         Assert.True(main.tmrMain.Enabled And main.Enabled)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ClosingWithUnsavedTextAsksFirstThenSavesIt()
         Dim main As frmMain = MainWindow()
         main.rtfIsDirty = False

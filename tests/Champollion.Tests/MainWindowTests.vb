@@ -4,10 +4,7 @@ Public Class MainWindowTests
 
     ' The main window as the program makes it: the start-up sets the interface language, then the
     ' default instance is created and shown (My.MyApplication.OnCreateMainForm, Run).
-    ' The test runs as on the program's own thread (Application.Run): the workers end through the forms'
-    ' context, not through the test's, which would wait for them once the test is over.
     Friend Shared Function MainWindow() As frmMain
-        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
         frmMain.InterfaceLanguageSet()
         Dim main As frmMain = Global.Champollion.My.MyProject.Forms.frmMain
         If Not main.Visible Then main.Show()
@@ -24,7 +21,7 @@ Public Class MainWindowTests
         Return done()
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub MainWindowLoadsShowsAndFadesIn()
         Dim main As frmMain = MainWindow()
         ' Load has run: the sequence is at 100 (or already done), the window is shown, the
@@ -35,7 +32,7 @@ Public Class MainWindowTests
         Assert.Equal(1, main.sContMain.Panel2.Controls.Find("rtfExtTranscript", False).Length)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ImageOpenedThroughLoadNewImageShowsInPnlMainWithItsMarkers()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "m1a-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
@@ -77,7 +74,7 @@ Public Class MainWindowTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TranscriptionHandedOverIsOpenedThenSavedWithItsMetadata()
         Dim textFile As String = Path.Combine(Path.GetTempPath(), "m1a-" & Guid.NewGuid().ToString("N") & ".rtf")
         File.WriteAllText(textFile, "{\rtf1{\*\chpmetadata 31084142}\ansi premiere ligne\par}")

@@ -97,7 +97,7 @@ Public Class MainWindowToolsTests
         End Using
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub AZoneDrawnOnTheImageIsPickedAndItsInkErasedThenBroughtBack()
         Dim main As frmMain = MainWindowWithImage("page.png")
         ' The menu comes on once the ink map of the image is computed.
@@ -143,7 +143,7 @@ Public Class MainWindowToolsTests
         Assert.True(main.pnlMain.scrollEnabled)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub APdfChosenFromTheMainWindowIsPreviewedThenImportedAsPagesAndImages()
         Dim pdfFile As String = Path.Combine(folder, "registre.pdf"), output As String = Path.Combine(folder, "out")
         Using bmp As New Bitmap(24, 16), ms As New MemoryStream
@@ -174,7 +174,7 @@ Public Class MainWindowToolsTests
         import.Close()
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub APresetSavedFromTheImageToolsLoadsBackOntoThem()
         Dim main As frmMain = MainWindowWithImage("page.png")
         Dim preset As String = "f23-" & Guid.NewGuid.ToString("N")
@@ -210,7 +210,7 @@ Public Class MainWindowToolsTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub FilesOfTheMediaListRenamedWithAPrefixAndNumbersKeepTheirMarkers()
         Dim main As frmMain = MainWindowWithImage("a.png", "b.png")
         For Each name As String In {"a.png", "b.png"}
@@ -247,7 +247,7 @@ End Class
 
 Partial Public Class LicenceTests
 
-    <Fact>
+    <UIFact>
     Public Sub ALanguageAddedInTheDictionaryIsFoundBySearchAndKeepsItsEarlierVersion()
         SetLanguages(languages.english)
         MainWindowToolsTests.DialogsAnswered()

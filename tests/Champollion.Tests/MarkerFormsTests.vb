@@ -5,7 +5,7 @@ Imports Champollion.modDatabase
 ' The marker windows (issue W1), made and driven as frmMain does.
 Public Class MarkerFormsTests
 
-    <Fact>
+    <UIFact>
     Public Sub TheMarkersListShowsTheMarkersStoredInTheDatabase()
         ' A copy of the shipped main database, as the main connection (DatabaseUpgrade's) opens it.
         Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(MarkerFormsTests).Assembly.Location), "Resources", "chp20162.mdb")
@@ -37,7 +37,7 @@ Public Class MarkerFormsTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TheRestoreWindowGivesTheChosenMarkerSetOrNone()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)

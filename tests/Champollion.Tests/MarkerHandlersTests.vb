@@ -86,7 +86,7 @@ Public Class MarkerHandlersTests
         Return markers
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub AMarkerAddedAndLinkedToATextLineIsSavedAndFoundAgainWhenTheImageIsReopened()
         Dim image As String = Page("page.png")
         Dim other As String = Page("suite.png")
@@ -128,7 +128,7 @@ Public Class MarkerHandlersTests
         Return image
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub NextAndPreviousWalkTheMarkersInOrderAroundTheListPastTheHiddenOne()
         PageWithMarkers()
         Assert.Equal("Acte", main.txtMarker_MarkersShow.Text)
@@ -148,7 +148,7 @@ Public Class MarkerHandlersTests
         Assert.Equal("te", main.txtMarker_MarkersShow.Text)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub DeletingTheCurrentMarkerRemovesItFromTheMarkerFile()
         Dim image As String = PageWithMarkers()
         main.btnNextMarker_MarkersShow.PerformClick()
@@ -163,7 +163,7 @@ Public Class MarkerHandlersTests
         Assert.False(main.btnMarkerDelete_MarkersModify.Enabled)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub QuickNumberingGivesEachWrittenLineANumberedMarkerAtItsLeftAndKeepsTheOtherMarkers()
         Dim image As String = Page("page.png", 50, 120, 190)
         Dim oldLine As New markerItem("9") With {.isLineNumber = 9}
@@ -179,7 +179,7 @@ Public Class MarkerHandlersTests
         Assert.Equal({New Point(70, 50), New Point(70, 120), New Point(70, 190)}, markers.Skip(1).Select(Function(m) m.location))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TheFrameChosenForTheCurrentMarkerGoesToAllMarkersAndIsShownForEach()
         Dim image As String = PageWithMarkers()
         main.cmbShapeChoose_MarkerFrame.SelectedIndex = 1
@@ -197,7 +197,7 @@ Public Class MarkerHandlersTests
         Assert.Equal({5, 3}, Saved(image).Take(2).Select(Function(m) m.lineWidth))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub RecordingTheOffsetOfAMovedMarkerKeepsItsSavedPlaceAndDrawsItWhereItWasPut()
         Dim image As String = Page("page.png")
         WriteMarkersForMediaFile(image, {New markerItem("3") With {.isLineNumber = 3, .location = New Point(40, 60)}, New markerItem("4") With {.isLineNumber = 4}}, False)

@@ -71,7 +71,7 @@ Public Class MediaViewTests
         End Using
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub ImagesOpenedAsMediaAreListedAndWalkedByNextAndPrevious()
         Dim first As String = Page("a", "p1.png", 60, 40, Color.Red)
         Page("a", "p2.png", 60, 40, Color.Lime)
@@ -105,7 +105,7 @@ Public Class MediaViewTests
         Assert.False(list.Visible)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ClipboardImageAndScreenCaptureBecomeNewMedia()
         Dim main As frmMain = MainWindow()
         main.OpenGivenMedia(Page("c", "page.png", 60, 40, Color.White))
@@ -158,7 +158,7 @@ Public Class MediaViewTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ProjectExportedThenImportedElsewhereGivesBackTextImageAndMarkers()
         Dim image As String = Page("source", "acte.png", 80, 50, Color.Blue)
         Dim text As String = Path.Combine(folder, "source", "acte.rtf")
@@ -197,7 +197,7 @@ Public Class MediaViewTests
         Assert.Equal(modMain.rtfFileName, main.markersList(0).linkedToTranscription)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub VerticalCompareShowsBothPanesAndTheSplitTurns()
         Dim main As frmMain = MainWindow()
         main.OpenGivenMedia(Page("v", "page.png", 90, 60, Color.Gray))

@@ -8,7 +8,7 @@ Public Class ModMainTests
         Return folder
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub MarkersOfAMediaAreWrittenThenReadBackThroughItsSlot()
         Dim media As String = Path.Combine(NewTempFolder(), "page1.png")
         Dim label As New markerItem("Acte de baptême")
@@ -53,7 +53,7 @@ Public Class ModMainTests
         Assert.Null(markers)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub AFileWithoutPictureLineIsNoMarkerFile()
         Dim notMarkers As String = Path.Combine(NewTempFolder(), "notes.txt")
         File.WriteAllLines(notMarkers, {"version=2.0", "marker=start", "text=orphan", "x=1", "y=2"})
@@ -63,7 +63,7 @@ Public Class ModMainTests
         Assert.Null(markers)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub MediaListHoldsTheImagesOfAFolderSortedByNameOrSize()
         Dim folder As String = NewTempFolder() & Path.DirectorySeparatorChar
         For Each item In {Tuple.Create("b.png", 40), Tuple.Create("a.jpg", 10), Tuple.Create("c.bmp", 20)}
@@ -91,7 +91,7 @@ Public Class ModMainTests
         Assert.Equal(-1, tryPicture(folder & "gone.png", False, False))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub RecentFilesKeepTheirLastEntriesAcrossANewList()
         Dim prefix As String = "MRU_Test_" & Guid.NewGuid.ToString("N").Substring(0, 8) & "_"
         Dim mru As New MRU_Handle(3, prefix)
@@ -111,7 +111,7 @@ Public Class ModMainTests
         Assert.Equal({"TWO", "three"}, menu.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HistoricDatesOfThreeCalendarsMeetOnTheirDay()
         modLanguages.SetLanguages(modLanguages.languages.french)
 
@@ -129,7 +129,7 @@ Public Class ModMainTests
         Assert.Equal({14, 10, 1582}, {asGregorian.day, asGregorian.month, asGregorian.year})
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TranscriptionMetadataIsSplitFromItsTextAndDecoded()
         Dim authorFields = Enumerable.Range(1, 22).Select(Function(i) "f" & i)
         Dim fields As String = String.Join(Chr(8), {"1"}.Concat(authorFields).Concat({"baptême", "12 thermidor an II"}))

@@ -32,7 +32,7 @@ Public Class PdfImportTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub PDFImagesExtractCountsAndWritesTheImages()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-p1-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)

@@ -94,7 +94,7 @@ Public Class PrintGeometryTests
         Return imageFile
     End Function
 
-    <Fact>
+    <UIFact>
     Public Sub TranscriptionPrintsOnTwoPagesUnderTheDocumentHeader()
         ' 70 blue lines of 14 points: more than a page
         Dim textFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".rtf")
@@ -125,7 +125,7 @@ Public Class PrintGeometryTests
         File.Delete(textFile)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub MediaPrintsScaledToThePage()
         ' Left half blue, right half red, 16 x 10 inches: it is shrunk to the page, centred
         Dim imageFile As String = NewImage(1600, 1000, Sub(g)
@@ -153,7 +153,7 @@ Public Class PrintGeometryTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub HorizontalSymmetryMirrorsImageAndMarkersAndUndoBringsThemBack()
         Dim imageFile As String = NewImage(300, 200, Sub(g) g.FillRectangle(Brushes.Red, 0, 0, 100, 200))
         Dim marker As New modMain.markerItem("repère")
@@ -188,7 +188,7 @@ Public Class PrintGeometryTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
         ' A red trapezoid, wider at the bottom, on white
         Dim corners() As Point = {New Point(120, 40), New Point(280, 40), New Point(360, 260), New Point(40, 260)}

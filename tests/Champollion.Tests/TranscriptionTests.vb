@@ -35,7 +35,7 @@ Public Class TranscriptionTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TypedTextSavedThenReopenedKeepsItsColoursHighlightAlignmentAndSizeAtAnyZoom()
         OnWindowThread(Sub()
             box.SelectedText = "Sœur — acte passé à Lyon"
@@ -77,7 +77,7 @@ Public Class TranscriptionTests
         End Sub)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub PageBreakInsertedIsFoundByNextFolioAndDeletedFromItsMenu()
         Dim setup As frmPageBreakSetup = Global.Champollion.My.MyProject.Forms.frmPageBreakSetup
         Using answer As New Timer With {.Interval = 100, .Enabled = True}
@@ -98,7 +98,7 @@ Public Class TranscriptionTests
         Assert.Equal({"recto", "verso"}, box.Lines.Take(2))
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ImplicitUnlinkBreaksTheLinksOfTheImageToTheOpenText()
         Dim textFile As String = Path.Combine(folder, "acte.rtf")
         Dim imageFile As String = Path.Combine(folder, "page.png")
@@ -119,7 +119,7 @@ Public Class TranscriptionTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub SearchAndReplaceChangesEachMatch()
         box.SelectedText = "le chat et le chien, le rat"
         main.btnSearchReplace_Essential.PerformClick()

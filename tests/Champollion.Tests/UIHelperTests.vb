@@ -2,7 +2,7 @@ Imports Champollion
 
 Public Class UIHelperTests
 
-    <Fact>
+    <UIFact>
     Public Sub StyleToggleBoldsTheSelectionAndKeepsEachRunsFont()
         Using rtb As New RichTextBox()
             rtb.Text = "Hello brave world"
@@ -36,7 +36,7 @@ Public Class UIHelperTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub FormSettingsPutAWindowBackWhereItWas()
         Using thisForm As New Form()
             thisForm.Name = "uiTest" & Guid.NewGuid().ToString("N")
@@ -50,7 +50,7 @@ Public Class UIHelperTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ColumnsComeBackInPercentOfTheListAndInTheirOrder()
         Dim key As String = "uiTestCols" & Guid.NewGuid().ToString("N")
         Using list As New ListView With {.View = View.Details, .Size = New Size(404, 100)}

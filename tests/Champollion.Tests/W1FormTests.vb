@@ -28,7 +28,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TranscriptionsListReturnsTheChosenFile()
         Using chooser As New frmTranscriptionsList
             chooser.ListClear()
@@ -48,7 +48,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub OlderInstallsAreFoundAndTheCheckedOnesUninstalled()
         Dim id As String = Guid.NewGuid.ToString("N")
         Dim uninstallKey As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall\chp-w1a-" & id
@@ -92,7 +92,7 @@ Public Class W1FormTests
         End Try
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub PrintPreviewShowsTheDocumentWithItsOptions()
         Dim drawnPages As Integer = 0
         Using document As New Printing.PrintDocument, preview As New frmPrintPreviewExt
@@ -117,7 +117,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ZoomGlassMagnifiesAroundThePointAndHides()
         Using glass As New frmZoomGlass, page As New Bitmap(300, 200)
             Using g As Graphics = Graphics.FromImage(page)
@@ -139,7 +139,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ExtendedKeyboardTypesTheCharacterOfItsKey()
         Using keyboard As New frmExtendedKeyboard, transcription As New RichTextBox With {.Text = "cur ver"}
             ' As frmMain would join it to the transcription.
@@ -151,7 +151,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub MarkerFormatGivesBackTheMarkerAsEdited()
         Using markerDialog As New frmMarkerFormat
             Dim marker As New markerItem("Acte 12") With {.location = New Point(40, 60), .shape = 1, .lineWidth = 1}
@@ -169,7 +169,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub MediaListGivesBackTheChosenMediaAndListsTheFolderPickedInTheTree()
         Dim folder As String = NewTempFolder("a.png", "b.png", "c.png")
         Dim mediaList() As mediaItem = Nothing
@@ -207,7 +207,7 @@ Public Class W1FormTests
         Directory.Delete(folder, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub TextListOpensOnTheFolderOfTheTranscriptionAndGivesBackTheChosenText()
         Dim folder As String = NewTempFolder("page.png")
         For Each text As String In {"acte.rtf", "notes.txt"}
@@ -227,7 +227,7 @@ Public Class W1FormTests
         Directory.Delete(folder, True)
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub InteractivitySettingsAreWrittenOnApplyOrAsTheyChange()
         Using settingsDialog As New frmInteractivitySettings
             Dim settings As New interactivitySettingsItem
@@ -254,7 +254,7 @@ Public Class W1FormTests
         End Using
     End Sub
 
-    <Fact>
+    <UIFact>
     Public Sub ScreenCaptureTakesTheZoneOfTheScreen()
         Using red As New Form With {.FormBorderStyle = FormBorderStyle.None, .BackColor = Color.Red, .StartPosition = FormStartPosition.Manual,
                                     .Bounds = New Rectangle(200, 200, 160, 160), .ShowInTaskbar = False},
