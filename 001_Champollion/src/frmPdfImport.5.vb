@@ -39,7 +39,7 @@ Partial Public Class frmPdfImport
 
         txtDestinationPath.Enabled = False
         ' Names below are built by plain concatenation, so the folder must end with a separator.
-        If Not txtDestinationPath.Text.EndsWith("\") And Not txtDestinationPath.Text.EndsWith(">") Then txtDestinationPath.Text &= "\"
+        If Not txtDestinationPath.Text.EndsWith(Path.DirectorySeparatorChar) And Not txtDestinationPath.Text.EndsWith(">") Then txtDestinationPath.Text &= Path.DirectorySeparatorChar
         btnChooseDestination.Enabled = False
         chkKeepDestinationPath.Enabled = False
         rdDoNotOverWrite.Enabled = False
