@@ -22,10 +22,6 @@ Partial Public Class frmMediaList
         Using manager As New frmFileManager
             manager.fileList = files
             manager.ShowDialog(Me)
-            ' Mono leaves the windows disabled when a modal window hides itself, as this one does
-            For Each openForm As Form In Application.OpenForms
-                openForm.Enabled = True
-            Next
             If manager.GetModifiedDirectory() Then
                 usrFolders_selectedFolder(New TreeNode With {.Name = folder})
                 RaiseEvent ModifiedDirectory(folder)

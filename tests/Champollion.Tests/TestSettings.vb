@@ -76,6 +76,11 @@ Public Class UITestInvoker
 
     Protected Overrides Function CallTestMethod(testClassInstance As Object) As Object
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
-        Return MyBase.CallTestMethod(testClassInstance)
+        Try
+            Return MyBase.CallTestMethod(testClassInstance)
+        Finally
+            ' As the program's idle time does (My.MyApplication): no window left disabled by a modal one that hid
+            Global.Champollion.My.MyApplication.ModalWindowsLeft()
+        End Try
     End Function
 End Class
