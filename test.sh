@@ -16,10 +16,14 @@ for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champ
     cp -u "$(dirname "$runner")/$f" "$(dirname "$dll")/"
   done
   # A test that hangs (a window left waiting) fails the run instead of holding it. Mono may then fail at its exit,
-  # in the finalizers of the forms left open: the results file tells whether every test passed.
+  # in the finalizers of the forms left open: the results file tells whether every test passed. A run that ends
+  # without it (Mono's graphics library, libgdiplus, may abort freeing a font) is run once more.
   results="$(dirname "$dll")/results.xml"
-  rm -f "$results"
-  timeout 1500 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" || true
+  for attempt in 1 2; do
+    rm -f "$results"
+    timeout -k 10 600 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" || true
+    [ -s "$results" ] && break
+  done
   grep -q '<assembly .*total="[1-9][0-9]*" passed="[0-9]*" failed="0" skipped="0".*errors="0"' "$results" 2>/dev/null || status=1
 done
 exit $status
