@@ -266,7 +266,7 @@ Partial Public Class frmMain
         Dim previousCursor As Cursor = Me.Cursor
 
         If Not (IsNothing(mediaList)) Then
-            If mediaIndex >= 0 And mediaIndex < UBound(mediaList) Then
+            If mediaIndex >= 0 And mediaIndex < UBound(mediaList) + 1 Then
                 ' An empty lastLoadedMedia means no media counts as loaded.
                 lastLoadedMedia = mediaList(mediaIndex).filePath  'this value is used by frmMediaList to avoid multiple loads of Media during re-listing
             Else

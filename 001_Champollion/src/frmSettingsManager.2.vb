@@ -365,7 +365,7 @@ Partial Public Class frmSettingsManager
         cmbFilterChoice.Items(3) = apiMessages_725
         cmbFilterChoice.Items(4) = apiMessages_726
         cmbFilterChoice.Items(5) = apiMessages_727
-        cmbFilterChoice.Items(5) = apiMessages_728
+        cmbFilterChoice.Items(6) = apiMessages_728
 
         grpOutputOptions.Text = apiMessages_1611
         grpDescription.Text = apiMessages_155
