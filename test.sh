@@ -15,13 +15,21 @@ for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champ
   for f in xunit.console.exe xunit.console.exe.config xunit.runner.utility.net452.dll xunit.runner.reporters.net452.dll; do
     cp -u "$(dirname "$runner")/$f" "$(dirname "$dll")/"
   done
-  # A test that hangs (a window left waiting) fails the run instead of holding it. Mono may then fail at its exit,
-  # in the finalizers of the forms left open: the results file tells whether every test passed. A run that ends
-  # without it (Mono's graphics library, libgdiplus, may abort freeing a font) is run once more.
+  # A test that hangs (a window left waiting) fails the run instead of holding it: 10 minutes at most. Once the
+  # results file is written, Mono has 30 s to leave (it may fail or hang at its exit, in the finalizers of the forms
+  # left open): the results file tells whether every test passed. A run that ends without it (Mono's graphics
+  # library, libgdiplus, may abort freeing a font) is run once more.
   results="$(dirname "$dll")/results.xml"
   for attempt in 1 2; do
     rm -f "$results"
-    timeout -k 10 600 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" || true
+    setsid xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" &
+    run=$! waited=0
+    while kill -0 $run 2>/dev/null && [ $waited -lt 600 ]; do
+      [ -s "$results" ] && [ $(( $(date +%s) - $(stat -c %Y "$results") )) -gt 30 ] && break
+      sleep 1; waited=$((waited + 1))
+    done
+    kill -- -$run 2>/dev/null && sleep 5 && kill -9 -- -$run 2>/dev/null || true
+    wait $run 2>/dev/null || true
     [ -s "$results" ] && break
   done
   grep -q '<assembly .*total="[1-9][0-9]*" passed="[0-9]*" failed="0" skipped="0".*errors="0"' "$results" 2>/dev/null || status=1
