@@ -22,13 +22,13 @@ for dll in tests/Libraries.Tests/bin/Debug/net48/Libraries.Tests.dll tests/Champ
   results="$(dirname "$dll")/results.xml"
   for attempt in 1 2; do
     rm -f "$results"
-    setsid xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" &
-    run=$! waited=0
-    while kill -0 $run 2>/dev/null && [ $waited -lt 600 ]; do
-      [ -s "$results" ] && [ $(( $(date +%s) - $(stat -c %Y "$results") )) -gt 30 ] && break
-      sleep 1; waited=$((waited + 1))
+    # timeout signals its whole process group: xvfb-run, Xvfb and mono
+    timeout -k 10 600 xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -noappdomain -xml "$results" &
+    run=$!
+    while kill -0 $run 2>/dev/null; do
+      [ -s "$results" ] && [ $(( $(date +%s) - $(stat -c %Y "$results") )) -gt 30 ] && kill $run
+      sleep 1
     done
-    kill -- -$run 2>/dev/null && sleep 5 && kill -9 -- -$run 2>/dev/null || true
     wait $run 2>/dev/null || true
     [ -s "$results" ] && break
   done
