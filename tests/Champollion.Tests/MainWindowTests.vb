@@ -11,6 +11,23 @@ Public Class MainWindowTests
         Return main
     End Function
 
+    Shared fileDialogShown As Form
+    Shared ReadOnly fileDialogWatch As New Stopwatch
+
+    ' Mono's file dialog (a DialogForm), answered from a timer: once its file view has made its thumbnails
+    ' (closing it sooner can lock it), the name that fileName gives typed in its editable box, then its accept button.
+    Friend Shared Sub FileDialogAnswer(dialog As Form, Optional fileName As Func(Of String) = Nothing)
+        If dialog IsNot fileDialogShown Then
+            fileDialogShown = dialog
+            fileDialogWatch.Restart()
+        ElseIf fileDialogWatch.ElapsedMilliseconds > 1000 Then
+            fileDialogShown = Nothing
+            Dim nameBox As ComboBox = dialog.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+            If fileName IsNot Nothing AndAlso nameBox IsNot Nothing Then nameBox.Text = fileName()
+            CType(dialog.AcceptButton, Button).PerformClick()
+        End If
+    End Sub
+
     ' Lets the window's timers and workers run until done is true (10 s at most).
     Friend Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()

@@ -11,8 +11,6 @@ Public Class MainWindowToolsTests
     Shared answerTimer As Timer
     ''' <summary>What the test does in the next modal window that opens (a dialog of the program).</summary>
     Shared dialogAction As Action
-    Shared fileDialogShown As Form
-    Shared ReadOnly fileDialogWatch As New Stopwatch
 
     Public Sub New()
         Directory.CreateDirectory(folder)
@@ -44,11 +42,7 @@ Public Class MainWindowToolsTests
     Private Shared Sub AnswerTick(sender As Object, e As EventArgs)
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
             If openForm.GetType.Name.Contains("MessageBox") Then openForm.DialogResult = DialogResult.No
-            ' Mono's file dialogs: their Open button, once their file view is made (closing it sooner can lock it)
-            If openForm.GetType.Name = "DialogForm" Then
-                If fileDialogShown IsNot openForm Then fileDialogShown = openForm : fileDialogWatch.Restart()
-                If fileDialogWatch.ElapsedMilliseconds > 1000 Then CType(openForm.AcceptButton, Button).PerformClick()
-            End If
+            If openForm.GetType.Name = "DialogForm" Then MainWindowTests.FileDialogAnswer(openForm)
         Next
         ' Not while a dialog loads (its Load may let the timer tick before it is up)
         If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod()?.Name = "OnLoad") Then Exit Sub

@@ -8,41 +8,16 @@ Public Class MarkerHandlersTests
     ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-hd-" & Guid.NewGuid.ToString("N"))
     ReadOnly main As frmMain
     WithEvents answerTimer As New Timer With {.Interval = 100}
-    ReadOnly workers As New PumpedContext
-
-    ' Mono's forms context hands every worker's end to the first thread that made one: the tests may
-    ' run on another. The workers started here (the ink of each image opened) end where Pump runs them.
-    Private Class PumpedContext
-        Inherits Threading.SynchronizationContext
-        ReadOnly posted As New Concurrent.ConcurrentQueue(Of Action)
-
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            posted.Enqueue(Sub() d(state))
-        End Sub
-
-        Public Function Pump() As Boolean
-            Dim work As Action = Nothing
-            While posted.TryDequeue(work)
-                work()
-            End While
-            Return True
-        End Function
-    End Class
 
     Public Sub New()
-        WindowsFormsSynchronizationContext.AutoInstall = False
-        Threading.SynchronizationContext.SetSynchronizationContext(workers)
         Directory.CreateDirectory(folder)
-        frmMain.InterfaceLanguageSet()
-        main = Global.Champollion.My.MyProject.Forms.frmMain
-        If Not main.Visible Then main.Show()
+        main = MainWindowTests.MainWindow()
         MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
         answerTimer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        MainWindowTests.PumpUntil(Function() workers.Pump() AndAlso Not main.bgwInkLocator.IsBusy)
-        WindowsFormsSynchronizationContext.AutoInstall = True
+        MainWindowTests.PumpUntil(Function() Not main.bgwInkLocator.IsBusy)
         answerTimer.Dispose()
         For Each image As String In Directory.GetFiles(folder, "*.png")
             RegistrySlotRewrite(image, True)
@@ -77,7 +52,7 @@ Public Class MarkerHandlersTests
 
     ' The ink worker of the image opened ends within the test (a next image would wait for it)
     Private Sub InkDone()
-        Assert.True(MainWindowTests.PumpUntil(Function() workers.Pump() AndAlso Not main.bgwInkLocator.IsBusy))
+        Assert.True(MainWindowTests.PumpUntil(Function() Not main.bgwInkLocator.IsBusy))
     End Sub
 
     Private Shared Function Saved(image As String) As markerItem()

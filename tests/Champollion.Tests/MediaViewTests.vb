@@ -9,8 +9,6 @@ Public Class MediaViewTests
     ReadOnly answers As New Queue(Of String)
     ReadOnly media As New List(Of String)
     WithEvents answerTimer As New Timer With {.Interval = 100}
-    Dim dialogShown As Form
-    ReadOnly dialogWatch As New Stopwatch
 
     Public Sub New()
         Directory.CreateDirectory(folder)
@@ -28,17 +26,7 @@ Public Class MediaViewTests
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
             If openForm.GetType.Name = "DialogForm" Then
-                ' Mono's file dialogs: once their file view has made its thumbnails (closing it
-                ' sooner can lock it), the name typed in the editable box, then the accept button
-                If openForm IsNot dialogShown Then
-                    dialogShown = openForm
-                    dialogWatch.Restart()
-                ElseIf dialogWatch.ElapsedMilliseconds > 1000 Then
-                    dialogShown = Nothing
-                    Dim fileName As ComboBox = openForm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                    If fileName IsNot Nothing Then fileName.Text = answers.Dequeue()
-                    CType(openForm.AcceptButton, Button).PerformClick()
-                End If
+                MainWindowTests.FileDialogAnswer(openForm, AddressOf answers.Dequeue)
             ElseIf openForm.GetType.Name.Contains("MessageBox") Then
                 openForm.DialogResult = DialogResult.Yes
             End If

@@ -24,7 +24,7 @@ Public Class PrintGeometryTests
         Return main
     End Function
 
-    ' The window's workers done (their ends come back to the test's context, which waits for them)
+    ' The window's workers done
     Private Shared Sub Settle(main As frmMain)
         Dim workers As New Dictionary(Of String, ComponentModel.BackgroundWorker) From {
             {"img", main.bGWImgProcess}, {"ink", main.bgwInkLocator}, {"histo", main.bGWHisto}, {"print", main.bgwPrintSetup},

@@ -23,58 +23,44 @@ Public Class TranscriptionTests
         Directory.Delete(folder, True)
     End Sub
 
-    ' The workers the window starts end on the window's thread, as in the program: under xunit's
-    ' own context their ends would run on another thread, which the test would then wait for.
-    Private Shared Sub OnWindowThread(body As Action)
-        Dim testContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
-        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        Try
-            body()
-        Finally
-            Threading.SynchronizationContext.SetSynchronizationContext(testContext)
-        End Try
-    End Sub
-
     <UIFact>
     Public Sub TypedTextSavedThenReopenedKeepsItsColoursHighlightAlignmentAndSizeAtAnyZoom()
-        OnWindowThread(Sub()
-            box.SelectedText = "Sœur — acte passé à Lyon"
-            Assert.True(main.rtfIsDirty)
-            box.SelectAll()
-            box.SelectionFont = New Font(box.Font.FontFamily, 12)
-            box.Select(0, 4)
-            main.mnuTextForeColorRed.PerformClick()
-            box.Select(20, 4)
-            main.mnuTextBackColorYellow.PerformClick()
-            main.btnJustifyCenter_All.PerformClick()
-            main.eSlTextZoom.value = 200
-            Dim textFile As String = Path.Combine(folder, "acte.rtf")
-            modMain.rtfFileName = textFile
-            main.btnTextSave_Essential.PerformClick()
-            Assert.False(main.rtfIsDirty)
+        box.SelectedText = "Sœur — acte passé à Lyon"
+        Assert.True(main.rtfIsDirty)
+        box.SelectAll()
+        box.SelectionFont = New Font(box.Font.FontFamily, 12)
+        box.Select(0, 4)
+        main.mnuTextForeColorRed.PerformClick()
+        box.Select(20, 4)
+        main.mnuTextBackColorYellow.PerformClick()
+        main.btnJustifyCenter_All.PerformClick()
+        main.eSlTextZoom.value = 200
+        Dim textFile As String = Path.Combine(folder, "acte.rtf")
+        modMain.rtfFileName = textFile
+        main.btnTextSave_Essential.PerformClick()
+        Assert.False(main.rtfIsDirty)
 
-            ' From the list of the texts of its folder, then from the recent texts of the load button
-            main.btnTextList_Essential.PerformClick()
-            main.btnTextNew_Essential.PerformClick()
-            Assert.Equal("", box.Text)
-            main.advancedTextList.lvTexts.Items(0).Selected = True
-            main.advancedTextList.btnLoadText.PerformClick()
-            main.btnTextNew_Essential.PerformClick()
-            main.btnTextLoad_Essential.DropDownItems(0).PerformClick()
-            Assert.Equal(textFile, modMain.rtfFileName)
-            Assert.Equal("Sœur — acte passé à Lyon", box.Text)
-            box.Select(1, 1)
-            Assert.Equal(Color.Red.ToArgb, box.SelectionColor.ToArgb)
-            Assert.Equal(HorizontalAlignment.Center, box.SelectionAlignment)
-            Assert.Equal(24, box.SelectionFont.SizeInPoints, 0)
-            box.Select(21, 1)
-            Assert.Equal(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
-            box.Select(18, 1)
-            Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
-            main.eSlTextZoom.value = 100
-            box.Select(1, 1)
-            Assert.Equal(12, box.SelectionFont.SizeInPoints, 0)
-        End Sub)
+        ' From the list of the texts of its folder, then from the recent texts of the load button
+        main.btnTextList_Essential.PerformClick()
+        main.btnTextNew_Essential.PerformClick()
+        Assert.Equal("", box.Text)
+        main.advancedTextList.lvTexts.Items(0).Selected = True
+        main.advancedTextList.btnLoadText.PerformClick()
+        main.btnTextNew_Essential.PerformClick()
+        main.btnTextLoad_Essential.DropDownItems(0).PerformClick()
+        Assert.Equal(textFile, modMain.rtfFileName)
+        Assert.Equal("Sœur — acte passé à Lyon", box.Text)
+        box.Select(1, 1)
+        Assert.Equal(Color.Red.ToArgb, box.SelectionColor.ToArgb)
+        Assert.Equal(HorizontalAlignment.Center, box.SelectionAlignment)
+        Assert.Equal(24, box.SelectionFont.SizeInPoints, 0)
+        box.Select(21, 1)
+        Assert.Equal(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
+        box.Select(18, 1)
+        Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
+        main.eSlTextZoom.value = 100
+        box.Select(1, 1)
+        Assert.Equal(12, box.SelectionFont.SizeInPoints, 0)
     End Sub
 
     <UIFact>
