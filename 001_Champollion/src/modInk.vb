@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Carte de niveaux entiers (niveaux de gris, ou niveaux d'encre : 1 limite, 2 bord, 4 plein).
 ''' Trop grande pour la mémoire, elle est gardée sur disque par PelsaZa.pixelField (isBuffered).
+''' Ses appelants l'indexent de 0 à width et de 0 à height inclus (tableaux VB) : elle garde ces bords.
 ''' </summary>
 Public Class GreyBitmap
     Public ReadOnly width As Integer
@@ -17,13 +18,13 @@ Public Class GreyBitmap
         height = h
         If CLng(w) * h <= MAXMEMORYPIXELS Then
             Try
-                ReDim pixels(w - 1, h - 1)
+                ReDim pixels(w, h)
             Catch ex As OutOfMemoryException
                 pixels = Nothing
             End Try
         End If
         If IsNothing(pixels) Then
-            field = New PelsaZa.pixelField(w, h, IO.Path.GetTempPath())
+            field = New PelsaZa.pixelField(w + 1, h + 1, IO.Path.GetTempPath())
             isBuffered = True
         End If
     End Sub

@@ -138,6 +138,30 @@ Public Class MainWindowToolsTests
     End Sub
 
     <UIFact>
+    Public Sub AMemorizedZoneIsCroppedToItsInkThenGivenBack()
+        Dim main As frmMain = MainWindowWithImage("page.png")
+        Assert.True(PumpUntil(Function() main.mnuGraphicPeek.Enabled))
+        main.mnuGraphicPeek.PerformClick()
+        Dim pick As frmGraphPick = main.graphPick
+        pick.btnGraphPick.PerformClick()
+        For Each corner As Point In {New Point(100, 80), New Point(139, 80), New Point(139, 109), New Point(100, 109)}
+            Pointer(main.pnlMain, "MouseMove", MouseButtons.Left, corner)
+        Next
+        Pointer(main.pnlMain, "MouseMove", MouseButtons.None, New Point(120, 95))
+        pick.btnGraphMemorize.PerformClick()
+
+        ' The stroke at (10..29, 10..19) of the 40 x 30 zone, its ink edge one pixel around it, cropped
+        ' from one pixel further, (8, 8): the stroke from (2, 2), the paper around it
+        pick.btnCrop.PerformClick()
+        Assert.Equal(New Size(23, 13), pick.pnlExtractView.GetBitmapClone().Size)
+        Assert.Equal({Color.White.ToArgb(), Color.Black.ToArgb(), Color.Black.ToArgb()},
+                     {PixelAt(pick.pnlExtractView, 1, 1).ToArgb(), PixelAt(pick.pnlExtractView, 2, 2).ToArgb(), PixelAt(pick.pnlExtractView, 21, 11).ToArgb()})
+        pick.btnUndo.PerformClick()
+        Assert.Equal(New Size(40, 30), pick.pnlExtractView.GetBitmapClone().Size)
+        pick.btnCancel.PerformClick()
+    End Sub
+
+    <UIFact>
     Public Sub APdfChosenFromTheMainWindowIsPreviewedThenImportedAsPagesAndImages()
         Dim pdfFile As String = Path.Combine(folder, "registre.pdf"), output As String = Path.Combine(folder, "out")
         Using bmp As New Bitmap(24, 16), ms As New MemoryStream
