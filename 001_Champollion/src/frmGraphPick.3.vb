@@ -726,10 +726,10 @@ Partial Public Class frmGraphPick
                 lblUnderstoodDate.Text = tmpDate.DateToText()
 
                 tmpCal = tmpDate.calendar
-                ' The Julian-day conversion is shown only when the parsed calendar tests True and
-                ' the date fails IsValidDate in it.
+                ' The Gregorian conversion is shown for another calendar (tmpCal tests True) when
+                ' IsValidDate does not find the date invalid in it.
                 If tmpCal Then
-                    If Not (tmpDate.IsValidDate()) Then
+                    If (tmpDate.IsValidDate() And DATE_ISINVALID) = 0 Then
                         calDate = New historicDate
                         calDate.SetDateFromJulianDay(tmpDate.ToJulianDay())
                         lblConvertedDate.Text = calDate.DateToText()

@@ -232,9 +232,8 @@ Module modDates
                     Dim x As Integer
                     Dim found As Boolean = False
 
-                    ' Month rows are scanned from index 6 upward. The loop stops when x reaches
-                    ' the last index of months.
-                    x = 6
+                    ' The upper-case month rows, index 7 to the last, are scanned in turn.
+                    x = 7
                     Do While found = False
                         j = 0
 
@@ -265,7 +264,7 @@ Module modDates
 
                         If found = False Then
                             x += 1
-                            If x = UBound(months) Then found = True
+                            If x > UBound(months) Then found = True
                         End If
                     Loop
 
@@ -429,14 +428,11 @@ Module modDates
                             Case 4, 6, 9, 11
                                 If Me.day > 30 Then Return DATE_ISINVALID
                             Case 2
+                                ' Every fourth Julian year is leap, centuries too (1200 allows day 29).
                                 If Me.year Mod 4 Then
                                     If Me.day > 28 Then Return DATE_ISINVALID
                                 Else
-                                    If Me.year Mod 100 Then
-                                        If Me.day > 29 Then Return DATE_ISINVALID
-                                    Else
-                                        If Me.day > 28 Then Return DATE_ISINVALID
-                                    End If
+                                    If Me.day > 29 Then Return DATE_ISINVALID
                                 End If
                         End Select
                     End If

@@ -130,6 +130,26 @@ Public Class ModMainTests
     End Sub
 
     <UIFact>
+    Public Sub DatesTypedInTheGraphicPickAreReadInTheirCalendar()
+        modLanguages.SetLanguages(modLanguages.languages.french)
+        Using pick As New frmGraphPick
+            pick.SetExtract(New GraphicExtract)
+            ' A click on the content of the document's date (field 7) opens its input
+            Dim row As Rectangle = pick.lvFields.GetItemRect(7)
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, pick.lvFields.Columns(1).Width + 5, row.Top + 2, 0)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pick.lvFields, {click})
+            ' The date understood, then the Gregorian one for a valid date of another calendar
+            Dim shown = Function(typed As String) As String()
+                            pick.rtbInput.Text = typed
+                            Return {pick.lblUnderstoodDate.Text, pick.lblConvertedDate.Text}
+                        End Function
+            Assert.Equal({"(Date invalide)", ""}, shown("31 brumaire an III"))
+            Assert.Equal({"(Julien) 29 février 1200", "7 mars 1200 (date en dehors du calendrier)"}, shown("29 février 1200"))
+            Assert.Equal({"(Hébraïque) 1 Tichri 5785", "3 octobre 2024"}, shown("1 Tich 5785"))
+        End Using
+    End Sub
+
+    <UIFact>
     Public Sub TranscriptionMetadataIsSplitFromItsTextAndDecoded()
         Dim authorFields = Enumerable.Range(1, 22).Select(Function(i) "f" & i)
         Dim fields As String = String.Join(Chr(8), {"1"}.Concat(authorFields).Concat({"baptême", "12 thermidor an II"}))
