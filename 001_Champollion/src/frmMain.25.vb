@@ -83,7 +83,7 @@ Partial Public Class frmMain
         logMailStatus = If(IsNothing(sendError), 1, 2)
         If Not IsNothing(sendError) Then ChpExtUtils.LogAddEntry("bgwMainMail: " & sendError.Message, 1)
         If Not logMailSendSilent Then
-            MsgBox(MailReport(sendError), If(IsNothing(sendError), MsgBoxStyle.Information, MsgBoxStyle.Exclamation), appName)
+            MsgBox(If(IsNothing(sendError), apiMessages_986 & vbCrLf & apiMessages_987, apiMessages_976 & vbCrLf & sendError.Message), If(IsNothing(sendError), MsgBoxStyle.Information, MsgBoxStyle.Exclamation), appName)
         End If
     End Sub
 #End Region

@@ -225,6 +225,8 @@ Partial Public Class LicenceTests
                     Assert.True(MainWindowTests.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0 AndAlso answers.Texts.Count > 0))
                     report.Close()
                 End Using
+                ' The answer is the report's, not the licence request's (MailReport)
+                Assert.Equal({apiMessages_986 & vbCrLf & apiMessages_987}, answers.Texts)
             End Using
             Dim received As String = File.ReadAllText(Directory.GetFiles(folder, "*.eml").Single)
             Assert.Contains("Subject: LOG - ", received)
