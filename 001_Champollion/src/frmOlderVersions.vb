@@ -22,6 +22,9 @@ Public Class frmOlderVersions
         For Each version As itemTag In lstOlderVersions.CheckedItems
             Try
                 RunCommandLine(CStr(version.tag))
+                ' This version replaces it: the upgrade report (frmMain.SendVersionReport) names it as the last one
+                frmMain.oldVersion = version.text.Replace("Version ", "")
+                frmMain.sendUpdateReport = True
             Catch ex As Exception
                 LogAddEntry("Exception in frmOlderVersions.btnUninstall_Click " & version.text & ": " & ex.Message, 1)
             End Try

@@ -241,4 +241,34 @@ Partial Public Class LicenceTests
         End Try
     End Sub
 
+    ' An older install that frmOlderVersions removes (listed as frmMain.5.vb lists it) was replaced by this version: the
+    ' main window's timer then mails the upgrade report, which names it.
+    <UIFact>
+    Public Sub AnOlderVersionRemovedIsReportedAsTheUpgradesLastVersion()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-up-" & Guid.NewGuid().ToString("N"))
+        Dim host As String = "127.33." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
+        Dim savedSmtp As String = Global.Champollion.My.MySettings.Default.LicenceServerSmtp
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        Global.Champollion.My.MySettings.Default.LicenceServerSmtp = host
+        ObfuscateString()
+        Try
+            Using server As StandIn = LicenceServer(), sink As New StandIn("smtp_sink.py", "--host " & host & " --port 587 --dir """ & folder & """"),
+                  olderVersions As New frmOlderVersions
+                mainLicence_V2015 = LicenceRead_V2015(Request(Date.Now))
+                olderVersions.Show()
+                olderVersions.lstOlderVersions.Items.Add(New itemTag("Version 1.5.0.0", "true"), True)
+                olderVersions.btnUninstall.PerformClick()
+                Assert.True(MainWindowTests.PumpUntil(Function() Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.eml").Length > 0, 40))
+            End Using
+            Dim received As String = File.ReadAllText(Directory.GetFiles(folder, "*.eml").Single)
+            Assert.Contains("Subject: UPGRADE - jeanne@example.org", received)
+            Assert.Contains("Last version=1.5.0.0", received)
+        Finally
+            Global.Champollion.My.MySettings.Default.LicenceServerSmtp = savedSmtp
+            ObfuscateString()
+            mainLicence_V2015 = Nothing
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class

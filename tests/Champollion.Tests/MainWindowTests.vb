@@ -28,10 +28,10 @@ Public Class MainWindowTests
         End If
     End Sub
 
-    ' Lets the window's timers and workers run until done is true (10 s at most).
-    Friend Shared Function PumpUntil(done As Func(Of Boolean)) As Boolean
+    ' Lets the window's timers and workers run until done is true (10 s at most, unless said).
+    Friend Shared Function PumpUntil(done As Func(Of Boolean), Optional seconds As Integer = 10) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do Until done() OrElse watch.ElapsedMilliseconds > 10000
+        Do Until done() OrElse watch.ElapsedMilliseconds > seconds * 1000
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
