@@ -206,7 +206,8 @@ Partial Public Class frmIncidentReport
         ' Annulation de la fermeture
         e.Cancel = True
 
-        mustApplyLanguage = False
+        ' Sous Mono, le DialogResult qu'Appliquer donne (IconSelectionApply) ferme aussitôt : la langue reste à enregistrer
+        If DialogResult <> DialogResult.OK Then mustApplyLanguage = False
         mustApplyIcon = False
         frmMain.tmrMain.Enabled = True
         ' Fermeture du formulaire

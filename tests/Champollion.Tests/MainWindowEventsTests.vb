@@ -132,6 +132,35 @@ Public Class MainWindowEventsTests
         Assert.True(main.tmrMain.Enabled And main.Enabled)
     End Sub
 
+    ' Apply on a dialog that showed the Apparence page also applies its icons (IconSelectionApply, which closes it)
+    <UIFact>
+    Public Sub ALanguageChosenAfterTheApparencePageIsSavedByApply()
+        Const root As String = "HKEY_CURRENT_USER\Software\Champollion"
+        Dim main As frmMain = MainWindow()
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Dim savedLanguage As Object = Microsoft.Win32.Registry.GetValue(root, "language", "french")
+        Using tick As New Timer With {.Interval = 50}
+            AddHandler tick.Tick, Sub()
+                                      If Not report.Visible Then Exit Sub
+                                      tick.Stop()
+                                      report.btnPrevious.PerformClick()
+                                      report.btnPrevious.PerformClick()
+                                      GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(report.ubstEnglish, {EventArgs.Empty})
+                                      report.btnApply.PerformClick()
+                                  End Sub
+            tick.Start()
+            main.mnuLayoutOptions.PerformClick()
+        End Using
+        Try
+            Assert.False(report.Visible)
+            Assert.Equal("english", Microsoft.Win32.Registry.GetValue(root, "language", Nothing))
+        Finally
+            Microsoft.Win32.Registry.SetValue(root, "language", savedLanguage)
+            frmMain.InterfaceLanguageSet()
+            main.SetFormLanguage()
+        End Try
+    End Sub
+
     <UIFact>
     Public Sub ClosingWithUnsavedTextAsksFirstThenSavesIt()
         Dim main As frmMain = MainWindow()
