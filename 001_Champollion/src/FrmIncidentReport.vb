@@ -111,6 +111,9 @@ Partial Public Class frmIncidentReport
             ' Special adaptations to fit technical need, not user one:
 
             If ChpExtUtils.RegistryGet("UseExternalPDF", "") = "YES" Then chkUseExternalReader.Checked = True Else chkUseExternalReader.Checked = False
+            ' The icon set in use (ICONSIZE) is the one selected
+            ubsGraphicIcon.usrSelect = (IconSize = MainApp.iconsSize.largeSize)
+            ubsSmallGraphicIcon.usrSelect = Not ubsGraphicIcon.usrSelect
 
             ' The flag is cleared before the attempt, so local registration is tried only once
             ' even if it fails or throws.
