@@ -302,10 +302,11 @@ Partial Public Class frmIncidentReport
     End Enum
 
     ''' <summary>
-    ''' First run of the program: the start sets these when no licence was ever recorded. firstLoad makes
-    ''' SetTab open the language page as a welcome; isFirstLoad makes Load pick the default colours.
+    ''' First run of the program: the start sets it when no licence was ever recorded. firstLoad makes
+    ''' SetTab open the language page as a welcome.
     ''' </summary>
     Public firstLoad As Boolean = False
+    ''' <summary>Set by the start (frmMain_Load): SkinRead then applies the skin colour kept by Apply.</summary>
     Public isFirstLoad As Boolean = False
 
     Private Sub btnUSBRead_Click(sender As Object, e As EventArgs) Handles btnUSBRead.Click

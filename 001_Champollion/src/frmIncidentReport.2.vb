@@ -347,10 +347,11 @@ Partial Public Class frmIncidentReport
 
     End Sub
 
-    Private Sub frmUserRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
-        Me.pctWarning.Image = SystemIcons.Warning.ToBitmap
-
+    ''' <summary>
+    ''' The skin colour kept by Apply (theme_*), else the default one, for Cancel to put back. Called by Load, and by the
+    ''' start (frmMain_Load) with isFirstLoad set: then the colour kept is applied to the windows.
+    ''' </summary>
+    Public Sub SkinRead()
         Dim themeRed As Integer = RegistryGet("theme_red", -1)
         Dim themeGreen As Integer = RegistryGet("theme_green", -1)
         Dim themeBlue As Integer = RegistryGet("theme_blue", -1)
@@ -364,6 +365,14 @@ Partial Public Class frmIncidentReport
         End If
         SetCurrentForeColor()
         lastColorTheme = currentBackColor
+        If isFirstLoad And themeRed > -1 Then SetColor(currentBackColor)
+        isFirstLoad = False
+    End Sub
+
+    Private Sub frmUserRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Me.pctWarning.Image = SystemIcons.Warning.ToBitmap
+        SkinRead()
 
         splashMustHide = True
         oldLanguage = mainLanguage
@@ -390,10 +399,6 @@ Partial Public Class frmIncidentReport
 
         LicenceInitialize(mainLicence_V2015)
 
-        If isFirstLoad Then
-            pctColors_MouseClick(Nothing, Nothing)
-            isFirstLoad = False
-        End If
         If RegistrySubRead("windows", "OpenMatchingImage", "*") = "YES" Then
             chkAlwaysOpenMatchingMedia.Checked = True
         Else

@@ -97,6 +97,9 @@ Partial Public Class frmMain
 
         MRUMenusRefresh()
         SkinSet()
+        ' Couleur de l'habillage gardée par les options : leur fenêtre l'applique
+        frmIncidentReport.isFirstLoad = True
+        frmIncidentReport.SkinRead()
         ResetToNoImage()
         FileNamesUpdate(-1, rtfFileName)
 
