@@ -8,8 +8,12 @@ Partial Public Class frmMain
     Public Const appName As String = "Champollion"
     ''' <summary>Nom de média quand aucune image n'est ouverte (comme noTranscription pour le texte).</summary>
     Public Const noMedia As String = ""
-    ''' <summary>developpement montre les boutons réservés aux développeurs (SetFormLanguage).</summary>
+    ''' <summary>developpement montre les boutons réservés aux développeurs (SetFormLanguage) : la version Debug, release la version Release.</summary>
+#If DEBUG Then
+    Public runMode As runModes = runModes.developpement
+#Else
     Public runMode As runModes = runModes.release
+#End If
     Public globalMode As globalModes = globalModes.none
 
     ''' <summary>

@@ -254,9 +254,6 @@ Partial Public Class LicenceTests
         File.Copy(database, kept, True)
         Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
         Try
-            ' The button shows in developer run mode
-            main.runMode = runModes.developpement
-            main.SetFormLanguage()
             main.btnVocabulary_Essential.PerformClick()
             Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
 
@@ -278,11 +275,17 @@ Partial Public Class LicenceTests
             dictionary.Hide()
             File.Copy(kept, database, True)
             File.Delete(kept)
-            main.runMode = runModes.release
-            main.SetFormLanguage()
             mainLicence_V2015 = Nothing
             MainWindowToolsTests.DialogsLeft()
         End Try
+    End Sub
+
+    ' The Debug build runs in developer mode: the Essential bar shows the dictionary and the extended keyboard.
+    <UIFact>
+    Public Sub TheDebugBuildShowsTheDictionaryAndExtendedKeyboardButtons()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        Assert.True(main.btnVocabulary_Essential.Available And main.btnKeyboardExtended_Essential.Available)
     End Sub
 
 End Class
