@@ -480,16 +480,16 @@ Partial Public Class frmLanguagesDictionnary
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         If CheckModified() = True Then Exit Sub
-        itemCreation = True
         ' Without a licence, the licence tab of the incident report is shown. Creation continues
-        ' only if the application is not locked.
+        ' only if a licence was requested there and the application is not locked.
         If IsNothing(mainLicence_V2015) Then
             MsgBox(apiMessages_1997, vbCritical Or vbOKOnly, apiMessages_1998)
             frmIncidentReport.SetTab(frmIncidentReport.tabList.tabLicence)
             frmIncidentReport.LicenceInitialize(mainLicence_V2015)
             frmIncidentReport.ShowDialog()
-            If appIsLocked Then Exit Sub
+            If appIsLocked Or IsNothing(mainLicence_V2015) Then Exit Sub
         End If
+        itemCreation = True
         Dim thisID As List(Of String)
         If IsNothing(lastSelectedItem) = False Then
             thisID = lastSelectedItem.Tag
@@ -571,7 +571,7 @@ Partial Public Class frmLanguagesDictionnary
             frmIncidentReport.SetTab(frmIncidentReport.tabList.tabLicence)
             frmIncidentReport.LicenceInitialize(mainLicence_V2015)
             frmIncidentReport.ShowDialog()
-            If appIsLocked Then Exit Sub
+            If appIsLocked Or IsNothing(mainLicence_V2015) Then Exit Sub
         End If
         thisLanguage = lvLanguages.SelectedItems.Item(0).Tag
         qSQLCommand = "INSERT INTO dbLanguages (languageName,languagelanguageID,languageNotes,languageNotesArePrivate,languageID,languageNameUCD,languageFamily,languageModificationDate,languageLife,languageExtension,languageEntryVersion,languageEntryLevel,languageSource) "

@@ -288,4 +288,34 @@ Partial Public Class LicenceTests
         Assert.True(main.btnVocabulary_Essential.Available And main.btnKeyboardExtended_Essential.Available)
     End Sub
 
+    ' In trial, with no licence requested: Add and Copy say the feature is for registered users, the licence tab is
+    ' closed, and the creation stops there, the program going on and the dictionary and its database as they were.
+    <UIFact>
+    Public Sub WithoutALicenceAddAndCopyStopAsTheMessageSays()
+        SetLanguages(languages.english)
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), before() As Byte = File.ReadAllBytes(database)
+        Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Using answers As New MessageBoxAnswer, reportClose As New Timer With {.Interval = 100}
+            AddHandler reportClose.Tick, Sub() If report.Visible Then report.Close()
+            reportClose.Start()
+            main.btnVocabulary_Essential.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
+            Dim rows As Integer = dictionary.lvLanguages.Items.Count
+            dictionary.lvLanguages.Items(0).Selected = True
+            dictionary.btnAdd.PerformClick()
+            dictionary.btnLanguageCopy.PerformClick()
+
+            Assert.Equal({apiMessages_1997, apiMessages_1997}, answers.Texts)
+            Assert.Null(mainLicence_V2015)
+            Assert.Equal(rows, dictionary.lvLanguages.Items.Count)
+            Assert.False(dictionary.btnSaveEntry.Enabled)
+            Assert.Equal(before, File.ReadAllBytes(database))
+        End Using
+        dictionary.Hide()
+    End Sub
+
 End Class
