@@ -606,6 +606,8 @@ Module modDatabase
         Dim idxGPSLong As Integer = 21
         Dim idxGPSLat As Integer = 22
         Dim idxCityNameNormalized As Integer = 5
+        'the user's file, written in the place layout, holds the departement and region names
+        Dim idxCityDeptName, idxCityRegionName As Integer
 
         ChronoStart(10)
         ChpExtUtils.LogAddEntry("Setting up databases::start", 1)
@@ -839,6 +841,12 @@ Module modDatabase
                                     Case DATATAG_DEPTCODE
                                         idxCityDeptCode = i
                                         headerLine = True
+                                    Case DATATAG_DEPTNAME
+                                        idxCityDeptName = i
+                                        headerLine = True
+                                    Case DATATAG_REGIONNAME
+                                        idxCityRegionName = i
+                                        headerLine = True
                                     Case DATATAG_GPSLONG
                                         idxGPSLong = i
                                         headerLine = True
@@ -864,6 +872,12 @@ Module modDatabase
 
                                     userCities.lines.Item(totalLines).Item(8) = result(0)   'Dept CODE
                                     userCities.lines.Item(totalLines).Item(9) = result(1)   'region name
+
+                                Case idxCityDeptName
+                                    userCities.lines.Item(totalLines).Item(8) = Trim(currentField)
+
+                                Case idxCityRegionName
+                                    userCities.lines.Item(totalLines).Item(9) = Trim(currentField)
 
                                 Case idxCityName
                                     userCities.lines.Item(totalLines).Item(5) = Trim(currentField)

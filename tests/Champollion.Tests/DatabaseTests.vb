@@ -35,6 +35,34 @@ Public Class DatabaseTests
         Assert.Empty(dbFindMatchingCities("NULLE PART"))
     End Sub
 
+    ' A place added in the cities dictionary is written to the user's places, then read at the next start in full.
+    <UIFact>
+    Public Sub AUserPlaceIsReadBackWithItsDepartementAndRegion()
+        CitiesDataBaseRead()
+        Try
+            Using dictionary As New frmCitiesDictionnary
+                dictionary.DataBaseSet(cities, userCities, "")
+                AddHandler dictionary.Shown, Sub()
+                                                 With dictionary.usrPlaceEdit
+                                                     .txtNewTown.Text = "Quimperlé"
+                                                     .txtNewZipCode.Text = "29300"
+                                                     .txtNewDepartement.Text = "Finistère"
+                                                     .txtNewRegion.Text = "Bretagne"
+                                                     .txtNewCountry.Text = "FRANCE"
+                                                 End With
+                                                 dictionary.btnNewPlace.PerformClick()
+                                             End Sub
+                dictionary.ShowDialog()
+            End Using
+            CitiesDataBaseRead()
+            Dim found As List(Of Integer) = FindMatchingCities(userCities, "quimperl")
+
+            Assert.Equal("Quimperlé, 29300, Finistère, Bretagne, FRANCE", CityFormatString(userCities, found.Single()))
+        Finally
+            File.Delete(userCitiesDBFile)
+        End Try
+    End Sub
+
     ' The first start moves the media slots of the registry into the database copied from Resources.
     <UIFact>
     Public Sub MarkersOfTheMediaSlotsAreStoredInTheNewDatabase()
