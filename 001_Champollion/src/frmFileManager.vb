@@ -107,6 +107,8 @@ Partial Public Class frmFileManager
         If cmbThousandSeparator.SelectedIndex = -1 Then cmbThousandSeparator.SelectedIndex = 0
         If cmbReplaceFillWith.SelectedIndex = -1 Then cmbReplaceFillWith.SelectedIndex = 0
         If cmbCompleteWith.SelectedIndex = -1 Then cmbCompleteWith.SelectedIndex = 0
+        ' Under Mono the window is scaled after its last Resize: its panels are laid out here.
+        frmFileManager_Resize(Me, EventArgs.Empty)
     End Sub
 
     Private Sub chkDeleteCaracters_CheckedChanged(sender As Object, e As EventArgs) Handles chkDeleteCharacters.CheckedChanged
