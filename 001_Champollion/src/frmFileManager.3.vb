@@ -488,7 +488,9 @@ nextItem:
 
     Private Sub frmFileManager_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Sizes follow the form with fixed margins, and the preview leaves room for the conflict
-        ' warning picture.
+        ' warning picture. Not while the window is built (under Mono before it is scaled, which left
+        ' the panels' anchored controls out of place): Load lays it out.
+        If Not IsHandleCreated Then Exit Sub
         splMain.Width = Me.Width - 8
         splMain.Height = Me.Height - 42
 

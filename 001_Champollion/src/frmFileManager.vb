@@ -107,7 +107,7 @@ Partial Public Class frmFileManager
         If cmbThousandSeparator.SelectedIndex = -1 Then cmbThousandSeparator.SelectedIndex = 0
         If cmbReplaceFillWith.SelectedIndex = -1 Then cmbReplaceFillWith.SelectedIndex = 0
         If cmbCompleteWith.SelectedIndex = -1 Then cmbCompleteWith.SelectedIndex = 0
-        ' Under Mono the window is scaled after its last Resize: its panels are laid out here.
+        ' The panels are laid out once the window is built (see frmFileManager_Resize).
         frmFileManager_Resize(Me, EventArgs.Empty)
     End Sub
 

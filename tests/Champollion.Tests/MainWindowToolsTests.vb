@@ -237,7 +237,7 @@ Public Class MainWindowToolsTests
         list.Hide()
     End Sub
 
-    ' The file manager opens laid out: its preview list fills its panel, its buttons stand at the window's foot.
+    ' The file manager opens laid out: its preview list fills its panel, its buttons stand at the foot of the window.
     <UIFact>
     Public Sub TheFileManagerOpensLaidOut()
         Dim main As frmMain = MainWindowWithImage("a.png")
@@ -246,13 +246,14 @@ Public Class MainWindowToolsTests
         Dim sizes() As Integer = Nothing
         dialogAction = Sub()
                            Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
-                           sizes = {manager.lvRenamePreview.Width, manager.lvRenamePreview.Height, manager.ClientSize.Height - manager.splMain.Top - manager.btnDoProcess.Bottom}
+                           sizes = {manager.lvRenamePreview.Width, manager.lvRenamePreview.Height, manager.ClientSize.Height - manager.splMain.Top - manager.btnDoProcess.Bottom, manager.splMain.Panel2.Height - manager.btnPreviewExport.Bottom}
                            manager.btnCancel.PerformClick()
                        End Sub
         list.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
         list.Hide()
         Assert.True(sizes(0) > 400 And sizes(1) > 400)
         Assert.InRange(sizes(2), 0, 40)
+        Assert.InRange(sizes(3), 0, 40)
     End Sub
 
 End Class
