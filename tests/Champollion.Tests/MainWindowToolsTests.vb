@@ -261,6 +261,25 @@ Public Class MainWindowToolsTests
         list.Hide()
     End Sub
 
+    ' The file manager opens laid out: its preview list fills its panel, its buttons stand at the foot of the window.
+    <UIFact>
+    Public Sub TheFileManagerOpensLaidOut()
+        Dim main As frmMain = MainWindowWithImage("a.png")
+        main.mnuMediaList_All.PerformClick()
+        Dim list As frmMediaList = main.advancedMediaList
+        Dim sizes() As Integer = Nothing
+        dialogAction = Sub()
+                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
+                           sizes = {manager.lvRenamePreview.Width, manager.lvRenamePreview.Height, manager.ClientSize.Height - manager.splMain.Top - manager.btnDoProcess.Bottom, manager.splMain.Panel2.Height - manager.btnPreviewExport.Bottom}
+                           manager.btnCancel.PerformClick()
+                       End Sub
+        list.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+        list.Hide()
+        Assert.True(sizes(0) > 400 And sizes(1) > 400)
+        Assert.InRange(sizes(2), 0, 40)
+        Assert.InRange(sizes(3), 0, 40)
+    End Sub
+
 End Class
 
 Partial Public Class LicenceTests
@@ -278,9 +297,6 @@ Partial Public Class LicenceTests
         File.Copy(database, kept, True)
         Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
         Try
-            ' The button shows in developer run mode
-            main.runMode = runModes.developpement
-            main.SetFormLanguage()
             main.btnVocabulary_Essential.PerformClick()
             Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
 
@@ -302,11 +318,47 @@ Partial Public Class LicenceTests
             dictionary.Hide()
             File.Copy(kept, database, True)
             File.Delete(kept)
-            main.runMode = runModes.release
-            main.SetFormLanguage()
             mainLicence_V2015 = Nothing
             MainWindowToolsTests.DialogsLeft()
         End Try
+    End Sub
+
+    ' The Debug build runs in developer mode: the Essential bar shows the dictionary and the extended keyboard.
+    <UIFact>
+    Public Sub TheDebugBuildShowsTheDictionaryAndExtendedKeyboardButtons()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        Assert.True(main.btnVocabulary_Essential.Available And main.btnKeyboardExtended_Essential.Available)
+    End Sub
+
+    ' In trial, with no licence requested: Add and Copy say the feature is for registered users, the licence tab is
+    ' closed, and the creation stops there, the program going on and the dictionary and its database as they were.
+    <UIFact>
+    Public Sub WithoutALicenceAddAndCopyStopAsTheMessageSays()
+        SetLanguages(languages.english)
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0)
+        mainLicence_V2015 = LicenceCheck_V2015()
+        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), before() As Byte = File.ReadAllBytes(database)
+        Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Using answers As New MessageBoxAnswer, reportClose As New Timer With {.Interval = 100}
+            AddHandler reportClose.Tick, Sub() If report.Visible Then report.Close()
+            reportClose.Start()
+            main.btnVocabulary_Essential.PerformClick()
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
+            Dim rows As Integer = dictionary.lvLanguages.Items.Count
+            dictionary.lvLanguages.Items(0).Selected = True
+            dictionary.btnAdd.PerformClick()
+            dictionary.btnLanguageCopy.PerformClick()
+
+            Assert.Equal({apiMessages_1997, apiMessages_1997}, answers.Texts)
+            Assert.Null(mainLicence_V2015)
+            Assert.Equal(rows, dictionary.lvLanguages.Items.Count)
+            Assert.False(dictionary.btnSaveEntry.Enabled)
+            Assert.Equal(before, File.ReadAllBytes(database))
+        End Using
+        dictionary.Hide()
     End Sub
 
 End Class
