@@ -55,6 +55,8 @@ Partial Public Class frmMain
 
     Private Sub tabTools_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabTools.SelectedIndexChanged
         ToolHelpShow(tabTools.SelectedTab)
+        ' Choisir l'onglet Géométrie y fait entrer : chacun de ses outils part de l'image ouverte
+        If tabTools.SelectedTab Is tabGeometry Then EnterGeometryMode()
         ' Quitter la géométrie : ses modifications sont enregistrées ou abandonnées
         If geometryModeOn AndAlso tabTools.SelectedTab IsNot tabGeometry Then
             If geometryModified AndAlso Not geometrySaved AndAlso MsgBox(apiMessages_998 & vbCrLf & apiMessages_997, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, appName) = MsgBoxResult.Yes Then

@@ -188,6 +188,41 @@ Public Class PrintGeometryTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
+    ' The user lets go of a slider's bar at that value, through its protected OnMouseUp
+    Private Shared Sub SliderLetGo(slider As extSlider, value As Integer)
+        slider.trbValue.Value = value
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(slider.trbValue, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    <UIFact>
+    Public Sub RotationSliderAndQuarterTurnWorkAsTheFirstActionOnTheTab()
+        Dim imageFile As String = NewImage(300, 200, Sub(g) g.FillRectangle(Brushes.Red, 0, 0, 100, 200))
+        ' The slider at 90 turns the compared image counterclockwise: the red left third goes to the bottom
+        Dim main As frmMain = GeometryTab(imageFile)
+        SliderLetGo(main.eslRotation, 90)
+        Using turned As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.InRange(turned.Width, 199, 201)
+            Assert.InRange(turned.Height, 299, 301)
+            Assert.Equal(Color.Red.ToArgb(), turned.GetPixel(100, 250).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), turned.GetPixel(100, 50).ToArgb())
+        End Using
+
+        ' On the tab anew, a quarter turn right first: shown beside the original, then undone
+        main = GeometryTab(imageFile)
+        main.btnRotateRight.PerformClick()
+        Assert.True(main.pnlCompare.Visible)
+        Using turned As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.Equal(New Size(200, 300), turned.Size)
+            Assert.Equal(Color.Red.ToArgb(), turned.GetPixel(100, 50).ToArgb())
+        End Using
+        Assert.True(main.btnUndo.Enabled)
+        main.btnUndo.PerformClick()
+        Assert.Equal(New Size(300, 200), main.pnlCompare.GetImage().Size)
+        Assert.False(main.btnUndo.Enabled)
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
     <UIFact>
     Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
         ' A red trapezoid, wider at the bottom, on white
