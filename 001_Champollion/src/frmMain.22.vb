@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Dessine les repères de l'image sur pnlMain (après son rafraîchissement, voir
     ''' refreshMarkersTimer), le contour du sélecteur graphique, et en géométrie les repères
-    ''' transformés sur pnlCompare.
+    ''' transformés et la grille sur pnlCompare.
     ''' </summary>
     Private Sub DrawMediaMarkers()
         If IsNothing(pnlMain.GetImage()) Then Exit Sub
@@ -42,6 +42,17 @@ Partial Public Class frmMain
             Using g As Graphics = pnlCompare.cGraphics
                 For Each thisMarker As markerItem In translatedMarkers
                     If Not IsNothing(thisMarker) AndAlso thisMarker.category <> 2 Then thisMarker.Render(g, pnlCompare.GetZoomRatio(), pnlCompare.GetAutoZoomOffset())
+                Next
+            End Using
+        End If
+        ' La grille (chkGridRows) : eslGrid lignes et autant de colonnes de même taille sur l'étape montrée
+        If geometryModeOn And chkGridRows.Checked And eslGrid.value > 1 And pnlCompare.Visible And Not IsNothing(pnlCompare.GetImage()) Then
+            Using g As Graphics = pnlCompare.cGraphics
+                Dim cells As Integer = CInt(eslGrid.value), offset As Point = pnlCompare.GetAutoZoomOffset()
+                Dim w As Single = pnlCompare.GetImage().Width * pnlCompare.GetZoomRatio(), h As Single = pnlCompare.GetImage().Height * pnlCompare.GetZoomRatio()
+                For i As Integer = 1 To cells - 1
+                    g.DrawLine(Pens.Red, offset.X, offset.Y + i * h / cells, offset.X + w, offset.Y + i * h / cells)
+                    g.DrawLine(Pens.Red, offset.X + i * w / cells, offset.Y, offset.X + i * w / cells, offset.Y + h)
                 Next
             End Using
         End If

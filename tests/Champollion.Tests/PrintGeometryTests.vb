@@ -224,6 +224,36 @@ Public Class PrintGeometryTests
     End Sub
 
     <UIFact>
+    Public Sub RowGridIsDrawnOverTheComparedImage()
+        Dim imageFile As String = NewImage(300, 200, Sub(g) g.Clear(Color.White))
+        Dim main As frmMain = GeometryTab(imageFile)
+        main.chkGridRows.Checked = True
+        SliderLetGo(main.eslGrid, 4)
+        ' Once the markers' timer has drawn over the pane, what the screen shows of it
+        Dim drawn As Func(Of Boolean) = Function() CInt(PrivateField(main, "refreshMarkersTimer")) = -1
+        Assert.True(MainWindowTests.PumpUntil(drawn))
+        Application.DoEvents()
+        Assert.True(MainWindowTests.PumpUntil(drawn))
+        Dim view As Control = main.pnlCompare.pnlView
+        Using shot As New Bitmap(view.Width, view.Height)
+            Using g As Graphics = Graphics.FromImage(shot)
+                g.CopyFromScreen(view.PointToScreen(Point.Empty), Point.Empty, shot.Size)
+            End Using
+            Dim zoom As Single = main.pnlCompare.GetZoomRatio()
+            Dim offset As Point = main.pnlCompare.GetAutoZoomOffset()
+            Dim isRed As Func(Of Color, Boolean) = Function(c) c.R > 200 And c.G < 60 And c.B < 60
+            Dim redIn As Func(Of Rectangle, Integer) = Function(r) Enumerable.Range(r.Left, r.Width).Sum(Function(x) Enumerable.Range(r.Top, r.Height).Count(Function(y) isRed(shot.GetPixel(x, y))))
+            ' 4 rows and 4 columns: a line across at half height and one down at half width, none inside a cell
+            Assert.InRange(redIn(New Rectangle(offset.X + 10, CInt(offset.Y + 100 * zoom) - 2, CInt(300 * zoom) - 20, 5)), CInt(300 * zoom) - 24, CInt(300 * zoom))
+            Assert.InRange(redIn(New Rectangle(CInt(offset.X + 150 * zoom) - 2, offset.Y + 10, 5, CInt(200 * zoom) - 20)), CInt(200 * zoom) - 24, CInt(200 * zoom))
+            Assert.Equal(0, redIn(New Rectangle(CInt(offset.X + 10 * zoom), CInt(offset.Y + 10 * zoom), CInt(55 * zoom), CInt(30 * zoom))))
+        End Using
+        main.chkGridRows.Checked = False
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <UIFact>
     Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
         ' A red trapezoid, wider at the bottom, on white
         Dim corners() As Point = {New Point(120, 40), New Point(280, 40), New Point(360, 260), New Point(40, 260)}
