@@ -265,7 +265,7 @@ Partial Public Class frmMain
                                 pnlMain.Refresh()
                             Else
                                 'we wanna pick one point
-                                Dim i = gSelector.WhichVertexSelected(New Point(tE.X, tE.Y))
+                                Dim i = gSelector.WhichVertexSelected(New Point(tE.X, tE.Y), pnlMain.GetZoomRatio())
                                 If i <> -1 Then
                                     'We wanna move one point
                                     gSelector.vertices(i) = New Point(tE.X, tE.Y)

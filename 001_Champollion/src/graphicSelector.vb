@@ -23,7 +23,7 @@ Public Class graphicSelector
     Public vertexStyle As vertexShape = vertexShape.none
     Public vertexColor As Color = Color.Blue
 
-    ''' <summary>Distance (image pixels) within which a press picks a vertex.</summary>
+    ''' <summary>Distance (screen pixels) within which a press picks a vertex.</summary>
     Private Const PICK_DISTANCE As Integer = 4
 
     ''' <summary>The rectangle of two opposite corners, as four vertices.</summary>
@@ -35,10 +35,10 @@ Public Class graphicSelector
         vertices.Add(thisPoint)
     End Sub
 
-    ''' <summary>The index of the vertex at that point (within 4 pixels), or -1.</summary>
-    Public Function WhichVertexSelected(thisPoint As Point) As Integer
+    ''' <summary>The index of the vertex at that point (within 4 screen pixels at that zoom), or -1.</summary>
+    Public Function WhichVertexSelected(thisPoint As Point, zoom As Single) As Integer
         For i As Integer = 0 To vertices.Count - 1
-            If Math.Abs(vertices(i).X - thisPoint.X) <= PICK_DISTANCE AndAlso Math.Abs(vertices(i).Y - thisPoint.Y) <= PICK_DISTANCE Then Return i
+            If Math.Abs(vertices(i).X - thisPoint.X) * zoom <= PICK_DISTANCE AndAlso Math.Abs(vertices(i).Y - thisPoint.Y) * zoom <= PICK_DISTANCE Then Return i
         Next
         Return -1
     End Function

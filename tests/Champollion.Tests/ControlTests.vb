@@ -86,8 +86,8 @@ Public Class ControlTests
         Assert.True(zone.IsPointInside(New Point(5, 15)))
         Assert.True(zone.IsPointInside(New Point(15, 5)))
         Assert.False(zone.IsPointInside(New Point(15, 15)))
-        Assert.Equal(3, zone.WhichVertexSelected(New Point(12, 9)))
-        Assert.Equal(-1, zone.WhichVertexSelected(New Point(15, 15)))
+        Assert.Equal(3, zone.WhichVertexSelected(New Point(12, 9), 1))
+        Assert.Equal(-1, zone.WhichVertexSelected(New Point(15, 15), 1))
         ' Dragged 30 left and 5 down, the outline stops at the image's left edge.
         zone.move(New Point(40, 40), New Point(10, 45))
         Assert.Equal(New Point(0, 5), zone.vertices(0))

@@ -254,6 +254,30 @@ Public Class PrintGeometryTests
     End Sub
 
     <UIFact>
+    Public Sub TrapezeCornerIsPickedWithinFourScreenPixelsAtTheFittedZoom()
+        Dim imageFile As String = NewImage(3000, 2000, Sub(g) g.Clear(Color.White))
+        Dim main As frmMain = GeometryTab(imageFile)
+        main.btnTrapeze.PerformClick()
+        Dim selector As graphicSelector = DirectCast(PrivateField(main, "gSelector"), graphicSelector)
+        Assert.Equal(mediaView.ZoomAreaMethod.fit, main.pnlMain.zoomMode)
+        Dim zoom As Single = main.pnlMain.GetZoomRatio()
+        Assert.True(zoom < 0.5)
+        ' Pressed 3 screen pixels inside the top left corner (300, 200), dragged 20 further, let go
+        Dim corner As New Point(CInt(300 * zoom) + main.pnlMain.GetAutoZoomOffset().X, CInt(200 * zoom) + main.pnlMain.GetAutoZoomOffset().Y)
+        Dim move As Action(Of MouseButtons, Integer) = Sub(button, d) GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.pnlMain.pnlView, {New MouseEventArgs(button, 0, corner.X + d, corner.Y + d, 0)})
+        move(MouseButtons.Left, 3)
+        move(MouseButtons.Left, 23)
+        move(MouseButtons.None, 23)
+        ' That corner alone follows the pointer
+        Assert.Equal(main.pnlMain.GetActualPosition(New Point(corner.X + 23, corner.Y + 23)), selector.vertices(0))
+        Assert.Equal(New Point(2700, 200), selector.vertices(1))
+        Assert.Equal(New Point(300, 1800), selector.vertices(3))
+        main.btnGeometryCancel.PerformClick()
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <UIFact>
     Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
         ' A red trapezoid, wider at the bottom, on white
         Dim corners() As Point = {New Point(120, 40), New Point(280, 40), New Point(360, 260), New Point(40, 260)}
