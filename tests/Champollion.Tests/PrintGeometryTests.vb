@@ -188,6 +188,95 @@ Public Class PrintGeometryTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
+    ' The user lets go of a slider's bar at that value, through its protected OnMouseUp
+    Private Shared Sub SliderLetGo(slider As extSlider, value As Integer)
+        slider.trbValue.Value = value
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(slider.trbValue, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    <UIFact>
+    Public Sub RotationSliderAndQuarterTurnWorkAsTheFirstActionOnTheTab()
+        Dim imageFile As String = NewImage(300, 200, Sub(g) g.FillRectangle(Brushes.Red, 0, 0, 100, 200))
+        ' The slider at 90 turns the compared image counterclockwise: the red left third goes to the bottom
+        Dim main As frmMain = GeometryTab(imageFile)
+        SliderLetGo(main.eslRotation, 90)
+        Using turned As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.InRange(turned.Width, 199, 201)
+            Assert.InRange(turned.Height, 299, 301)
+            Assert.Equal(Color.Red.ToArgb(), turned.GetPixel(100, 250).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), turned.GetPixel(100, 50).ToArgb())
+        End Using
+
+        ' On the tab anew, a quarter turn right first: shown beside the original, then undone
+        main = GeometryTab(imageFile)
+        main.btnRotateRight.PerformClick()
+        Assert.True(main.pnlCompare.Visible)
+        Using turned As Bitmap = main.pnlCompare.GetBitmapClone()
+            Assert.Equal(New Size(200, 300), turned.Size)
+            Assert.Equal(Color.Red.ToArgb(), turned.GetPixel(100, 50).ToArgb())
+        End Using
+        Assert.True(main.btnUndo.Enabled)
+        main.btnUndo.PerformClick()
+        Assert.Equal(New Size(300, 200), main.pnlCompare.GetImage().Size)
+        Assert.False(main.btnUndo.Enabled)
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <UIFact>
+    Public Sub RowGridIsDrawnOverTheComparedImage()
+        Dim imageFile As String = NewImage(300, 200, Sub(g) g.Clear(Color.White))
+        Dim main As frmMain = GeometryTab(imageFile)
+        main.chkGridRows.Checked = True
+        SliderLetGo(main.eslGrid, 4)
+        ' Once the markers' timer has drawn over the pane, what the screen shows of it
+        Dim drawn As Func(Of Boolean) = Function() CInt(PrivateField(main, "refreshMarkersTimer")) = -1
+        Assert.True(MainWindowTests.PumpUntil(drawn))
+        Application.DoEvents()
+        Assert.True(MainWindowTests.PumpUntil(drawn))
+        Dim view As Control = main.pnlCompare.pnlView
+        Using shot As New Bitmap(view.Width, view.Height)
+            Using g As Graphics = Graphics.FromImage(shot)
+                g.CopyFromScreen(view.PointToScreen(Point.Empty), Point.Empty, shot.Size)
+            End Using
+            Dim zoom As Single = main.pnlCompare.GetZoomRatio()
+            Dim offset As Point = main.pnlCompare.GetAutoZoomOffset()
+            Dim isRed As Func(Of Color, Boolean) = Function(c) c.R > 200 And c.G < 60 And c.B < 60
+            Dim redIn As Func(Of Rectangle, Integer) = Function(r) Enumerable.Range(r.Left, r.Width).Sum(Function(x) Enumerable.Range(r.Top, r.Height).Count(Function(y) isRed(shot.GetPixel(x, y))))
+            ' 4 rows and 4 columns: a line across at half height and one down at half width, none inside a cell
+            Assert.InRange(redIn(New Rectangle(offset.X + 10, CInt(offset.Y + 100 * zoom) - 2, CInt(300 * zoom) - 20, 5)), CInt(300 * zoom) - 24, CInt(300 * zoom))
+            Assert.InRange(redIn(New Rectangle(CInt(offset.X + 150 * zoom) - 2, offset.Y + 10, 5, CInt(200 * zoom) - 20)), CInt(200 * zoom) - 24, CInt(200 * zoom))
+            Assert.Equal(0, redIn(New Rectangle(CInt(offset.X + 10 * zoom), CInt(offset.Y + 10 * zoom), CInt(55 * zoom), CInt(30 * zoom))))
+        End Using
+        main.chkGridRows.Checked = False
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
+    <UIFact>
+    Public Sub TrapezeCornerIsPickedWithinFourScreenPixelsAtTheFittedZoom()
+        Dim imageFile As String = NewImage(3000, 2000, Sub(g) g.Clear(Color.White))
+        Dim main As frmMain = GeometryTab(imageFile)
+        main.btnTrapeze.PerformClick()
+        Dim selector As graphicSelector = DirectCast(PrivateField(main, "gSelector"), graphicSelector)
+        Assert.Equal(mediaView.ZoomAreaMethod.fit, main.pnlMain.zoomMode)
+        Dim zoom As Single = main.pnlMain.GetZoomRatio()
+        Assert.True(zoom < 0.5)
+        ' Pressed 3 screen pixels inside the top left corner (300, 200), dragged 20 further, let go
+        Dim corner As New Point(CInt(300 * zoom) + main.pnlMain.GetAutoZoomOffset().X, CInt(200 * zoom) + main.pnlMain.GetAutoZoomOffset().Y)
+        Dim move As Action(Of MouseButtons, Integer) = Sub(button, d) GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.pnlMain.pnlView, {New MouseEventArgs(button, 0, corner.X + d, corner.Y + d, 0)})
+        move(MouseButtons.Left, 3)
+        move(MouseButtons.Left, 23)
+        move(MouseButtons.None, 23)
+        ' That corner alone follows the pointer
+        Assert.Equal(main.pnlMain.GetActualPosition(New Point(corner.X + 23, corner.Y + 23)), selector.vertices(0))
+        Assert.Equal(New Point(2700, 200), selector.vertices(1))
+        Assert.Equal(New Point(300, 1800), selector.vertices(3))
+        main.btnGeometryCancel.PerformClick()
+        Settle(main)
+        modMain.RegistrySlotRewrite(imageFile, True)
+    End Sub
+
     <UIFact>
     Public Sub TrapezeCorrectionOfADrawnQuadrilateralGivesARectangle()
         ' A red trapezoid, wider at the bottom, on white
