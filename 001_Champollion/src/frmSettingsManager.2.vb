@@ -238,7 +238,8 @@ Partial Public Class frmSettingsManager
     Private Sub txtTitle_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.Validated
 
         ' Title modification in settings selection or management mode : Rename the settings 
-        If mode = 1 Or mode = 3 Then
+        ' Only after btnRename_Click, which recorded the old name (a validation alone renames nothing)
+        If (mode = 1 Or mode = 3) And oldFile <> "" Then
             ' A black title counts as valid. Any other color leads to the retry prompt instead of
             ' a rename. Renaming happens in the modes that list the presets, 1 and 3.
             If txtTitle.ForeColor = Color.Black Then
@@ -250,6 +251,7 @@ Partial Public Class frmSettingsManager
                 ' Only the new name is trimmed. oldFile must be the exact item text saved by
                 ' btnRename_Click.
                 Rename(GetDataPath() & "\settings\" & oldFile & ".set", newFile)
+                oldFile = ""
 
                 ' Refresh the list
                 SettingsListRead()
@@ -259,6 +261,7 @@ Partial Public Class frmSettingsManager
                     txtTitle.Select()
                 Else
                     txtTitle.Enabled = False
+                    oldFile = ""
                 End If
             End If
         End If

@@ -178,6 +178,7 @@ Public Class MainWindowToolsTests
         main.chkInvert.Checked = True
         Try
             dialogAction = Sub()
+                               manager.txtTitle.Select()
                                manager.txtTitle.Text = preset
                                manager.txtDescription.Text = "Lumière du soir"
                                manager.btnOk.PerformClick()
@@ -187,12 +188,15 @@ Public Class MainWindowToolsTests
 
             main.extSlLuminosity.value = 0
             main.chkInvert.Checked = False
+            ' The list takes the focus from the title box (disabled, and validated under Mono): no rename
             dialogAction = Sub()
+                               manager.lvSettingsList.Select()
                                manager.lvSettingsList.FindItemWithText(preset).Selected = True
                                manager.btnLoad.PerformClick()
                            End Sub
             main.btnLoadSettings.PerformClick()
             Assert.Equal({20D, 1D}, {main.extSlLuminosity.value, If(main.chkInvert.Checked, 1D, 0D)})
+            Assert.True(File.Exists(presetFile))
             ' The image is processed with them: the white page turns dark
             Assert.True(PumpUntil(Function() Not main.bGWImgProcess.IsBusy AndAlso main.GetImgProcess().luminosityValue = 40))
             Assert.True(main.GetImgProcess().videoInvert)
