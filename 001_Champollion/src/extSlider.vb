@@ -44,8 +44,11 @@ Public Class extSlider
             Return currentValue
         End Get
         Set(newValue As Decimal)
+            ' A value written by the code is not a choice; the same value (written back by a valueChanged
+            ' handler) leaves the user's choice to come
+            Dim before As Decimal = currentValue
             SetValue(newValue)
-            chosenValue = currentValue
+            If currentValue <> before Then chosenValue = currentValue
         End Set
     End Property
 
