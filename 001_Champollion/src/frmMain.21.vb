@@ -141,6 +141,11 @@ Partial Public Class frmMain
             clonedCache = processed
             pnlMain.SetImageFromCache(processed)
             pnlMain.ImgRefresh()
+            ' L'image montrée n'est plus celle du fichier : elle peut être enregistrée
+            mnuMediaSave.Enabled = True
+            btnSave_Essential.Enabled = True
+            btnSave_All.Enabled = True
+            btnSave_mediaFiles.Enabled = True
             If InkMixIsSet() Then extSlInkMix_ValueChosen(sender, e)
             ContrastDisplay(workingImgProcess)
             refreshMarkersTimer = 0

@@ -118,4 +118,39 @@ Public Class ImageToolsTests
         main.frmSettingsExt.Hide()
     End Sub
 
+    <UIFact>
+    Public Sub AGreyTypedInTheShadeEnlightSliderEnlightensThatGrey()
+        Dim main As frmMain = OpenPage()
+        main.tabTools.SelectedTab = main.tabPageLight
+        main.chkShadeEnlight.Checked = True
+        Try
+            ' 100 typed, then Return: the grey block takes the enlight colour (blue)
+            main.extSlShadeEnlightLuminosity.txtValue.Text = "100"
+            Raise(main.extSlShadeEnlightLuminosity.txtValue, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(Color.Blue.ToArgb, Shown(main, 110).ToArgb)
+        Finally
+            main.chkShadeEnlight.Checked = False
+            main.extSlShadeEnlightLuminosity.value = 224
+        End Try
+    End Sub
+
+    <UIFact>
+    Public Sub ImageSaveWritesTheInvertedImageOverItsFile()
+        Dim main As frmMain = OpenPage()
+        Assert.False(main.mnuMediaSave.Enabled)
+        main.tabTools.SelectedTab = main.tabPageLight
+        main.chkInvert.Checked = True
+        Assert.Equal(155, CInt(Shown(main, 110).R))
+        Assert.True({main.mnuMediaSave, main.btnSave_Essential, main.btnSave_All, main.btnSave_mediaFiles}.All(Function(item) item.Enabled))
+
+        main.mnuMediaSave.PerformClick()
+        Using saved As New Bitmap(imageFile)
+            Assert.Equal(155, CInt(saved.GetPixel(110, 90).R))
+        End Using
+        ' The saved file shown again, its settings neutral: nothing to save, its backup to restore
+        Assert.Equal({155, 0}, {CInt(Shown(main, 110).R), If(main.chkInvert.Checked, 1, 0)})
+        Assert.False(main.mnuMediaSave.Enabled Or main.btnSave_All.Enabled)
+        Assert.True(main.btnFileRestore_All.Enabled)
+    End Sub
+
 End Class
