@@ -122,11 +122,20 @@ Partial Public Class frmMain
         refreshMarkersTimer = 0
     End Sub
 
+    ' Le menu de l'image masque ou affiche les repères, selon ce qu'ils sont
+    Private Sub mnuHideMarkers_Click(sender As Object, e As EventArgs) Handles mnuHideMarkers.Click
+        If Not markersHidden Then btnMarkers_Click(sender, e)
+    End Sub
+
+    Private Sub mnuShowMarkers_Click(sender As Object, e As EventArgs) Handles mnuShowMarkers.Click
+        If markersHidden Then btnMarkers_Click(sender, e)
+    End Sub
+
     ''' <summary>
     ''' Ajoute un repère (texte et numéro de ligne des champs de la barre) à la suite du dernier, lié
     ''' à la transcription ouverte ; le fichier de repères est écrit.
     ''' </summary>
-    Private Sub btnMarkerAdd_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerAdd_MarkersModify.Click
+    Private Sub btnMarkerAdd_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerAdd_MarkersModify.Click, mnuMarkerAdd.Click
         If IsNothing(pnlMain.GetImage()) Then Exit Sub
         Dim newIndex As Integer = If(IsNothing(markersList), 0, markersList.Length)
         Dim markerText As String = txtMarker_MarkersModify.Text

@@ -215,7 +215,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "tabMarkers modify"
-    Private Sub btnMarkerDelete_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerDelete_MarkersModify.Click
+    Private Sub btnMarkerDelete_MarkersModify_Click(sender As Object, e As EventArgs) Handles btnMarkerDelete_MarkersModify.Click, mnuMarkerDelete.Click
         If IsNothing(CurrentMarkerItem()) Then Exit Sub
         Dim kept As List(Of markerItem) = markersList.ToList()
         kept.RemoveAt(currentMarker)
@@ -267,6 +267,13 @@ Partial Public Class frmMain
 
     Private Sub txtMarker_MarkersModify_LostFocus(sender As Object, e As EventArgs) Handles txtMarker_MarkersModify.LostFocus
         If Not IsNothing(CurrentMarkerItem()) Then MarkersChanged()
+    End Sub
+
+    ''' <summary>Le menu de l'image : le texte du repère courant s'édite dans sa case, dans la barre de modification.</summary>
+    Private Sub mnuMarkerText_Click(sender As Object, e As EventArgs) Handles mnuMarkerText.Click
+        tabImageMenu.SelectedTab = tabMarkers
+        MarkerStripShow(tStripMarkersModify)
+        txtMarker_MarkersModify.Focus()
     End Sub
 
     ''' <summary>
@@ -444,7 +451,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>Le format du repère courant dans sa fenêtre ; Appliquer le rend (FormatApply).</summary>
-    Private Sub mnuMarkersFormat_Click(sender As Object, e As EventArgs) Handles mnuMarkersFormat.Click
+    Private Sub mnuMarkersFormat_Click(sender As Object, e As EventArgs) Handles mnuMarkersFormat.Click, mnuMarkerFormat.Click
         Dim thisMarker As markerItem = CurrentMarkerItem()
         If IsNothing(thisMarker) Then Exit Sub
         formatMarkerIndex = currentMarker

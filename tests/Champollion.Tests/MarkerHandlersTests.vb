@@ -139,6 +139,31 @@ Public Class MarkerHandlersTests
     End Sub
 
     <UIFact>
+    Public Sub TheImagesMenuAddsEditsFormatsDeletesHidesAndShowsTheMarkers()
+        Dim image As String = PageWithMarkers()
+        main.mnuMarkerAdd.PerformClick()
+        Assert.Equal(5, Saved(image).Length)
+
+        main.mnuMarkerText.PerformClick()
+        Assert.True(main.txtMarker_MarkersModify.Focused)
+        main.txtMarker_MarkersModify.Text = "Décès"
+        main.mnuMarkerFormat.PerformClick()
+        Assert.Equal("Décès", main.thisMarkerDialog.txtMarkerText.Text)
+        main.thisMarkerDialog.numLineWidth.Value = 4
+        main.thisMarkerDialog.btnApply.PerformClick()
+        main.thisMarkerDialog.btnClose.PerformClick()
+        Assert.Equal({"Décès", "4"}, {Saved(image)(4).text, CStr(Saved(image)(4).lineWidth)})
+        main.mnuMarkerDelete.PerformClick()
+        Assert.Equal({"Acte", "Baptême", "lien", "Cote"}, Saved(image).Select(Function(m) m.text))
+
+        main.mnuHideMarkers.PerformClick()
+        main.mnuHideMarkers.PerformClick()
+        Assert.False(main.btnMarkers_All.Checked)
+        main.mnuShowMarkers.PerformClick()
+        Assert.True(main.btnMarkers_All.Checked)
+    End Sub
+
+    <UIFact>
     Public Sub QuickNumberingGivesEachWrittenLineANumberedMarkerAtItsLeftAndKeepsTheOtherMarkers()
         Dim image As String = Page("page.png", 50, 120, 190)
         Dim oldLine As New markerItem("9") With {.isLineNumber = 9}
