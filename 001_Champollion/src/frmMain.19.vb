@@ -90,6 +90,12 @@ Partial Public Class frmMain
         sContMain.Panel2.Controls.Add(rtfExtTranscript)
         rtfDoNotUpdate = False
 
+        ' Les polices installées dans les listes des noms de police
+        For Each family As FontFamily In FontFamily.Families
+            cmbFontName_All.Items.Add(family.Name)
+            cmbFontName_Font.Items.Add(family.Name)
+        Next
+
         ' Menus et barres d'outils comme l'utilisateur les a laissés
         mnuMain.Visible = (CInt(ChpExtUtils.RegistryGet("showmenu", 1)) <> 0)
         tabImageMenu.Visible = (CInt(ChpExtUtils.RegistryGet("showtoolbars", 1)) <> 0)

@@ -110,7 +110,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Recherche, clavier étendu"
-    Private Sub btnSearchReplace_Essential_Click(sender As Object, e As EventArgs) Handles btnSearchReplace_Essential.Click, btnSearchReplace_File.Click
+    Private Sub btnSearchReplace_Essential_Click(sender As Object, e As EventArgs) Handles btnSearchReplace_Essential.Click, btnSearchReplace_File.Click, mnuTextSearch.Click
         btnSearchReplace_Click(sender, e)
     End Sub
 
@@ -263,9 +263,11 @@ Partial Public Class frmMain
                 If lineEnd < 0 Then lineEnd = text.Length
                 Dim label As String = PageBreakLabel(text.Substring(lineStart, lineEnd - lineStart))
                 If label IsNot Nothing Then
-                    PageBreakRemove(lineStart, lineEnd - lineStart)
+                    ' Réécrit au début de l'ancien, retiré ensuite : la ligne suivante garde sa mise en forme
+                    rtfExtTranscript.Select(lineStart, 0)
                     frmPageBreakSetup.SetPageBreak(label)
                     frmPageBreakSetup.InsertBreak(rtfExtTranscript)
+                    PageBreakRemove(rtfExtTranscript.SelectionStart, lineEnd - lineStart)
                     lineEnd = rtfExtTranscript.SelectionStart - 1
                 End If
                 lineStart = lineEnd + 1
@@ -286,11 +288,15 @@ Partial Public Class frmMain
         Return PageBreakLabel(text.Substring(lineStart, lineLength))
     End Function
 
-    ''' <summary>Retire la ligne donnée avec sa fin de ligne ; le curseur reste à sa place.</summary>
+    ''' <summary>Retire la ligne donnée avec sa fin de ligne ; le curseur reste à sa place, la ligne suivante garde son alignement.</summary>
     Private Sub PageBreakRemove(lineStart As Integer, lineLength As Integer)
+        ' Sous Mono la ligne suivante prendrait celui de la ligne retirée
+        rtfExtTranscript.Select(Math.Min(lineStart + lineLength + 1, rtfExtTranscript.TextLength), 0)
+        Dim nextAlignment As HorizontalAlignment = rtfExtTranscript.SelectionAlignment
         rtfExtTranscript.Select(lineStart, Math.Min(lineLength + 1, rtfExtTranscript.TextLength - lineStart))
         rtfExtTranscript.SelectedText = ""
         rtfExtTranscript.Select(lineStart, 0)
+        rtfExtTranscript.SelectionAlignment = nextAlignment
     End Sub
 
     ' Le bouton lui-même : la fenêtre des sauts, sur le folio suivant
@@ -335,8 +341,10 @@ Partial Public Class frmMain
         Dim lineStart, lineLength As Integer
         Dim label As String = PageBreakAtCaret(lineStart, lineLength)
         If label Is Nothing OrElse Not PageBreakDialog(label) Then Exit Sub
-        PageBreakRemove(lineStart, lineLength)
+        ' Le nouveau s'écrit au début de l'ancien, retiré ensuite : la ligne suivante garde sa mise en forme
+        rtfExtTranscript.Select(lineStart, 0)
         PageBreakWrite()
+        If PageBreakAtCaret(lineStart, lineLength) IsNot Nothing Then PageBreakRemove(lineStart, lineLength)
     End Sub
 
     Private Sub mnuPageBreakDelete_Click(sender As Object, e As EventArgs) Handles mnuPageBreakDelete.Click

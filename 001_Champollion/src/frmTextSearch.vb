@@ -86,15 +86,18 @@ Partial Public Class frmTextSearch
             FindFrom(localRtf.SelectionStart) = localRtf.SelectionStart
     End Function
 
-    ''' <summary>The replacement takes the font and colour of the text it replaces.</summary>
+    ''' <summary>The replacement takes the font, colour and highlight of the text it replaces.</summary>
     Private Sub ReplaceSelection()
         Dim start As Integer = localRtf.SelectionStart
         Dim matchFont As Font = localRtf.SelectionFont
         Dim matchColor As Color = localRtf.SelectionColor
+        ' The transcription's own highlight, which works under Mono too (RichTextBoxExtended)
+        Dim matchBack As Color = If(TypeOf localRtf Is RichTextBoxExtended, DirectCast(localRtf, RichTextBoxExtended).SelectionBackColor, localRtf.SelectionBackColor)
         localRtf.SelectedText = txtReplace.Text
         localRtf.Select(start, txtReplace.Text.Length)
         If Not IsNothing(matchFont) Then localRtf.SelectionFont = matchFont
         localRtf.SelectionColor = matchColor
+        RtfBackgroundSet(localRtf, matchBack)
         localRtf.Select(start + txtReplace.Text.Length, 0)
         scopeEnd += txtReplace.Text.Length - txtSearch.Text.Length
     End Sub

@@ -117,4 +117,102 @@ Public Class TranscriptionTests
         Assert.Equal("un chat et un chien, un rat", box.Text)
     End Sub
 
+    ' The text saved (Essential bar), then opened again as Transcription > Open does once its dialog has answered
+    Private Sub SavedAndReopened()
+        Dim textFile As String = Path.Combine(folder, "acte.rtf")
+        modMain.rtfFileName = textFile
+        main.btnTextSave_Essential.PerformClick()
+        main.btnTextNew_Essential.PerformClick()
+        GetType(frmMain).GetMethod("OpenFileTextHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {textFile, False})
+    End Sub
+
+    <UIFact>
+    Public Sub TranscriptionSearchMenuOpensTheSearchOnTheSelectedWordOfTheText()
+        box.SelectedText = "le chat et le chien"
+        box.Select(3, 4)
+        main.mnuTextSearch.PerformClick()
+        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
+        Assert.True(search.Visible)
+        Assert.Equal("chat", search.txtSearch.Text)
+        search.txtSearch.Text = "le"
+        search.btnSearch.PerformClick()
+        search.Hide()
+        Assert.Equal(11, box.SelectionStart)
+    End Sub
+
+    <UIFact>
+    Public Sub FontNameListsHoldTheInstalledFontsAndGiveTheOneChosenToTheSelection()
+        Assert.Equal(FontFamily.Families.Length, main.cmbFontName_All.Items.Count)
+        Assert.Equal(FontFamily.Families.Length, main.cmbFontName_Font.Items.Count)
+        box.SelectedText = "acte de mariage"
+        box.Select(0, 4)
+        Dim chosen As String = main.cmbFontName_Font.Items.Cast(Of String)().First(Function(name) name <> box.SelectionFont.Name)
+        main.cmbFontName_Font.SelectedItem = chosen
+        SavedAndReopened()
+        box.Select(1, 1)
+        Assert.Equal(chosen, box.SelectionFont.Name)
+        box.Select(6, 1)
+        Assert.NotEqual(chosen, box.SelectionFont.Name)
+    End Sub
+
+    <UIFact>
+    Public Sub ReplaceAllKeepsTheHighlightOfWhatItReplacesInTheSavedText()
+        box.SelectedText = "le chat et le chien"
+        box.Select(11, 2)
+        main.mnuTextBackColorYellow.PerformClick()
+        main.btnSearchReplace_Essential.PerformClick()
+        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
+        search.txtSearch.Text = "le"
+        search.txtReplace.Text = "un"
+        search.btnReplaceAll.PerformClick()
+        search.Hide()
+        SavedAndReopened()
+        Assert.Equal("un chat et un chien", box.Text)
+        box.Select(11, 2)
+        Assert.Equal(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
+        box.Select(0, 2)
+        Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
+    End Sub
+
+    ' The page-break window, once shown, answers a centred break of that label
+    Private Sub PageBreakAnswered(label As String, entry As ToolStripMenuItem)
+        Using answer As New Timer With {.Interval = 100, .Enabled = True}
+            AddHandler answer.Tick, Sub()
+                                        Dim setup As frmPageBreakSetup = Application.OpenForms.OfType(Of frmPageBreakSetup).FirstOrDefault(Function(f) f.Visible)
+                                        If setup Is Nothing Then Return
+                                        setup.txtBreakText.Text = label
+                                        setup.rdLabelCenter.Checked = True
+                                        setup.btnOk.PerformClick()
+                                    End Sub
+            entry.PerformClick()
+        End Using
+    End Sub
+
+    <UIFact>
+    Public Sub ModifyingOrDeletingAPageBreakLeavesTheNextLineItsAlignmentAndHighlight()
+        box.SelectedText = "recto" & vbLf
+        PageBreakAnswered("Folio 7", main.mnuCustomPageBreak_All)
+        box.SelectedText = "verso"
+        box.Select(box.TextLength - 5, 5)
+        main.mnuTextBackColorYellow.PerformClick()
+        main.btnJustifyRight_All.PerformClick()
+
+        box.Select(box.GetFirstCharIndexFromLine(1) + 2, 0)
+        PageBreakAnswered("Folio 8", main.mnuPageBreakModify)
+        Assert.Equal({Nothing, "Folio 8", Nothing}, box.Lines.Take(3).Select(Function(l) frmMain.PageBreakLabel(l)))
+        box.Select(box.Text.IndexOf("verso") + 1, 1)
+        Assert.Equal({HorizontalAlignment.Right, Color.Yellow.ToArgb}, {box.SelectionAlignment, box.SelectionBackColor.ToArgb})
+        box.Select(box.Text.IndexOf("Folio 8"), 1)
+        Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
+
+        box.Select(box.GetFirstCharIndexFromLine(1) + 2, 0)
+        main.mnuPageBreakDelete.PerformClick()
+        SavedAndReopened()
+        Assert.Equal({"recto", "verso"}, box.Lines.Take(2))
+        box.Select(7, 1)
+        Assert.Equal({HorizontalAlignment.Right, Color.Yellow.ToArgb}, {box.SelectionAlignment, box.SelectionBackColor.ToArgb})
+        box.Select(1, 1)
+        Assert.Equal({HorizontalAlignment.Left, box.BackColor.ToArgb}, {box.SelectionAlignment, box.SelectionBackColor.ToArgb})
+    End Sub
+
 End Class
