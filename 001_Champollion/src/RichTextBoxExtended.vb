@@ -35,13 +35,18 @@ Public Class RichTextBoxExtended
     ' neither writes nor reads a highlight; it writes no paragraph alignment (it reads it); it
     ' writes a character past U+00FF as \' and its code (\'2014, read back as \'20 and "14"); it
     ' ends its RTF with a \par that it reads back as one more line; its ZoomFactor draws nothing
-    ' bigger. There, the highlight is put on the text through Mono's document (FormatText), Rtf and
-    ' SelectedRtf write such characters as \uN and write the alignments and the \highlight words
-    ' (and read these) themselves, Rtf drops the last \par, and the zoom scales the fonts shown (Rtf
-    ' writes and reads the sizes at 100 %).
+    ' bigger; it keeps no SelectionCharOffset (exponent, index) and writes and reads no \up, \dn.
+    ' There, the highlight is put on the text through Mono's document (FormatText), the offsets are
+    ' kept here (offsets, following the text typed), Rtf and SelectedRtf write such characters as
+    ' \uN and write the alignments and the \highlight, \up and \dn words (and read these)
+    ' themselves, Rtf drops the last \par, and the zoom scales the fonts shown (Rtf writes and
+    ' reads the sizes at 100 %).
     Private Shared ReadOnly monoBox As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private Const internalMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private zoom As Single = 1
+    ' The offset (pixels) of each character of offsetsText, the text when they were last followed; Nothing for none.
+    Private offsets As List(Of Integer)
+    Private offsetsText As String
     ' Groups whose words are no text: the tables, the document's information, pictures.
     Private Shared ReadOnly skippedGroups As New HashSet(Of String) From {"fonttbl", "colortbl", "stylesheet", "info", "pict", "object", "listtable", "listoverridetable"}
     ' Words that stand for one character of the text.
@@ -59,6 +64,7 @@ Public Class RichTextBoxExtended
             Return MonoRtfComplete(WideCharactersMend(content, Text), 0, TextLength)
         End Get
         Set(value As String)
+            offsets = Nothing
             MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom, 0), value)
             If monoBox Then HighlightsApply(value, 0)
         End Set
@@ -90,6 +96,50 @@ Public Class RichTextBoxExtended
             End If
         End Set
     End Property
+
+    ''' <summary>The rise (above 0) or drop of the selection (of its first character), in pixels.</summary>
+    Public Shadows Property SelectionCharOffset As Integer
+        Get
+            If Not monoBox Then Return MyBase.SelectionCharOffset
+            If offsets Is Nothing Then Return 0
+            OffsetsFollowText()
+            Return If(SelectionStart < offsets.Count, offsets(SelectionStart), 0)
+        End Get
+        Set(value As Integer)
+            If Not monoBox Then
+                MyBase.SelectionCharOffset = value
+                Return
+            End If
+            OffsetsFollowText()
+            For i As Integer = SelectionStart To Math.Min(SelectionStart + SelectionLength, offsets.Count) - 1
+                offsets(i) = value
+            Next
+        End Set
+    End Property
+
+    Protected Overrides Sub OnTextChanged(e As EventArgs)
+        If offsets IsNot Nothing Then OffsetsFollowText()
+        MyBase.OnTextChanged(e)
+    End Sub
+
+    ''' <summary>The offsets follow the text changed since: what is typed takes the offset of the character before it.</summary>
+    Private Sub OffsetsFollowText()
+        Dim now As String = Text
+        If offsets Is Nothing Then
+            offsets = New List(Of Integer)(New Integer(now.Length - 1) {})
+        Else
+            Dim head As Integer = 0, tail As Integer = 0
+            While head < now.Length AndAlso head < offsetsText.Length AndAlso now(head) = offsetsText(head)
+                head += 1
+            End While
+            While tail < now.Length - head AndAlso tail < offsetsText.Length - head AndAlso now(now.Length - 1 - tail) = offsetsText(offsetsText.Length - 1 - tail)
+                tail += 1
+            End While
+            offsets.RemoveRange(head, offsetsText.Length - head - tail)
+            offsets.InsertRange(head, Enumerable.Repeat(If(head > 0, offsets(head - 1), 0), now.Length - head - tail))
+        End If
+        offsetsText = now
+    End Sub
 
     Public Shadows Property ZoomFactor As Single
         Get
@@ -237,20 +287,33 @@ Public Class RichTextBoxExtended
         Return colors
     End Function
 
-    ''' <summary>Puts the highlights of an RTF (\highlightN, \cbN: colours of its table) on the text it gave from first on.</summary>
+    ''' <summary>
+    ''' Puts the highlights (\highlightN, \cbN: colours of its table) and the offsets (\upN, \dnN: half
+    ''' points) of an RTF on the text it gave from first on.
+    ''' </summary>
     Private Sub HighlightsApply(content As String, first As Integer)
         Dim table As List(Of Color) = ColorTableRead(content)
-        Dim backs As New Stack(Of Color)
+        Dim backs As New Stack(Of Tuple(Of Color, Integer))
         Dim current As Color = Color.Empty, runStart As Integer = -1, runColor As Color, total As Integer = 0
         Dim runs As New List(Of Tuple(Of Integer, Integer, Color))
+        Dim rise As Integer = 0, rises As New Dictionary(Of Integer, Integer)
         RtfWalk(content, Sub(at, length, word, param, textIndex)
                              Select Case word
-                                 Case "{" : backs.Push(current)
-                                 Case "}" : If backs.Count > 0 Then current = backs.Pop()
+                                 Case "{" : backs.Push(Tuple.Create(current, rise))
+                                 Case "}"
+                                     If backs.Count > 0 Then
+                                         current = backs.Peek().Item1
+                                         rise = backs.Pop().Item2
+                                     End If
                                  Case "highlight", "cb" : current = If(param > 0 And param < table.Count, table(param), Color.Empty)
-                                 Case "plain" : current = Color.Empty
+                                 Case "up" : rise = param
+                                 Case "dn" : rise = -param
+                                 Case "plain"
+                                     current = Color.Empty
+                                     rise = 0
                              End Select
                              If textIndex < 0 Then Return
+                             If rise <> 0 Then rises(textIndex) = CInt(rise / 1.5)
                              total = textIndex + 1
                              If runStart >= 0 And current <> runColor Then
                                  runs.Add(Tuple.Create(runStart, textIndex - runStart, runColor))
@@ -265,14 +328,21 @@ Public Class RichTextBoxExtended
         For Each run In runs
             MonoBackSet(first + run.Item1, Math.Min(run.Item2, TextLength - first - run.Item1), run.Item3)
         Next
+        If rises.Count = 0 And offsets Is Nothing Then Return
+        OffsetsFollowText()
+        For i As Integer = first To Math.Min(first + total, offsets.Count) - 1
+            offsets(i) = If(rises.ContainsKey(i - first), rises(i - first), 0)
+        Next
     End Sub
 
     ''' <summary>
     ''' Mono's RTF of count characters from first, with what Mono leaves out: their highlights (the
-    ''' colours added to its table) and the alignment of each paragraph.
+    ''' colours added to its table), their offsets (\up, \dn in half points) and the alignment of each paragraph.
     ''' </summary>
     Private Function MonoRtfComplete(content As String, first As Integer, count As Integer) As String
         Dim backs(count - 1) As Integer
+        If offsets IsNot Nothing Then OffsetsFollowText()
+        Dim rises As Integer() = Enumerable.Range(first, count).Select(Function(i) If(offsets IsNot Nothing AndAlso i < offsets.Count, CInt(offsets(i) * 1.5), 0)).ToArray()
         Dim alignments As New Dictionary(Of Integer, HorizontalAlignment)
         Dim boxText As String = Text
         Dim selStart As Integer = SelectionStart, selLength As Integer = SelectionLength
@@ -287,7 +357,7 @@ Public Class RichTextBoxExtended
         [Select](selStart, selLength)
         If alignments.Values.All(Function(a) a = HorizontalAlignment.Left) Then alignments.Clear()
         Dim colors As List(Of Integer) = backs.Where(Function(b) b <> 0).Distinct().ToList()
-        If colors.Count = 0 And alignments.Count = 0 Then Return content
+        If colors.Count = 0 And alignments.Count = 0 And rises.All(Function(r) r = 0) Then Return content
 
         ' The table keeps its colours; the highlights follow them.
         Dim entries As String = String.Concat(colors.Select(Function(c) String.Format("\red{0}\green{1}\blue{2};", Color.FromArgb(c).R, Color.FromArgb(c).G, Color.FromArgb(c).B)))
@@ -302,13 +372,17 @@ Public Class RichTextBoxExtended
         End If
 
         Dim result As New System.Text.StringBuilder
-        Dim copied As Integer = 0, current As Integer = 0
+        Dim copied As Integer = 0, current As Integer = 0, rise As Integer = 0
         RtfWalk(content, Sub(at, length, word, param, textIndex)
                              If textIndex < 0 OrElse textIndex >= count Then Return
                              result.Append(content, copied, at - copied)
                              copied = at
                              If alignments.ContainsKey(textIndex) Then
                                  result.Append("\pard" & If(alignments(textIndex) = HorizontalAlignment.Center, "\qc", If(alignments(textIndex) = HorizontalAlignment.Right, "\qr", "\ql")) & " ")
+                             End If
+                             If rises(textIndex) <> rise Then
+                                 rise = rises(textIndex)
+                                 result.Append(If(rise < 0, "\dn" & -rise, "\up" & rise) & " ")
                              End If
                              If backs(textIndex) = current Then Return
                              current = backs(textIndex)

@@ -30,7 +30,7 @@ Partial Class frmDocumentInfo
     Friend WithEvents btnSearchReplace_All As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tabFormatSetup As System.Windows.Forms.TabPage
-    Friend WithEvents rtfPreview As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtfPreview As RichTextBoxExtended
     Friend WithEvents lblProjectTitle As System.Windows.Forms.Label
     Friend WithEvents lblFieldContents As System.Windows.Forms.Label
     Friend WithEvents chkDisplayEmptyFields As System.Windows.Forms.CheckBox

@@ -44,7 +44,7 @@ Partial Public Class frmDocumentInfo
     ''' Only the Rtf property keeps bold, colours, highlights and alignment. Reading or writing Text
     ''' drops all formatting, and the same holds for rtfPreview.
     ''' </summary>
-    Friend WithEvents rtfUserNotes As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtfUserNotes As RichTextBoxExtended
     Friend WithEvents txtDocumentDate As System.Windows.Forms.TextBox
     Friend WithEvents lblDocumentDateField As System.Windows.Forms.Label
     Friend WithEvents tabInfos As System.Windows.Forms.TabControl

@@ -219,11 +219,14 @@ Partial Module modMain
         Dim firstFont As Font = rtb.SelectionFont
         rtb.SelectionLength = selectionLength
         If IsNothing(firstFont) Then firstFont = rtb.Font
-        If rtb.SelectionCharOffset <> 0 Then
-            rtb.SelectionCharOffset = 0
+        ' The transcription's and the notes' own offset works under Mono too (RichTextBoxExtended)
+        Dim extended As RichTextBoxExtended = TryCast(rtb, RichTextBoxExtended)
+        Dim offsetSet As Action(Of Integer) = Sub(offset) If extended Is Nothing Then rtb.SelectionCharOffset = offset Else extended.SelectionCharOffset = offset
+        If If(extended Is Nothing, rtb.SelectionCharOffset, extended.SelectionCharOffset) <> 0 Then
+            offsetSet(0)
             rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints * 1.2), firstFont.Style)
         Else
-            rtb.SelectionCharOffset = CInt(direction * firstFont.Size / 2)
+            offsetSet(CInt(direction * firstFont.Size / 2))
             rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints / 1.2), firstFont.Style)
         End If
     End Sub

@@ -86,6 +86,42 @@ Public Class DocumentInfoTests
     End Sub
 
     <UIFact>
+    Public Sub AHighlightedCentredSuperscriptWordOfTheNotesIsInTheSavedMetadata()
+        Dim saved As String
+        Using info As New frmDocumentInfo
+            info.SetDocInformation(New docInfoItem("notes.rtf", ""))
+            info.Show()
+            info.tabInfos.SelectedTab = info.tabUserAdds
+            info.rtfUserNotes.Text = "le 1er mai" & vbLf & "H2O"
+            info.rtfUserNotes.Select(4, 2)
+            info.mnuEnlightYellow_All.PerformClick()
+            info.btnJustifyCenter_All.PerformClick()
+            info.btnExp_All.PerformClick()
+            ' Pressed twice, index puts the text back
+            info.rtfUserNotes.Select(12, 1)
+            info.btnIndex_All.PerformClick()
+            info.btnIndex_All.PerformClick()
+            info.btnSave.PerformClick()
+            saved = info.result
+        End Using
+        Dim notes As String = New docInfoItem("notes.rtf", saved).extraFields.Last()
+        Assert.Contains("\qc", notes)
+        Assert.Matches("\\highlight[1-9]\d* (\\\w+ )*er", notes)
+        Assert.Matches("\\up[1-9]\d* (\\\w+ )*er", notes)
+        Assert.DoesNotContain("\dn", notes)
+
+        Using reread As New frmDocumentInfo
+            reread.SetDocInformation(New docInfoItem("notes.rtf", saved))
+            reread.Show()
+            reread.rtfUserNotes.Select(4, 1)
+            Assert.Equal({Color.Yellow.ToArgb, HorizontalAlignment.Center}, {reread.rtfUserNotes.SelectionBackColor.ToArgb, reread.rtfUserNotes.SelectionAlignment})
+            Assert.True(reread.rtfUserNotes.SelectionCharOffset > 0)
+            reread.rtfUserNotes.Select(12, 1)
+            Assert.Equal(0, reread.rtfUserNotes.SelectionCharOffset)
+        End Using
+    End Sub
+
+    <UIFact>
     Public Sub HeaderSetupShowsTheTitleAndOnlyTheCategoriesAskedFor()
         Using info As New frmDocumentInfo
             info.SetDocInformation(New docInfoItem(Path.Combine(Path.GetTempPath(), "Acte Dupont.rtf"), FormTests.MetaData(New authorInformations, "Mariage civil", "")))
@@ -101,6 +137,7 @@ Public Class DocumentInfoTests
             Assert.Equal("Acte Dupont", info.rtfPreview.Text.TrimEnd())
             info.rtfPreview.Select(0, 1)
             Assert.Equal(HorizontalAlignment.Center, info.rtfPreview.SelectionAlignment)
+            Assert.Contains("\qc", info.rtfPreview.Rtf)
 
             ' With their captions, the empty fields too when asked
             info.chkDisplayFields.Checked = True
