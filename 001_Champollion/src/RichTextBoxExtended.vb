@@ -57,7 +57,8 @@ Public Class RichTextBoxExtended
         Get
             If Not monoBox Then Return MyBase.Rtf
             Dim content As String = MyBase.Rtf
-            Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])", RegexOptions.RightToLeft)
+            ' Mono's closing \par (none once the end of the text has been replaced: the text then closes it)
+            Dim lastPar As Match = Regex.Match(content, "\\par(?![a-z])(?=\s*\}\s*$)")
             If lastPar.Success Then content = content.Remove(lastPar.Index, lastPar.Length)
             ' Mono cuts a size down to whole half points (10.5 points may give \fs20): half of one is put back
             If zoom <> 1 Then content = FontSizesScale(content, 1 / zoom, 0.5)

@@ -157,8 +157,8 @@ Public Class TranscriptionTests
 
     <UIFact>
     Public Sub ReplaceAllKeepsTheHighlightOfWhatItReplacesInTheSavedText()
-        box.SelectedText = "le chat et le chien"
-        box.Select(11, 2)
+        box.SelectedText = "le chat" & vbLf & "vu par le"
+        box.Select(15, 2)
         main.mnuTextBackColorYellow.PerformClick()
         main.btnSearchReplace_Essential.PerformClick()
         Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
@@ -167,8 +167,8 @@ Public Class TranscriptionTests
         search.btnReplaceAll.PerformClick()
         search.Hide()
         SavedAndReopened()
-        Assert.Equal("un chat et un chien", box.Text)
-        box.Select(11, 2)
+        Assert.Equal("un chat" & vbLf & "vu par un", box.Text)
+        box.Select(15, 2)
         Assert.Equal(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
         box.Select(0, 2)
         Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
