@@ -215,7 +215,7 @@ Partial Module modMain
     ''' </summary>
     Public Sub RtfSelectionOffsetToggle(rtb As RichTextBox, direction As Integer)
         Dim selectionLength As Integer = rtb.SelectionLength
-        rtb.SelectionLength = Math.Max(1, selectionLength)
+        rtb.SelectionLength = Math.Min(1, selectionLength)
         Dim firstFont As Font = rtb.SelectionFont
         rtb.SelectionLength = selectionLength
         If IsNothing(firstFont) Then firstFont = rtb.Font
