@@ -298,6 +298,7 @@ Partial Class frmLanguagesDictionnary
         '
         Me.txtSearch.Name = "txtSearch"
         Me.txtSearch.Size = New System.Drawing.Size(200, 55)
+        Me.txtSearch.TextBox.MinimumSize = New System.Drawing.Size(200, 0) ' sous Mono, la barre ne donne que sa largeur préférée (nulle)
         '
         'cmbFilters
         '

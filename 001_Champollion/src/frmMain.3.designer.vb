@@ -296,6 +296,7 @@ Partial Class frmMain
         txtMarkerLineNumber_MarkersModify.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         txtMarkerLineNumber_MarkersModify.Name = "txtMarkerLineNumber_MarkersModify"
         txtMarkerLineNumber_MarkersModify.Size = New System.Drawing.Size(100, 55)
+        txtMarkerLineNumber_MarkersModify.TextBox.MinimumSize = New System.Drawing.Size(100, 0) ' sous Mono, la barre ne donne que sa largeur préférée (nulle)
         '
         'btnAddNextMarker_MarkersModify
         '
@@ -376,6 +377,7 @@ Partial Class frmMain
         txtMarker_MarkersModify.MaxLength = 200
         txtMarker_MarkersModify.Name = "txtMarker_MarkersModify"
         txtMarker_MarkersModify.Size = New System.Drawing.Size(200, 23)
+        txtMarker_MarkersModify.TextBox.MinimumSize = New System.Drawing.Size(200, 0) ' sous Mono, la barre ne donne que sa largeur préférée (nulle)
         '
         'btnMarkerFont_MarkersModify
         '
@@ -526,6 +528,7 @@ Partial Class frmMain
         txtMarker_MarkersShow.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         txtMarker_MarkersShow.Name = "txtMarker_MarkersShow"
         txtMarker_MarkersShow.Size = New System.Drawing.Size(250, 23)
+        txtMarker_MarkersShow.TextBox.MinimumSize = New System.Drawing.Size(250, 0) ' sous Mono, la barre ne donne que sa largeur préférée (nulle)
         '
         'btnInteractivity_MarkersShow
         '

@@ -475,15 +475,15 @@ Partial Public Class frmMain
     End Sub
 
     ' Justify Left
-    Private Sub mnuTranscriptionJustifyLeft_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTranscriptionJustifyLeft_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionJustifyLeft.Click
         btnJustifyLeft_Click(sender, e)
     End Sub
     ' Justify Center
-    Private Sub mnuTranscriptionJustifyCenter_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTranscriptionJustifyCenter_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionJustifyCenter.Click
         btnJustifyCenter_Click(sender, e)
     End Sub
     ' Justify Right
-    Private Sub mnuTranscriptionJustifyRight_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTranscriptionJustifyRight_Click(sender As Object, e As EventArgs) Handles mnuTranscriptionJustifyRight.Click
         btnJustifyRight_Click(sender, e)
     End Sub
 

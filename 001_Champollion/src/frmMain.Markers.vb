@@ -273,6 +273,7 @@ Partial Public Class frmMain
     Private Sub mnuMarkerText_Click(sender As Object, e As EventArgs) Handles mnuMarkerText.Click
         tabImageMenu.SelectedTab = tabMarkers
         MarkerStripShow(tStripMarkersModify)
+        If txtMarker_MarkersModify.IsOnOverflow Then tStripMarkersModify.OverflowButton.ShowDropDown()
         txtMarker_MarkersModify.Focus()
     End Sub
 

@@ -146,6 +146,7 @@ Public Class MarkerHandlersTests
 
         main.mnuMarkerText.PerformClick()
         Assert.True(main.txtMarker_MarkersModify.Focused)
+        Assert.Equal(200, main.txtMarker_MarkersModify.Width)
         main.txtMarker_MarkersModify.Text = "Décès"
         main.mnuMarkerFormat.PerformClick()
         Assert.Equal("Décès", main.thisMarkerDialog.txtMarkerText.Text)

@@ -33,7 +33,7 @@ Public Class TranscriptionTests
         main.mnuTextForeColorRed.PerformClick()
         box.Select(20, 4)
         main.mnuTextBackColorYellow.PerformClick()
-        main.btnJustifyCenter_All.PerformClick()
+        main.mnuTranscriptionJustifyCenter.PerformClick()
         main.eSlTextZoom.value = 200
         Dim textFile As String = Path.Combine(folder, "acte.rtf")
         modMain.rtfFileName = textFile
