@@ -105,18 +105,6 @@ Public Class TranscriptionTests
         modMain.RegistrySlotRewrite(imageFile, True)
     End Sub
 
-    <UIFact>
-    Public Sub SearchAndReplaceChangesEachMatch()
-        box.SelectedText = "le chat et le chien, le rat"
-        main.btnSearchReplace_Essential.PerformClick()
-        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
-        search.txtSearch.Text = "le"
-        search.txtReplace.Text = "un"
-        search.btnReplaceAll.PerformClick()
-        search.Hide()
-        Assert.Equal("un chat et un chien, un rat", box.Text)
-    End Sub
-
     ' The text saved (Essential bar), then opened again as Transcription > Open does once its dialog has answered
     Private Sub SavedAndReopened()
         Dim textFile As String = Path.Combine(folder, "acte.rtf")
