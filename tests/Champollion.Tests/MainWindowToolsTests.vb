@@ -117,8 +117,12 @@ Public Class MainWindowToolsTests
 
         ' An erase stroke (right button) over the ink: shown half paper, half page, as the tool mixes them.
         pick.mnuInkEraseThin.PerformClick()
+        ' The stroke moves a pixel at a time, as a mouse does: the window's timer draws what a move queued, and drops an
+        ' update that comes while a move is being queued (the next move queues it again)
         Pointer(pick.pnlExtractView, "MouseDown", MouseButtons.Right, New Point(14, 15))
-        Pointer(pick.pnlExtractView, "MouseMove", MouseButtons.Right, New Point(18, 15))
+        For x As Integer = 15 To 18
+            Pointer(pick.pnlExtractView, "MouseMove", MouseButtons.Right, New Point(x, 15))
+        Next
         PumpUntil(Function() PixelAt(pick.pnlExtractView, 16, 15).R > 100)
         Pointer(pick.pnlExtractView, "MouseUp", MouseButtons.Right, New Point(18, 15))
         Dim erased As Color = PixelAt(pick.pnlExtractView, 16, 15)
