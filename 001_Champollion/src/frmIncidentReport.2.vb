@@ -365,7 +365,7 @@ Partial Public Class frmIncidentReport
         End If
         SetCurrentForeColor()
         lastColorTheme = currentBackColor
-        If isFirstLoad And themeRed > -1 Then SetColor(currentBackColor)
+        If isFirstLoad Then SetColor(currentBackColor)
         isFirstLoad = False
     End Sub
 

@@ -107,9 +107,11 @@ Partial Public Class frmMain
 
         MRUMenusRefresh()
         SkinSet()
-        ' Couleur de l'habillage gardée par les options : leur fenêtre l'applique
-        frmIncidentReport.isFirstLoad = True
-        frmIncidentReport.SkinRead()
+        ' Couleur de l'habillage gardée par les options : leur fenêtre l'applique (construite seulement s'il y en a une)
+        If CInt(ChpExtUtils.RegistryGet("theme_red", -1)) > -1 Then
+            frmIncidentReport.isFirstLoad = True
+            frmIncidentReport.SkinRead()
+        End If
         ResetToNoImage()
         FileNamesUpdate(-1, rtfFileName)
 
