@@ -208,17 +208,17 @@ nextItm:
             modifiedPaths = New List(Of String)
             For Each itm As RenameItem In pArgs.renameList
 
+                '' identification of linked transcriptions
+                itm.linkedTranscriptions = FindMatchingTranscription(itm.oldFile.FullName, False)
+
+                ' Same status filter as the copy branch. It comes after the transcription lookup,
+                ' so that also runs for skipped items.
+                If itm.renameStatus And &H1D Then GoTo nextItem
+
                 ' cas du fichier affiché, meme nom que le fichier renomé
                 If lastLoadedMedia = itm.oldFile.FullName Then
                     lastLoadedMedia = itm.newFile.FullName
                 End If
-
-                '' identification of linked transcriptions
-                itm.linkedTranscriptions = FindMatchingTranscription(itm.oldFile.FullName, False)
-
-                ' Same status filter as the copy branch. It comes after the transcription lookup
-                ' and the displayed-path update, so those also run for skipped items.
-                If itm.renameStatus And &H1D Then GoTo nextItem
 
                 ' Counted before the move is tried, so a failed move adds to both countOk and
                 ' countError.

@@ -27,7 +27,9 @@ Partial Public Module modMain
     End Function
 
     Public Function GetMarkerPath() As String
-        Return Path.Combine(GetDataPath(), "markers")
+        Dim markerPath As String = Path.Combine(GetDataPath(), "markers")
+        AssumePathExists(markerPath)
+        Return markerPath
     End Function
 
     ''' <summary>Creates the folder (and its parents) when it does not exist yet.</summary>
@@ -92,7 +94,6 @@ Partial Public Module modMain
 
         If markerFile = "*" Then ChpExtUtils.RegistryFileSlotWrite(slot, "file", mediaFile)
         If markerFile = "" Or markerFile = "*" Then
-            AssumePathExists(GetMarkerPath())
             markerFile = Path.Combine(GetMarkerPath(), slotId)
             ChpExtUtils.RegistryFileSlotWrite(slot, "marker", markerFile)
         ElseIf keepBackup AndAlso File.Exists(markerFile) Then

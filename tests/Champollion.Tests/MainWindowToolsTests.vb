@@ -269,6 +269,37 @@ Public Class MainWindowToolsTests
         list.Hide()
     End Sub
 
+    ' Rows skipped for a name already taken leave the image shown, and its markers, where they are
+    <UIFact>
+    Public Sub ARenameThatSkipsTheShownImageLeavesItAndItsMarkers()
+        Dim main As frmMain = MainWindowWithImage("a_3.png", "a_1.png", "a_2.png")
+        WriteMarkersForMediaFile(Path.Combine(folder, "a_1.png"), {New markerItem("Marque Un")}, False)
+        WriteMarkersForMediaFile(Path.Combine(folder, "a_2.png"), {New markerItem("Marque Deux")}, False)
+        main.OpenGivenMedia(Path.Combine(folder, "a_2.png"))
+        main.mnuMediaList_All.PerformClick()
+        dialogAction = Sub()
+                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
+                           manager.rdFileRename.Checked = True
+                           manager.rdNoNumbering.Checked = True
+                           manager.txtPrefix.Text = "y"
+                           manager.btnRenamePreview.PerformClick()
+                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
+                           manager.btnDoProcess.PerformClick()
+                       End Sub
+        main.advancedMediaList.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+        main.advancedMediaList.Hide()
+
+        Dim renamed As String = Path.Combine(folder, "y.png")
+        Assert.Equal({"a_2.png", "a_3.png", "y.png"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.StartsWith("a_2.png", main.lblMediaName.Text)
+        main.btnNextMedia_All.PerformClick()
+        Dim slot As String = ""
+        Assert.Contains("Marque Un", File.ReadAllText(RetrieveMarkerFile(renamed, slot)))
+        For Each name As String In {renamed, Path.Combine(folder, "a_2.png"), Path.Combine(folder, "a_3.png")}
+            RegistrySlotRewrite(name, True)
+        Next
+    End Sub
+
     ' The file manager opens laid out: its preview list fills its panel, its buttons stand at the foot of the window.
     <UIFact>
     Public Sub TheFileManagerOpensLaidOut()

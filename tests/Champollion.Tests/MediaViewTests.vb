@@ -167,6 +167,8 @@ Public Class MediaViewTests
         main.mnuProjectExport.PerformClick()
         Assert.True(File.Exists(project))
 
+        ' Imported where no marker was ever written: no markers folder yet
+        Directory.Delete(Path.Combine(modMain.GetDataPath(), "markers"), True)
         Dim destination As String = Path.Combine(folder, "imported")
         Directory.CreateDirectory(destination)
         answers.Enqueue(project)
