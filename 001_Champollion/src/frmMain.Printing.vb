@@ -153,6 +153,10 @@ Partial Public Class frmMain
         End If
         If (printFlags And 32) <> 0 Then
             rtfPrinterBuffer.Select(rtfPrinterBuffer.TextLength, 0)
+            ' Le premier paragraphe collé prend l'alignement de la ligne où il l'est : elle prend le sien
+            Using transcript As New RichTextBoxExtended With {.Rtf = rtfExtTranscript.Rtf, .SelectionStart = 0}
+                rtfPrinterBuffer.SelectionAlignment = transcript.SelectionAlignment
+            End Using
             rtfPrinterBuffer.SelectedRtf = rtfExtTranscript.Rtf
         End If
         Return headerLength
@@ -210,9 +214,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Les lignes de rtfPrinterBuffer qui tiennent dans la page, depuis la ligne morePage, chaque
-    ''' morceau de même police et couleur là où la boîte le place ; les lignes de la transcription
-    ''' numérotées dans la marge (option 64). Rend True tant qu'il reste des lignes.
+    ''' Les lignes de rtfPrinterBuffer qui tiennent dans la page, depuis la ligne morePage, chacune là
+    ''' où la boîte la commence, chaque morceau de même police, couleur et surlignage à la suite du
+    ''' précédent ; les lignes de la transcription numérotées dans la marge (option 64). Rend True
+    ''' tant qu'il reste des lignes.
     ''' </summary>
     Private Function TranscriptionPagePrint(e As PrintPageEventArgs) As Boolean
         If morePage = 0 Then printHeaderLength = PrintBufferBuild(e.MarginBounds.Width)
@@ -226,10 +231,11 @@ Partial Public Class frmMain
 
         ' Les positions d'abord : choisir un caractère (plus bas) fait défiler la boîte
         Dim lineCount As Integer = box.GetLineFromCharIndex(box.TextLength) + 1
-        Dim firstChars(lineCount) As Integer, tops(lineCount) As Integer
+        Dim firstChars(lineCount) As Integer, tops(lineCount) As Integer, lefts(lineCount) As Integer
         For line As Integer = 0 To lineCount - 1
             firstChars(line) = box.GetFirstCharIndexFromLine(line)
             tops(line) = box.GetPositionFromCharIndex(firstChars(line)).Y
+            lefts(line) = box.GetPositionFromCharIndex(firstChars(line)).X
         Next
         ' Le bas de la dernière ligne : l'interligne de la précédente
         firstChars(lineCount) = box.TextLength
@@ -238,27 +244,25 @@ Partial Public Class frmMain
         Do While lastLine < lineCount AndAlso (tops(lastLine + 1) - tops(morePage)) * scale <= e.MarginBounds.Height
             lastLine += 1
         Loop
-        Dim lefts(firstChars(lastLine) - firstChars(morePage)) As Integer
-        For i As Integer = 0 To lefts.Length - 1
-            lefts(i) = box.GetPositionFromCharIndex(firstChars(morePage) + i).X
-        Next
 
         For line As Integer = morePage To lastLine - 1
             Dim y As Single = e.MarginBounds.Top + (tops(line) - tops(morePage)) * scale
+            Dim x As Single = e.MarginBounds.Left + lefts(line) * scale
             Dim runStart As Integer = firstChars(line)
             Do While runStart < firstChars(line + 1)
                 box.Select(runStart, 1)
                 Dim runFont As Font = box.SelectionFont
                 Dim runColor As Color = box.SelectionColor
+                Dim runBack As Color = box.SelectionBackColor
                 Dim runEnd As Integer = runStart + 1
                 Do While runEnd < firstChars(line + 1)
                     box.Select(runEnd, 1)
-                    If Not box.SelectionFont.Equals(runFont) Or box.SelectionColor <> runColor Then Exit Do
+                    If Not box.SelectionFont.Equals(runFont) Or box.SelectionColor <> runColor Or box.SelectionBackColor <> runBack Then Exit Do
                     runEnd += 1
                 Loop
                 Dim runText As String = text.Substring(runStart, runEnd - runStart).TrimEnd(ControlChars.Cr, ControlChars.Lf)
                 If runText.Length > 0 Then
-                    PrintText(e.Graphics, runText, runFont, If(runColor.IsEmpty, Color.Black, runColor), New RectangleF(e.MarginBounds.Left + lefts(runStart - firstChars(morePage)) * scale, y, e.MarginBounds.Width, e.MarginBounds.Height), StringAlignment.Near)
+                    x += PrintText(e.Graphics, runText, runFont, If(runColor.IsEmpty, Color.Black, runColor), New RectangleF(x, y, e.MarginBounds.Width, e.MarginBounds.Height), StringAlignment.Near, If(runBack = box.BackColor, Color.Empty, runBack))
                 End If
                 runStart = runEnd
             Loop
@@ -274,17 +278,22 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Du texte en contours dans la zone (centièmes de pouce, l'unité de la page) : l'impression de
-    ''' Mono place DrawString en points au lieu de l'unité de la page.
+    ''' Du texte en contours dans la zone (centièmes de pouce, l'unité de la page), sur son surlignage
+    ''' s'il en a un : l'impression de Mono place DrawString en points au lieu de l'unité de la page.
+    ''' Rend sa largeur, espaces de fin comprises.
     ''' </summary>
-    Private Sub PrintText(g As Graphics, text As String, textFont As Font, textColor As Color, area As RectangleF, alignment As StringAlignment)
-        Using outline As New Drawing2D.GraphicsPath, textBrush As New SolidBrush(textColor), format As New StringFormat(StringFormat.GenericTypographic)
+    Private Function PrintText(g As Graphics, text As String, textFont As Font, textColor As Color, area As RectangleF, alignment As StringAlignment, Optional back As Color = Nothing) As Single
+        Using outline As New Drawing2D.GraphicsPath, textBrush As New SolidBrush(textColor), format As New StringFormat(StringFormat.GenericTypographic),
+              backBrush As New SolidBrush(back), pageFont As New Font(textFont.FontFamily, textFont.SizeInPoints * 100 / 72, textFont.Style, GraphicsUnit.Pixel), measure As Graphics = rtfPrinterBuffer.CreateGraphics()
             format.Alignment = alignment
-            format.FormatFlags = format.FormatFlags Or StringFormatFlags.NoWrap
-            outline.AddString(text, textFont.FontFamily, CInt(textFont.Style), textFont.SizeInPoints * 100 / 72, area, format)
+            format.FormatFlags = format.FormatFlags Or StringFormatFlags.NoWrap Or StringFormatFlags.MeasureTrailingSpaces
+            Dim width As Single = measure.MeasureString(text, pageFont, PointF.Empty, format).Width
+            If Not back.IsEmpty Then g.FillRectangle(backBrush, area.X, area.Y, width, textFont.GetHeight(100))
+            outline.AddString(text, textFont.FontFamily, CInt(textFont.Style), pageFont.Size, area, format)
             g.FillPath(textBrush, outline)
+            Return width
         End Using
-    End Sub
+    End Function
 #End Region
 
 End Class
