@@ -126,6 +126,42 @@ Public Class PrintGeometryTests
     End Sub
 
     <UIFact>
+    Public Sub TranscriptionPrintsItsCentringHighlightsAndRunsSideBySide()
+        ' A centred blue title; a line of runs of other colours, a bold one and a highlighted one
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".rtf")
+        File.WriteAllText(textFile, "{\rtf1\ansi{\fonttbl{\f0 Times New Roman;}}{\colortbl;\red0\green0\blue255;\red255\green0\blue0;\red255\green255\blue0;}\f0\fs24\pard\qc\cf1 Titre centre\par\pard\cf0 Jean, fils de \cf2 Marie\cf0  Martin. \b Bapt\'e8me\b0  de l'enfant, \highlight3 parrain\highlight0  Pierre.}")
+        Dim main As frmMain = MainWindow()
+        PrinterReady()
+        ChpExt.ChpExtUtils.RegistrySet("mediaRemote", textFile)
+        Assert.True(MainWindowTests.PumpUntil(Function() modMain.rtfFileName = textFile))
+        ClickThroughPreview(main, main.mnuTranscriptionPrintPreview)
+
+        Dim page As Bitmap = PrintedPages(main)(0)
+        ' The columns of the page, in the margins, where a colour is
+        Dim area As New Rectangle(100, 100, 627, 969)
+        Dim columns As Func(Of Func(Of Color, Boolean), Rectangle, Integer()) = Function(test, r) Enumerable.Range(r.Left, r.Width).Where(Function(x) Enumerable.Range(r.Top, r.Height).Any(Function(y) test(page.GetPixel(x, y)))).ToArray()
+        Dim isRed As Func(Of Color, Boolean) = Function(c) c.R > 150 And c.G < 100 And c.B < 100
+        Dim isYellow As Func(Of Color, Boolean) = Function(c) c.R > 200 And c.G > 200 And c.B < 100
+        ' The title centred in the margins
+        Dim title() As Integer = columns(Function(c) c.B > 150 And c.R < 100 And c.G < 100, area)
+        Assert.InRange((title.First() + title.Last()) / 2, 403, 423)
+        ' On the red run's line, each run where the previous ends: a space's gap on each side of the red run, no wider gap
+        Dim redRows() As Integer = Enumerable.Range(area.Top, area.Height).Where(Function(y) Enumerable.Range(area.Left, area.Width).Any(Function(x) isRed(page.GetPixel(x, y)))).ToArray()
+        Dim line As New Rectangle(area.Left, redRows.First(), area.Width, redRows.Last() - redRows.First() + 1)
+        Dim red() As Integer = columns(isRed, line)
+        Dim ink() As Integer = columns(Function(c) c.R < 200 Or c.G < 200 Or c.B < 200, line)
+        Assert.DoesNotContain(red.First() - 2, ink)
+        Assert.DoesNotContain(red.Last() + 2, ink)
+        Assert.All(ink.Zip(ink.Skip(1), Function(a, b) b - a), Sub(gap) Assert.InRange(gap, 1, 10))
+        ' The highlight behind the run after it, its word in black on it
+        Dim yellow() As Integer = columns(isYellow, line)
+        Assert.True(yellow.Length > 40 AndAlso yellow.First() > red.Last())
+        Assert.True(columns(Function(c) c.R < 60 And c.G < 60 And c.B < 60, New Rectangle(yellow.First(), line.Top, yellow.Length, line.Height)).Length > 30)
+        Settle(main)
+        File.Delete(textFile)
+    End Sub
+
+    <UIFact>
     Public Sub MediaPrintsScaledToThePage()
         ' Left half blue, right half red, 16 x 10 inches: it is shrunk to the page, centred
         Dim imageFile As String = NewImage(1600, 1000, Sub(g)
