@@ -118,6 +118,11 @@ Partial Public Class frmMain
         ' Villes et base de données, en arrière-plan
         bgwStartupBuild.RunWorkerAsync()
 
+        ' Anciennes installations (la règle de la liste de tmrMain) : proposées pendant l'apparition, sauf option coupée
+        Dim olv As New PreviousesVersionsCheck
+        olv.GetInstalledAppList()
+        If ChpExtUtils.RegistryGet("CheckOldVersions", "*") <> "no" AndAlso olv.appList.Exists(Function(installed) installed.version < My.Application.Info.Version.ToString And installed.unInstallString <> "@") Then notifyIconType = notificationType.previousVersion
+
         mainLoadSequence = 100
     End Sub
 

@@ -271,4 +271,52 @@ Partial Public Class LicenceTests
         End Try
     End Sub
 
+    ' The program's start asks for the older installs: one that the system lists (Mono's registry here), older than this
+    ' version and with its uninstaller, is offered by frmOlderVersions during the fade-in; with the option off
+    ' (CheckOldVersions=no, as its "do not ask again" writes it) nothing is shown.
+    <UIFact>
+    Public Sub AnOlderInstallIsOfferedAtTheStartUnlessTheOptionIsOff()
+        Dim uninstallKey As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall\chp-older-" & Guid.NewGuid().ToString("N")
+        Dim savedCheck As Object = Registry.GetValue(Root, "CheckOldVersions", Nothing)
+        Using entry As RegistryKey = Registry.CurrentUser.CreateSubKey(uninstallKey)
+            entry.SetValue("DisplayName", "Champollion 1.5")
+            entry.SetValue("DisplayVersion", "1.5.0.0")
+            entry.SetValue("UninstallString", "true")
+        End Using
+        Try
+            Registry.SetValue(Root, "CheckOldVersions", "yes")
+            Assert.Equal({"Version 1.5.0.0"}, OfferedAtStart())
+            Registry.SetValue(Root, "CheckOldVersions", "no")
+            Assert.Empty(OfferedAtStart())
+        Finally
+            Registry.CurrentUser.DeleteSubKey(uninstallKey, False)
+            mainLicence_V2015 = Nothing
+            Using programKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Champollion", True)
+                If IsNothing(savedCheck) Then programKey.DeleteValue("CheckOldVersions", False) Else programKey.SetValue("CheckOldVersions", savedCheck)
+            End Using
+        End Try
+    End Sub
+
+    ' The main window started again as the program starts it, until its fade-in is over: what frmOlderVersions listed
+    ' then (closed at once).
+    Private Shared Function OfferedAtStart() As List(Of String)
+        Dim offered As New List(Of String)
+        For Each shown As frmMain In Application.OpenForms.OfType(Of frmMain).ToList()
+            shown.Dispose()
+        Next
+        Using watch As New Timer With {.Interval = 50}
+            AddHandler watch.Tick, Sub()
+                                       Dim olderVersions As frmOlderVersions = Application.OpenForms.OfType(Of frmOlderVersions).FirstOrDefault(Function(f) f.Visible)
+                                       If IsNothing(olderVersions) Then Exit Sub
+                                       offered.AddRange(olderVersions.lstOlderVersions.Items.Cast(Of Object).Select(Function(item) item.ToString))
+                                       olderVersions.btnClose.PerformClick()
+                                       olderVersions.Dispose()
+                                   End Sub
+            watch.Start()
+            Dim main As frmMain = MainWindowTests.MainWindow()
+            MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0 AndAlso Not main.bgwStartupBuild.IsBusy)
+        End Using
+        Return offered
+    End Function
+
 End Class
