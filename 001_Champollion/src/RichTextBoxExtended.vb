@@ -35,8 +35,11 @@ Public Class RichTextBoxExtended
     ' neither writes nor reads a highlight; it writes no paragraph alignment (it reads it); it
     ' writes a character past U+00FF as \' and its code (\'2014, read back as \'20 and "14"); it
     ' ends its RTF with a \par that it reads back as one more line; its ZoomFactor draws nothing
-    ' bigger; it keeps no SelectionCharOffset (exponent, index) and writes and reads no \up, \dn.
-    ' There, the highlight is put on the text through Mono's document (FormatText), the offsets are
+    ' bigger; it keeps no SelectionCharOffset (exponent, index) and writes and reads no \up, \dn;
+    ' where text is deleted in a line, its runs that differ by their back
+    ' colour alone may merge, and a last run no longer than the text deleted joins the run before it.
+    ' There, the highlight is put on the text through Mono's document (FormatText) and kept here too
+    ' (highlights, given back to the lines changed), the offsets are
     ' kept here (offsets, following the text typed), Rtf and SelectedRtf write such characters as
     ' \uN and write the alignments and the \highlight, \up and \dn words (and read these)
     ' themselves, Rtf drops the last \par, and the zoom scales the fonts shown (Rtf writes and
@@ -47,6 +50,8 @@ Public Class RichTextBoxExtended
     ' The offset (pixels) of each character of offsetsText, the text when they were last followed; Nothing for none.
     Private offsets As List(Of Integer)
     Private offsetsText As String
+    ' The highlight of each character of offsetsText once one is given (Color.Empty: none); Nothing for none.
+    Private highlights As List(Of Color)
     ' Groups whose words are no text: the tables, the document's information, pictures.
     Private Shared ReadOnly skippedGroups As New HashSet(Of String) From {"fonttbl", "colortbl", "stylesheet", "info", "pict", "object", "listtable", "listoverridetable"}
     ' Words that stand for one character of the text.
@@ -66,6 +71,7 @@ Public Class RichTextBoxExtended
         End Get
         Set(value As String)
             offsets = Nothing
+            highlights = Nothing
             MyBase.Rtf = If(monoBox And zoom <> 1, FontSizesScale(value, zoom, 0), value)
             If monoBox Then HighlightsApply(value, 0)
         End Set
@@ -123,7 +129,11 @@ Public Class RichTextBoxExtended
         MyBase.OnTextChanged(e)
     End Sub
 
-    ''' <summary>The offsets follow the text changed since: what is typed takes the offset of the character before it.</summary>
+    ''' <summary>
+    ''' The offsets follow the text changed since: what is typed takes the offset of the character before it. So do the
+    ''' highlights, but what replaces text takes the highlight of its first character, and what starts a line that of
+    ''' the character after it; Mono's document gets them back in the lines changed.
+    ''' </summary>
     Private Sub OffsetsFollowText()
         Dim now As String = Text
         If offsets Is Nothing Then
@@ -136,8 +146,29 @@ Public Class RichTextBoxExtended
             While tail < now.Length - head AndAlso tail < offsetsText.Length - head AndAlso now(now.Length - 1 - tail) = offsetsText(offsetsText.Length - 1 - tail)
                 tail += 1
             End While
-            offsets.RemoveRange(head, offsetsText.Length - head - tail)
-            offsets.InsertRange(head, Enumerable.Repeat(If(head > 0, offsets(head - 1), 0), now.Length - head - tail))
+            Dim removed As Integer = offsetsText.Length - head - tail, added As Integer = now.Length - head - tail
+            offsets.RemoveRange(head, removed)
+            offsets.InsertRange(head, Enumerable.Repeat(If(head > 0, offsets(head - 1), 0), added))
+            ' The whole text replaced (Text, Clear) has the highlights that Mono's document gives it: none
+            If head = 0 And tail = 0 Then highlights = Nothing
+            If highlights IsNot Nothing And removed + added > 0 Then
+                Dim back As Color = If(head < highlights.Count AndAlso (removed > 0 OrElse head = 0 OrElse now(head - 1) = vbLf), highlights(head), If(head > 0, highlights(head - 1), Color.Empty))
+                highlights.RemoveRange(head, removed)
+                highlights.InsertRange(head, Enumerable.Repeat(back, added))
+                offsetsText = now
+                ' Each run of the lines changed whose highlight Mono's document lost
+                Dim pos As Integer = now.LastIndexOf(ControlChars.Lf, Math.Max(head - 1, 0)) + 1
+                Dim lineEnd As Integer = now.IndexOf(ControlChars.Lf, head + added)
+                If lineEnd < 0 Then lineEnd = now.Length - 1
+                While pos <= lineEnd
+                    Dim runEnd As Integer = pos
+                    While runEnd <= lineEnd AndAlso highlights(runEnd) = highlights(pos) AndAlso MonoBackAt(runEnd).ToArgb() <> highlights(runEnd).ToArgb()
+                        runEnd += 1
+                    End While
+                    If runEnd > pos Then MonoBackSet(pos, runEnd - pos, highlights(pos))
+                    pos = Math.Max(runEnd, pos + 1)
+                End While
+            End If
         End If
         offsetsText = now
     End Sub
@@ -195,6 +226,11 @@ Public Class RichTextBoxExtended
 
     ''' <summary>Gives the characters from first on a back colour (Color.Empty: none), line by line.</summary>
     Private Sub MonoBackSet(first As Integer, count As Integer, back As Color)
+        OffsetsFollowText()
+        If highlights Is Nothing Then highlights = New List(Of Color)(New Color(offsets.Count - 1) {})
+        For i As Integer = first To first + count - 1
+            highlights(i) = back
+        Next
         Dim pos As Integer = first
         While pos < first + count
             Dim place As Object() = MonoCharAt(pos)
@@ -326,6 +362,8 @@ Public Class RichTextBoxExtended
                              End If
                          End Sub)
         If runStart >= 0 Then runs.Add(Tuple.Create(runStart, total - runStart, runColor))
+        ' The text given takes the highlights of its RTF alone
+        If highlights IsNot Nothing Then MonoBackSet(first, Math.Min(total, TextLength - first), Color.Empty)
         For Each run In runs
             MonoBackSet(first + run.Item1, Math.Min(run.Item2, TextLength - first - run.Item1), run.Item3)
         Next
