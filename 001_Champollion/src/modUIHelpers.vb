@@ -214,10 +214,10 @@ Partial Module modMain
     ''' and shrinks; a second press puts it back in place and size.
     ''' </summary>
     Public Sub RtfSelectionOffsetToggle(rtb As RichTextBox, direction As Integer)
-        Dim selectionLength As Integer = rtb.SelectionLength
-        rtb.SelectionLength = Math.Min(1, selectionLength)
+        Dim selectionStart As Integer = rtb.SelectionStart, selectionLength As Integer = rtb.SelectionLength
+        rtb.Select(selectionStart, Math.Min(1, selectionLength))
         Dim firstFont As Font = rtb.SelectionFont
-        rtb.SelectionLength = selectionLength
+        rtb.Select(selectionStart, selectionLength)
         If IsNothing(firstFont) Then firstFont = rtb.Font
         ' The transcription's and the notes' own offset works under Mono too (RichTextBoxExtended)
         Dim extended As RichTextBoxExtended = TryCast(rtb, RichTextBoxExtended)
