@@ -35,15 +35,15 @@ Public Class RichTextBoxExtended
     ' neither writes nor reads a highlight; it writes no paragraph alignment (it reads it); it
     ' writes a character past U+00FF as \' and its code (\'2014, read back as \'20 and "14"); it
     ' ends its RTF with a \par that it reads back as one more line; its ZoomFactor draws nothing
-    ' bigger; it keeps no SelectionCharOffset (exponent, index) and writes and reads no \up, \dn;
-    ' where text is deleted in a line, its runs that differ by their back
+    ' bigger; it keeps no SelectionCharOffset (exponent, index) and writes and reads no \up, \dn; it
+    ' reads \fsN as N \ 2 points; where text is deleted in a line, its runs that differ by their back
     ' colour alone may merge, and a last run no longer than the text deleted joins the run before it.
     ' There, the highlight is put on the text through Mono's document (FormatText) and kept here too
     ' (highlights, given back to the lines changed), the offsets are
     ' kept here (offsets, following the text typed), Rtf and SelectedRtf write such characters as
     ' \uN and write the alignments and the \highlight, \up and \dn words (and read these)
-    ' themselves, Rtf drops the last \par, and the zoom scales the fonts shown (Rtf writes and
-    ' reads the sizes at 100 %).
+    ' themselves, Rtf drops the last \par, puts back the half point of the sizes it reads, and the
+    ' zoom scales the fonts shown (Rtf writes and reads the sizes at 100 %).
     Private Shared ReadOnly monoBox As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private Const internalMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private zoom As Single = 1
@@ -214,14 +214,19 @@ Public Class RichTextBoxExtended
         Return place
     End Function
 
-    Private Function MonoBackAt(index As Integer) As Color
-        If index >= TextLength Then Return Color.Empty
+    ''' <summary>Mono's run (tag) that holds a character.</summary>
+    Private Function MonoTagAt(index As Integer) As Object
         Dim tag As Object = MonoCharAt(index)(2)
         ' A tag of no length may stand before the one that holds the character.
         While CInt(Internal(tag, "Length")) = 0 AndAlso Internal(tag, "Next") IsNot Nothing
             tag = Internal(tag, "Next")
         End While
-        Return CType(Internal(tag, "BackColor"), Color)
+        Return tag
+    End Function
+
+    Private Function MonoBackAt(index As Integer) As Color
+        If index >= TextLength Then Return Color.Empty
+        Return CType(Internal(MonoTagAt(index), "BackColor"), Color)
     End Function
 
     ''' <summary>Gives the characters from first on a back colour (Color.Empty: none), line by line.</summary>
@@ -325,32 +330,37 @@ Public Class RichTextBoxExtended
     End Function
 
     ''' <summary>
-    ''' Puts the highlights (\highlightN, \cbN: colours of its table) and the offsets (\upN, \dnN: half
-    ''' points) of an RTF on the text it gave from first on.
+    ''' Puts the highlights (\highlightN, \cbN: colours of its table), the offsets (\upN, \dnN: half
+    ''' points) and the sizes of an odd number of half points (\fsN) of an RTF on the text it gave from first on.
     ''' </summary>
     Private Sub HighlightsApply(content As String, first As Integer)
         Dim table As List(Of Color) = ColorTableRead(content)
-        Dim backs As New Stack(Of Tuple(Of Color, Integer))
+        Dim backs As New Stack(Of Tuple(Of Color, Integer, Integer))
         Dim current As Color = Color.Empty, runStart As Integer = -1, runColor As Color, total As Integer = 0
         Dim runs As New List(Of Tuple(Of Integer, Integer, Color))
         Dim rise As Integer = 0, rises As New Dictionary(Of Integer, Integer)
+        Dim size As Integer = 24, halves As New Dictionary(Of Integer, Integer)
         RtfWalk(content, Sub(at, length, word, param, textIndex)
                              Select Case word
-                                 Case "{" : backs.Push(Tuple.Create(current, rise))
+                                 Case "{" : backs.Push(Tuple.Create(current, rise, size))
                                  Case "}"
                                      If backs.Count > 0 Then
                                          current = backs.Peek().Item1
+                                         size = backs.Peek().Item3
                                          rise = backs.Pop().Item2
                                      End If
                                  Case "highlight", "cb" : current = If(param > 0 And param < table.Count, table(param), Color.Empty)
                                  Case "up" : rise = param
                                  Case "dn" : rise = -param
+                                 Case "fs" : size = param
                                  Case "plain"
                                      current = Color.Empty
                                      rise = 0
+                                     size = 24
                              End Select
                              If textIndex < 0 Then Return
                              If rise <> 0 Then rises(textIndex) = CInt(rise / 1.5)
+                             If size Mod 2 = 1 And first + textIndex < TextLength Then halves(textIndex) = size
                              total = textIndex + 1
                              If runStart >= 0 And current <> runColor Then
                                  runs.Add(Tuple.Create(runStart, textIndex - runStart, runColor))
@@ -367,6 +377,20 @@ Public Class RichTextBoxExtended
         For Each run In runs
             MonoBackSet(first + run.Item1, Math.Min(run.Item2, TextLength - first - run.Item1), run.Item3)
         Next
+        ' The half point that Mono drops from the sizes it reads, given to each run of its document that has one, from
+        ' the last (the runs before keep their place)
+        Dim selStart As Integer = SelectionStart, selLength As Integer = SelectionLength
+        For Each half In halves.Reverse()
+            Dim tag As Object = MonoTagAt(first + half.Key), runEnd As Integer = half.Key + 1
+            If halves.ContainsKey(half.Key - 1) AndAlso halves(half.Key - 1) = half.Value AndAlso MonoTagAt(first + half.Key - 1) Is tag Then Continue For
+            While halves.ContainsKey(runEnd) AndAlso halves(runEnd) = half.Value AndAlso MonoTagAt(first + runEnd) Is tag
+                runEnd += 1
+            End While
+            Dim tagFont As Font = CType(Internal(tag, "Font"), Font)
+            [Select](first + half.Key, runEnd - half.Key)
+            SelectionFont = New Font(tagFont.FontFamily, CSng(half.Value / 2 * zoom), tagFont.Style)
+        Next
+        If halves.Count > 0 Then [Select](selStart, selLength)
         If rises.Count = 0 And offsets Is Nothing Then Return
         OffsetsFollowText()
         For i As Integer = first To Math.Min(first + total, offsets.Count) - 1

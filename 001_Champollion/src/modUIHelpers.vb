@@ -224,7 +224,9 @@ Partial Module modMain
         Dim offsetSet As Action(Of Integer) = Sub(offset) If extended Is Nothing Then rtb.SelectionCharOffset = offset Else extended.SelectionCharOffset = offset
         If If(extended Is Nothing, rtb.SelectionCharOffset, extended.SelectionCharOffset) <> 0 Then
             offsetSet(0)
-            rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints * 1.2), firstFont.Style)
+            ' Back to the whole points it had before the first press (of the text: the size shown divided by Mono's zoom)
+            Dim scale As Single = If(extended Is Nothing, 1, extended.FontScale)
+            rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(Math.Round(firstFont.SizeInPoints * 1.2 / scale) * scale), firstFont.Style)
         Else
             offsetSet(CInt(direction * firstFont.Size / 2))
             rtb.SelectionFont = New Font(firstFont.FontFamily.Name, CSng(firstFont.SizeInPoints / 1.2), firstFont.Style)
