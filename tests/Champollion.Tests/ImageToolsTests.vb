@@ -43,8 +43,8 @@ Public Class ImageToolsTests
         Return DirectCast(main.pnlMain.GetImage(), Bitmap).GetPixel(x, 90)
     End Function
 
-    ' The user lets go of a control, or clicks it, through its protected OnMouseUp / OnClick.
-    Private Shared Sub Raise(thisControl As Control, eventMethod As String, e As EventArgs)
+    ' The user presses, moves over or lets go of a control, or clicks it, through its protected OnMouseDown... / OnClick.
+    Friend Shared Sub Raise(thisControl As Control, eventMethod As String, e As EventArgs)
         GetType(Control).GetMethod(eventMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(thisControl, {e})
     End Sub
 

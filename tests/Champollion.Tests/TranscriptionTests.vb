@@ -162,6 +162,40 @@ Public Class TranscriptionTests
         Assert.NotEqual(Color.Yellow.ToArgb, box.SelectionBackColor.ToArgb)
     End Sub
 
+    <UIFact>
+    Public Sub AnOpenedHighlightStaysOnTheWordsReplacedOrTypedOverAndExponentRaisesABackwardSelectionThenGivesItsSizeBack()
+        Dim textFile As String = Path.Combine(folder, "acte.rtf")
+        File.WriteAllText(textFile, "{\rtf1\ansi{\fonttbl{\f0 Arial;}}{\colortbl ;\red255\green255\blue0;}\f0\fs16 recto chat\par \highlight1 envers \highlight0 chien\par \highlight1 lune \highlight0 nuit\par fin}")
+        GetType(frmMain).GetMethod("OpenFileTextHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {textFile, False})
+        main.btnSearchReplace_Essential.PerformClick()
+        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
+        search.txtSearch.Text = "envers"
+        search.txtReplace.Text = "enverz"
+        search.btnReplaceAll.PerformClick()
+        search.Hide()
+        ' "lune" typed over (WM_CHAR), then "chat" dragged from its end to its start and raised
+        box.Select(24, 4)
+        For Each typed As Char In "lame"
+            GetType(TextBoxBase).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(typed)), IntPtr.Zero)})
+        Next
+        Dim chatEnd As Point = box.GetPositionFromCharIndex(10), chatStart As Point = box.GetPositionFromCharIndex(6)
+        ImageToolsTests.Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, chatEnd.X, chatEnd.Y + 3, 0))
+        box.Capture = True
+        ImageToolsTests.Raise(box, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, chatStart.X, chatStart.Y + 3, 0))
+        ImageToolsTests.Raise(box, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, chatStart.X, chatStart.Y + 3, 0))
+        main.mnuTranscriptionExponent.PerformClick()
+        SavedAndReopened()
+
+        Dim saved As String = File.ReadAllText(textFile)
+        Assert.Matches("recto \\fs13 \\up6 chat\\fs16\s", saved)
+        Assert.Contains("\highlight1 enverz \highlight0 chien", saved)
+        Assert.Contains("\highlight1 lame \highlight0 nuit", saved)
+        ' Pressed again once reopened, the size it had
+        box.Select(6, 4)
+        main.mnuTranscriptionExponent.PerformClick()
+        Assert.Equal({0, 8}, {box.SelectionCharOffset, box.SelectionFont.SizeInPoints})
+    End Sub
+
     ' The page-break window, once shown, answers a centred break of that label
     Private Sub PageBreakAnswered(label As String, entry As ToolStripMenuItem)
         Using answer As New Timer With {.Interval = 100, .Enabled = True}
