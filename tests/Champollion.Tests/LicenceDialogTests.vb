@@ -300,8 +300,9 @@ Partial Public Class LicenceTests
     ' The main window started again as the program starts it, until its fade-in is over: what frmOlderVersions listed
     ' then (closed at once).
     Private Shared Function OfferedAtStart() As List(Of String)
-        Dim offered As New List(Of String)
+        Dim offered As New List(Of String), place As Point? = Nothing
         For Each shown As frmMain In Application.OpenForms.OfType(Of frmMain).ToList()
+            place = shown.Location
             shown.Dispose()
         Next
         Using watch As New Timer With {.Interval = 50}
@@ -314,6 +315,8 @@ Partial Public Class LicenceTests
                                    End Sub
             watch.Start()
             Dim main As frmMain = MainWindowTests.MainWindow()
+            ' Where the window stood: a new one opens further down the screen, past the other tests' screen shots
+            If place.HasValue Then main.Location = place.Value
             MainWindowTests.PumpUntil(Function() main.mainLoadSequence = 0 AndAlso Not main.bgwStartupBuild.IsBusy)
         End Using
         Return offered
