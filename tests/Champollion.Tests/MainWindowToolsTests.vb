@@ -242,17 +242,8 @@ Public Class MainWindowToolsTests
         For Each name As String In {"a.png", "b.png"}
             WriteMarkersForMediaFile(Path.Combine(folder, name), {New markerItem("repère " & name)}, False)
         Next
-        main.mnuMediaList_All.PerformClick()
+        FilesRenamed(main, "acte_", True)
         Dim list As frmMediaList = main.advancedMediaList
-        dialogAction = Sub()
-                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
-                           manager.rdFileRename.Checked = True
-                           manager.txtPrefix.Text = "acte_"
-                           manager.btnRenamePreview.PerformClick()
-                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
-                           manager.btnDoProcess.PerformClick()
-                       End Sub
-        list.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
 
         Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png")}
         Assert.Equal(renamed, Directory.GetFiles(folder).OrderBy(Function(f) f))
@@ -269,6 +260,21 @@ Public Class MainWindowToolsTests
         list.Hide()
     End Sub
 
+    ' The files of the media list renamed with a prefix through its file manager (numbered, or not)
+    Private Sub FilesRenamed(main As frmMain, prefix As String, numbered As Boolean)
+        main.mnuMediaList_All.PerformClick()
+        dialogAction = Sub()
+                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
+                           manager.rdFileRename.Checked = True
+                           If Not numbered Then manager.rdNoNumbering.Checked = True
+                           manager.txtPrefix.Text = prefix
+                           manager.btnRenamePreview.PerformClick()
+                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
+                           manager.btnDoProcess.PerformClick()
+                       End Sub
+        main.advancedMediaList.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+    End Sub
+
     ' Rows skipped for a name already taken leave the image shown, and its markers, where they are
     <UIFact>
     Public Sub ARenameThatSkipsTheShownImageLeavesItAndItsMarkers()
@@ -276,17 +282,7 @@ Public Class MainWindowToolsTests
         WriteMarkersForMediaFile(Path.Combine(folder, "a_1.png"), {New markerItem("Marque Un")}, False)
         WriteMarkersForMediaFile(Path.Combine(folder, "a_2.png"), {New markerItem("Marque Deux")}, False)
         main.OpenGivenMedia(Path.Combine(folder, "a_2.png"))
-        main.mnuMediaList_All.PerformClick()
-        dialogAction = Sub()
-                           Dim manager As frmFileManager = Application.OpenForms.OfType(Of frmFileManager).Single()
-                           manager.rdFileRename.Checked = True
-                           manager.rdNoNumbering.Checked = True
-                           manager.txtPrefix.Text = "y"
-                           manager.btnRenamePreview.PerformClick()
-                           PumpUntil(Function() Not manager.bgwListBuild.IsBusy)
-                           manager.btnDoProcess.PerformClick()
-                       End Sub
-        main.advancedMediaList.tsList.Items.Cast(Of ToolStripItem).Single(Function(item) item.Text = apiMessages_784).PerformClick()
+        FilesRenamed(main, "y", False)
         main.advancedMediaList.Hide()
 
         Dim renamed As String = Path.Combine(folder, "y.png")

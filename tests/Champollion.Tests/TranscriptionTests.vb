@@ -148,12 +148,7 @@ Public Class TranscriptionTests
         box.SelectedText = "le chat" & vbLf & "vu par le"
         box.Select(15, 2)
         main.mnuTextBackColorYellow.PerformClick()
-        main.btnSearchReplace_Essential.PerformClick()
-        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
-        search.txtSearch.Text = "le"
-        search.txtReplace.Text = "un"
-        search.btnReplaceAll.PerformClick()
-        search.Hide()
+        AllReplaced("le", "un")
         SavedAndReopened()
         Assert.Equal("un chat" & vbLf & "vu par un", box.Text)
         box.Select(15, 2)
@@ -167,12 +162,7 @@ Public Class TranscriptionTests
         Dim textFile As String = Path.Combine(folder, "acte.rtf")
         File.WriteAllText(textFile, "{\rtf1\ansi{\fonttbl{\f0 Arial;}}{\colortbl ;\red255\green255\blue0;}\f0\fs16 recto chat\par \highlight1 envers \highlight0 chien\par \highlight1 lune \highlight0 nuit\par fin}")
         GetType(frmMain).GetMethod("OpenFileTextHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {textFile, False})
-        main.btnSearchReplace_Essential.PerformClick()
-        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
-        search.txtSearch.Text = "envers"
-        search.txtReplace.Text = "enverz"
-        search.btnReplaceAll.PerformClick()
-        search.Hide()
+        AllReplaced("envers", "enverz")
         ' "lune" typed over (WM_CHAR), then "chat" dragged from its end to its start and raised
         box.Select(24, 4)
         For Each typed As Char In "lame"
@@ -194,6 +184,16 @@ Public Class TranscriptionTests
         box.Select(6, 4)
         main.mnuTranscriptionExponent.PerformClick()
         Assert.Equal({0, 8}, {box.SelectionCharOffset, box.SelectionFont.SizeInPoints})
+    End Sub
+
+    ' Transcription's search window: Tout remplacer
+    Private Sub AllReplaced(searched As String, replacement As String)
+        main.btnSearchReplace_Essential.PerformClick()
+        Dim search As frmTextSearch = Global.Champollion.My.MyProject.Forms.frmTextSearch
+        search.txtSearch.Text = searched
+        search.txtReplace.Text = replacement
+        search.btnReplaceAll.PerformClick()
+        search.Hide()
     End Sub
 
     ' The page-break window, once shown, answers a centred break of that label
