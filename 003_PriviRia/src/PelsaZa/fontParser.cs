@@ -182,7 +182,7 @@ namespace PelsaZa {
                     // Getting a list of available unicode chars
 
                     typeface.TryGetGlyphTypeface(out GlyphTypeface g);
-                    var charMap = g.CharacterToGlyphMap;
+                    var charMap = g != null ? g.CharacterToGlyphMap : new Dictionary<int, ushort>();
 
                     // A lastKey of -1 means no character seen yet. An empty map still ends with
                     // the pair [0, 0] after the loop.
