@@ -357,7 +357,7 @@ namespace PelsaZa {
             int n = 0;
 
             foreach (linearBufferChunk lb in this.chunks) {
-                segment = lb.ReadSegment();
+                segment = lb.cacheIsRead ? lb.cache : lb.ReadSegment();
                 LB.chunks[n].SetSegment(segment);
                 n++;
             }
