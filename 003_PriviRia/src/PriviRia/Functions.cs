@@ -24,7 +24,7 @@ namespace PriviRia
 
         public void SamplesRead(byte[] rawStream)
         {
-            int lenthperSample = domain.Length >> 1;
+            int lenthperSample = getNumOutputs();
             samples = new byte[1 + rawStream.Length / lenthperSample][];
 
             for (int j = 0; j < 1 + rawStream.Length / lenthperSample; j++)
@@ -284,7 +284,7 @@ namespace PriviRia
                 bit |= 1 << index;
                 float upper = getSample(encoded, bit, od);
                 y += delta[index] * (upper - lower);
-                lower = y;
+                lower = upper;
                 delta[index] = -1;
             }
             return y;
@@ -440,6 +440,14 @@ namespace PriviRia
                 T0 = (functionType0)functionList[index];
                 outf = T0.calculate(new float[] { x });
             }
+            else if (functionList[index].type == 3)
+            {
+                outf = ((functionType3)functionList[index]).calculate(new float[] { x });
+            }
+            else if (functionList[index].type == 4)
+            {
+                outf = ((functionType4)functionList[index]).calculate(new float[] { x });
+            }
             else
             {
                 T2 = (functionType2)functionList[index];
@@ -528,6 +536,19 @@ namespace PriviRia
             float[] temp = new float[vector.Length - 1];
             Array.Copy(vector, temp, temp.Length);
             return temp;
+        }
+
+        private int closingBrace(int open)
+        {
+            int depth = 0;
+            for (int k = open; k < words.Length; k++)
+            {
+                if (words[k] == "{")
+                    depth++;
+                else if (words[k] == "}" && --depth == 0)
+                    return k;
+            }
+            return words.Length - 1;
         }
 
         public float[] doFunction(float[] inputs, int inputOffset, float[] outputs, int outputOffset)
@@ -658,10 +679,10 @@ namespace PriviRia
                             vector[vector.Length - 1] = (float)(Math.Sqrt(vector[vector.Length - 1]));
                             break;
                         case "sin":
-                            vector[vector.Length - 1] = (float)(Math.Sin(vector[vector.Length - 1]));
+                            vector[vector.Length - 1] = (float)(Math.Sin(vector[vector.Length - 1] * Math.PI / 180.0));
                             break;
                         case "cos":
-                            vector[vector.Length - 1] = (float)(Math.Cos(vector[vector.Length - 1]));
+                            vector[vector.Length - 1] = (float)(Math.Cos(vector[vector.Length - 1] * Math.PI / 180.0));
                             break;
                         case "atan":
                             float den = vector[vector.Length - 1];
@@ -669,7 +690,11 @@ namespace PriviRia
 
                             vector = pop(vector);
                             vector = pop(vector);
-                            num = (float)(Math.Atan2(num0, den));
+                            num = (float)(Math.Atan2(num0, den) * 180.0 / Math.PI);
+                            if (num < 0)
+                            {
+                                num += 360;
+                            }
                             vector = push(num, vector);
                             break;
                         case "exp":
@@ -817,30 +842,8 @@ namespace PriviRia
                             vector = push(num = 0, vector);
                             break;
                         case "if":
-                            if (vector[vector.Length - 1] == (float)0.0)
-                            {
-                                for (format = i; format < words.Length; format++)
-                                {
-                                    if (words[format] == "}")
-                                    {
-                                        i = format;
-                                        break;
-                                    }
-                                }
-                            }
-                            break;
                         case "ifelse":
-                            if (vector[vector.Length - 1] == (float)0.0)
-                            {
-                                for (format = i + 2; format < words.Length; format++)
-                                {
-                                    if (words[format] == "{")
-                                    {
-                                        i = format;
-                                        break;
-                                    }
-                                }
-                            }
+                            //the condition is taken where the block opens
                             break;
                         case "pop":
                             vector = pop(vector);
@@ -901,6 +904,21 @@ namespace PriviRia
                             }
                             break;
                         case "{":
+                            format = closingBrace(i);
+                            if (i > 0 && words[i - 1] == "}" && format + 1 < words.Length && words[format + 1] == "ifelse")
+                            {
+                                i = format;
+                            }
+                            else if (format + 1 < words.Length && (words[format + 1] == "if" || words[format + 1] == "{"))
+                            {
+                                num = vector[vector.Length - 1];
+                                vector = pop(vector);
+                                if (num == (float)0.0)
+                                {
+                                    i = format + 1;
+                                }
+                            }
+                            break;
                         case "}":
                             break;
                         default:
