@@ -117,14 +117,16 @@ public class PdfTests
         return res;
     }
 
+    private static readonly byte[] Padding = { 0x28, 0xBF, 0x4E, 0x5E, 0x4E, 0x75, 0x8A, 0x41, 0x64, 0x00, 0x4E, 0x56, 0xFF, 0xFA, 0x01, 0x08,
+                                               0x2E, 0x2E, 0x00, 0xB6, 0xD0, 0x68, 0x3E, 0x80, 0x2F, 0x0C, 0xA9, 0xFE, 0x64, 0x53, 0x69, 0x7A };
+
     private static string Hex(byte[] b) { return "<" + BitConverter.ToString(b).Replace("-", "") + ">"; }
 
     [Fact]
     public void Rc4EncryptedPdfWithAnEmptyUserPasswordOpens()
     {
         // standard security handler, revision 2 (40-bit RC4), owner password "owner"
-        byte[] pad = { 0x28, 0xBF, 0x4E, 0x5E, 0x4E, 0x75, 0x8A, 0x41, 0x64, 0x00, 0x4E, 0x56, 0xFF, 0xFA, 0x01, 0x08,
-                       0x2E, 0x2E, 0x00, 0xB6, 0xD0, 0x68, 0x3E, 0x80, 0x2F, 0x0C, 0xA9, 0xFE, 0x64, 0x53, 0x69, 0x7A };
+        byte[] pad = Padding;
         byte[] id = Md5(new byte[] { 1, 2, 3 });
         byte[] o = Rc4(Md5(PdfTestFile.Latin1("owner").Concat(pad).Take(32).ToArray()).Take(5).ToArray(), pad);
         byte[] key = Md5(pad, o, BitConverter.GetBytes(-4), id).Take(5).ToArray();
@@ -138,6 +140,39 @@ public class PdfTests
         List<ChpPdfParser.imageShortMetrics> sizes;
         ChpPdfParser parser = Open(path, out sizes);
         Assert.Single(parser.pages.Single().imagesList);
+        string prefix = Path.Combine(Path.GetDirectoryName(path), "im_");
+        parser.ImageExtract(prefix, new List<int> { 1 });
+        parser.PdfClose();
+        Assert.Equal(jpeg, File.ReadAllBytes(prefix + "001.jpg"));
+    }
+
+    [Fact]
+    public void AesEncryptedPdfWhoseDictionaryGivesNoLengthOpens()
+    {
+        // revision 4 with the AESV2 crypt filter, no /Length (a 128-bit key), owner password "owner", empty user password
+        byte[] id = Md5(new byte[] { 4, 5, 6 }), hash = Md5(PdfTestFile.Latin1("owner").Concat(Padding).Take(32).ToArray()), o = Padding;
+        for (int k = 0; k < 50; k++) { hash = Md5(hash); }
+        for (int i = 0; i < 20; i++) { o = Rc4(hash.Select(b => (byte)(b ^ i)).ToArray(), o); }
+        byte[] key = Md5(Padding, o, BitConverter.GetBytes(-4), id), u = Md5(Padding, id);
+        for (int k = 0; k < 50; k++) { key = Md5(key); }
+        for (int i = 0; i < 20; i++) { u = Rc4(key.Select(b => (byte)(b ^ i)).ToArray(), u); }
+        byte[] jpeg = PdfTestFile.Jpeg(16, 8);
+        PdfTestFile pdf = OnePage("<< /Type /XObject /Subtype /Image /Width 16 /Height 8 /ColorSpace /DeviceRGB /BitsPerComponent 8 /Filter /DCTDecode >>", jpeg,
+            (n, data) =>
+            {
+                using (Aes aes = Aes.Create())
+                {
+                    aes.Key = Md5(key, new byte[] { (byte)n, 0, 0, 0, 0 }, PdfTestFile.Latin1("sAlT"));
+                    return aes.IV.Concat(aes.CreateEncryptor().TransformFinalBlock(data, 0, data.Length)).ToArray();
+                }
+            });
+        int encrypt = pdf.Add("<< /Filter /Standard /V 4 /R 4 /CF << /StdCF << /CFM /AESV2 /AuthEvent /DocOpen >> >> /StmF /StdCF /StrF /StdCF /O "
+            + Hex(o) + " /U " + Hex(u.Concat(new byte[16]).ToArray()) + " /P -4 >>");
+        string path = Temp("aes.pdf");
+        pdf.Save(path, "/Root 1 0 R /Encrypt " + encrypt + " 0 R /ID [" + Hex(id) + Hex(id) + "]", false);
+
+        List<ChpPdfParser.imageShortMetrics> sizes;
+        ChpPdfParser parser = Open(path, out sizes);
         string prefix = Path.Combine(Path.GetDirectoryName(path), "im_");
         parser.ImageExtract(prefix, new List<int> { 1 });
         parser.PdfClose();

@@ -322,7 +322,7 @@ namespace PriviRia
 
                             // Only the first 16 bytes are compared for R 3 and 4; all 32 are
                             // compared for R 2.
-                            if (!(RaltafenPdfParser.ByteArrayCompare(uValue, userPad, rValue == STANDARD_ENCRYPTION_128 || rValue == 4 ?
+                            if (!(RaltafenPdfParser.ByteArrayCompare(uValue, userKey, rValue == STANDARD_ENCRYPTION_128 || rValue == 4 ?
                                 16 : VALIDATION_SALT_OFFSET)))
                             {
                                 // Second attempt: the supplied password as user password. Both
@@ -560,7 +560,7 @@ namespace PriviRia
         }
 
         /// <summary>
-        /// Depends on revision, so SetCryptoMode must run first. R 3 and 4 re-hash Length/8 bytes
+        /// Depends on revision, so SetCryptoMode must run first. R 3 and 4 re-hash keyLength/8 bytes
         /// 50 times and apply 20 RC4 passes with the key XOR 0..19; R 2 makes one pass with 5 hash
         /// bytes.
         /// </summary>
@@ -576,7 +576,7 @@ namespace PriviRia
 
             if (revision == 3 || revision == 4)
             {
-                byte[] mkey = new byte[lengthValue / 8];
+                byte[] mkey = new byte[keyLength / 8];
 
                 // only use for the input as many bit as the key consists of
                 for (int k = 0; k < 50; ++k)
@@ -616,10 +616,10 @@ namespace PriviRia
 
             this.permissions = permissions;
 
-            // 0 is replaced here for good, so mkey becomes 5 bytes; Length 128 gives 16.
+            // 0 is replaced here for good; mkey takes keyLength / 8 bytes, so 128 bits gives 16.
             if (lengthValue == 0)
                 lengthValue = KEY_SALT_OFFSET;
-            mkey = new byte[lengthValue / 8];
+            mkey = new byte[keyLength / 8];
 
             // init md5 object
             thisMd5.Reset();
