@@ -113,7 +113,7 @@ namespace PriviRia
         public static string currentOriginText = "";
         public static int currentOriginCode = -1;
         public static int extractedCount = 0;
-        private static bool threadLock = false;
+        private static readonly object threadLock = new object();
 
         public static List<traceItem> stack = null;
 
@@ -126,10 +126,8 @@ namespace PriviRia
 
             // pushCount only ever grows and is stored in each traceItem as a sequence number; Pop
             // never lowers it.
+            System.Threading.Monitor.Enter(threadLock);
             pushCount++;
-
-            while (threadLock);
-            threadLock = true;
 
             if (stack == null)
                 stack = new List<traceItem>();
@@ -139,7 +137,7 @@ namespace PriviRia
             currentOriginCode = code;
 
 
-            threadLock = false;
+            System.Threading.Monitor.Exit(threadLock);
         }
 
         public static void Pop()
@@ -148,8 +146,7 @@ namespace PriviRia
             if (DebugLevel < 1)
                 return;
 
-            while (threadLock);
-            threadLock = true;
+            System.Threading.Monitor.Enter(threadLock);
 
             // Pop resets the origin to "<root>" with code 0 rather than to the enclosing Push, so
             // entries added before the next Push carry that origin.
@@ -177,7 +174,7 @@ namespace PriviRia
 
             if (!popped)
                 Console.WriteLine("Illegal Pop");
-            threadLock = false;
+            System.Threading.Monitor.Exit(threadLock);
         }
 
         public static bool cancelProcess = false;
