@@ -260,7 +260,7 @@ namespace PriviRia
                     streamMetrics.filters.Clear();
 
                     string filter = this.SolveForStringValue("Filter", ref RaltafenPdfParser.pdfObjects);
-                    if (filter.Length > 0)
+                    if (filter != null && filter.Length > 0)
                     {
                         if (filter.StartsWith("["))
                         { streamMetrics.filters.AddRange(RaltafenPdfParser.String_GetStringArray(filter)); }
@@ -282,7 +282,7 @@ namespace PriviRia
                     }
 
                     filter = this.SolveForStringValue("DecodeParms", ref RaltafenPdfParser.pdfObjects);
-                    if (filter.Length > 0)
+                    if (filter != null && filter.Length > 0)
                     {
                         RaltafenPDFObject pdo = new RaltafenPDFObject();
                         pdo.rawData = filter;
