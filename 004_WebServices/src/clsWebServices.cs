@@ -1,5 +1,6 @@
 using Renci.SshNet;
 using Renci.SshNet.Sftp;
+using Renci.SshNet.Common;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -33,6 +34,18 @@ namespace WebServices
         private void OneMessage(string type, string newMessage)
         {
             Message?.Invoke(type, newMessage);
+        }
+
+        private void CheckHostKey(object sender, HostKeyEventArgs e)
+        {
+            string received = BitConverter.ToString(e.FingerPrint);
+            string known = (string)Registry.GetValue(ROOTREGISTER, "sftpHostKey_" + ftpHost, "");
+            if (String.IsNullOrEmpty(known))
+            {
+                Registry.SetValue(ROOTREGISTER, "sftpHostKey_" + ftpHost, received);
+                known = received;
+            }
+            e.CanTrust = known == received;
         }
 
         /// <summary>
@@ -143,6 +156,7 @@ namespace WebServices
                 {
                     try
                     {
+                        client.HostKeyReceived += CheckHostKey;
                         client.Connect();
                         using (var fileStream = new FileStream(fileInfo.FullName, FileMode.Create))
                         {
@@ -190,6 +204,7 @@ namespace WebServices
                 {
                     try
                     {
+                        client.HostKeyReceived += CheckHostKey;
                         client.Connect();
 
                         // Transfert du fichier
@@ -245,6 +260,7 @@ namespace WebServices
                 {
                     try
                     {
+                        client.HostKeyReceived += CheckHostKey;
                         client.Connect();
 
                         foreach (var file in client.ListDirectory(@clsCryptoGraphy.StringDecode(sFtpLocation, clsCryptoGraphy.hexkey3, clsCryptoGraphy.hexkey4)))
