@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' Les installations du programme que la liste de désinstallation du système connaît
-''' (Software\Microsoft\Windows\CurrentVersion\Uninstall, machine puis utilisateur) : frmMain.5.vb
+''' (Software\Microsoft\Windows\CurrentVersion\Uninstall, machine puis utilisateur) : frmMain.TimerHistograms.vb
 ''' propose de retirer celles qui sont plus anciennes que la version en cours.
 ''' </summary>
 Public Class PreviousesVersionsCheck

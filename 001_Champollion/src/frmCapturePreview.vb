@@ -1,4 +1,4 @@
-''' <summary>La dernière capture d'écran de frmScreenCapture (et l'encre que frmMain.9.vb y recolore).</summary>
+''' <summary>La dernière capture d'écran de frmScreenCapture (et l'encre que frmMain.InkMap.vb y recolore).</summary>
 Public Class frmCapturePreview
 
     Private Sub frmCapturePreview_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged

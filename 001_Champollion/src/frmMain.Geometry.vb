@@ -59,7 +59,7 @@ Partial Public Class frmMain
         GeometryStepShow(tmpFile, markers)
     End Sub
 
-    ' Les rotations (frmMain.10.vb) écrivent leurs tampons à la suite : ce sont des étapes aussi
+    ' Les rotations (frmMain.FieldsRotation.vb) écrivent leurs tampons à la suite : ce sont des étapes aussi
     Private Sub GeometryStepsSync()
         If geometrySteps.Count = 0 OrElse geometrySteps(geometryStepIndex) = bufferNumber Then Exit Sub
         Dim current As Integer = geometrySteps(geometryStepIndex)

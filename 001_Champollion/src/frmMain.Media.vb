@@ -293,7 +293,7 @@ Partial Public Class frmMain
         If Not frmZoom.Visible And mnuZoomGlassLock.Checked Then mnuZoomGlassLock_Click(mnuZoomGlassLock, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Verrouillée, la loupe garde la vue qu'elle montre quand le pointeur bouge (frmMain.3.vb).</summary>
+    ''' <summary>Verrouillée, la loupe garde la vue qu'elle montre quand le pointeur bouge (frmMain.PanelMouse.vb).</summary>
     Private Sub mnuZoomGlassLock_Click(sender As Object, e As EventArgs) Handles mnuZoomGlassLock.Click
         mnuZoomGlassLock.Checked = Not mnuZoomGlassLock.Checked
         mnuZoomGlassLock.Text = If(mnuZoomGlassLock.Checked, apiMessages_2105, apiMessages_2103)

@@ -9,7 +9,7 @@ Public Class frmMediaList
 
     Public Event LoadMedia(fileName As String)
     Public Event LoadText(fileName As String)
-    ''' <summary>The files of a folder were changed from this list: frmMain.12.vb rebuilds its media list.</summary>
+    ''' <summary>The files of a folder were changed from this list: frmMain.ProjectImport.vb rebuilds its media list.</summary>
     Public Event ModifiedDirectory(directoryName As String)
 
     Private mediaShown() As mediaItem

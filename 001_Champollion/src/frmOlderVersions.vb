@@ -1,7 +1,7 @@
 Imports ChpExt.ChpExtUtils
 
 ''' <summary>
-''' Offers to remove the older installs that frmMain.5.vb lists in lstOlderVersions, each an itemTag
+''' Offers to remove the older installs that frmMain.TimerHistograms.vb lists in lstOlderVersions, each an itemTag
 ''' whose tag is the install's uninstall command; the checked ones are removed.
 ''' </summary>
 Public Class frmOlderVersions

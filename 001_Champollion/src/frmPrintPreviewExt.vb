@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' Aperçu avant impression de frmMain (frmMain.9.vb, mnuPrintPreview_Click) : SetPrintDocument donne
+''' Aperçu avant impression de frmMain (frmMain.InkMap.vb, mnuPrintPreview_Click) : SetPrintDocument donne
 ''' le document et ses options d'impression, GetFlags rend les options que l'utilisateur a gardées.
 ''' </summary>
 Public Class frmPrintPreviewExt

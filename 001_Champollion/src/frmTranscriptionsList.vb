@@ -1,5 +1,5 @@
 ''' <summary>
-''' Choix d'une transcription parmi celles que les repères d'une image lient (frmMain.6.vb,
+''' Choix d'une transcription parmi celles que les repères d'une image lient (frmMain.MediaFiles.vb,
 ''' advancedMediaList_LoadText) : ListClear, ListAdd, ShowDialog, puis answer et selectedFile.
 ''' </summary>
 Public Class frmTranscriptionsList

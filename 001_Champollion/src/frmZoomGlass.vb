@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 
 ''' <summary>
 ''' La loupe : une fenêtre qui montre, agrandie, la partie de l'image autour du pointeur. frmMain
-''' (frmMain.3.vb, pnlMain_MouseHovered) cache son panneau à chaque mouvement puis le redessine.
+''' (frmMain.PanelMouse.vb, pnlMain_MouseHovered) cache son panneau à chaque mouvement puis le redessine.
 ''' </summary>
 Public Class frmZoomGlass
 

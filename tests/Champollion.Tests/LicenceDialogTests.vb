@@ -241,7 +241,7 @@ Partial Public Class LicenceTests
         End Try
     End Sub
 
-    ' An older install that frmOlderVersions removes (listed as frmMain.5.vb lists it) was replaced by this version: the
+    ' An older install that frmOlderVersions removes (listed as frmMain.TimerHistograms.vb lists it) was replaced by this version: the
     ' main window's timer then mails the upgrade report, which names it.
     <UIFact>
     Public Sub AnOlderVersionRemovedIsReportedAsTheUpgradesLastVersion()

@@ -71,7 +71,7 @@ Public Class W1FormTests
             Assert.Equal({"0.9." & id, "0.8." & id}, found.Select(Function(a) a.version))
             Assert.Equal({"touch " & removed, "@"}, found.Select(Function(a) a.unInstallString))
 
-            ' As frmMain.5.vb fills the list, then the user asks for the removal.
+            ' As frmMain.TimerHistograms.vb fills the list, then the user asks for the removal.
             Using olderVersions As New frmOlderVersions
                 For Each installed In found
                     If installed.unInstallString <> "@" Then olderVersions.lstOlderVersions.Items.Add(New itemTag("Version " & installed.version, installed.unInstallString), True)
@@ -100,7 +100,7 @@ Public Class W1FormTests
                                                drawnPages += 1
                                                e.HasMorePages = drawnPages Mod 3 <> 0
                                            End Sub
-            ' As frmMain.9.vb previews a transcription.
+            ' As frmMain.InkMap.vb previews a transcription.
             preview.SetPrintDocument(document, 233)
             preview.Show()
             Application.DoEvents()
@@ -178,7 +178,7 @@ Public Class W1FormTests
         Using list As New frmMediaList
             AddHandler list.LoadMedia, Sub(fileName) loaded.Add(fileName)
             AddHandler list.LoadText, Sub(fileName) texts.Add(fileName)
-            ' As frmMain.6.vb opens the list on its current media, a.png.
+            ' As frmMain.MediaFiles.vb opens the list on its current media, a.png.
             lastLoadedMedia = mediaList(0).filePath
             list.Show()
             list.SetMediaList(mediaList, False, True)
