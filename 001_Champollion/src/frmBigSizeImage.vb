@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Avertissement avant le chargement d'une image de grande taille : la charger quand même, en copie
-''' réduite ou en partie (rdLoad…), et s'en souvenir (chkRemember). frmIncidentReport.4.vb ne fait
-''' que l'inscrire pour l'habillage.
+''' réduite ou en partie (rdLoad…), et s'en souvenir (chkRemember).
+''' frmIncidentReport.SkinColors.vb ne fait que l'inscrire pour l'habillage.
 ''' </summary>
 Public Class frmBigSizeImage
 

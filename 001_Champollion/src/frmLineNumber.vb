@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Numérotation rapide des lignes : le premier numéro de ligne (numFirstLine), validé par OK.
-''' frmIncidentReport.4.vb ne fait que l'inscrire pour l'habillage.
+''' frmIncidentReport.SkinColors.vb ne fait que l'inscrire pour l'habillage.
 ''' </summary>
 Public Class frmLineNumber
 

@@ -2,7 +2,8 @@ Imports System.Drawing.Drawing2D
 
 ''' <summary>
 ''' Données et types partagés par les fenêtres : marqueurs, liste des médias, fichiers récents,
-''' informations de document. Les fonctions sont dans modMain.2.vb et modMain.3.vb.
+''' informations de document. Les fonctions sont dans modMain.MediaTextDates.vb et
+''' modMain.PathsAndMarkers.vb.
 ''' </summary>
 Partial Public Module modMain
 
