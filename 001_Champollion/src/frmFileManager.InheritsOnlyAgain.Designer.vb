@@ -1,4 +1,0 @@
-Partial Class frmFileManager
-    Inherits System.Windows.Forms.Form
-
-End Class

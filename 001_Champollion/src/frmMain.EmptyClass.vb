@@ -1,7 +1,0 @@
-Option Explicit On
-Option Strict On
-
-Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Public Class usrImageSettings
-    Inherits System.Windows.Forms.UserControl
-
-End Class
