@@ -394,7 +394,7 @@ Partial Class frmFileManager
         Me.chkToUpperCase.Location = New System.Drawing.Point(329, 29)
         Me.chkToUpperCase.Name = "chkToUpperCase"
         Me.chkToUpperCase.Size = New System.Drawing.Size(147, 17)
-        Me.chkToUpperCase.TabIndex = RENAME_COULDNOTREMOVE
+        Me.chkToUpperCase.TabIndex = 32
         Me.chkToUpperCase.Text = "Mettre tout en majuscules"
         Me.chkToUpperCase.UseVisualStyleBackColor = True
         '
@@ -477,7 +477,7 @@ Partial Class frmFileManager
         Me.cmbReplaceFillWith.MaxLength = 1
         Me.cmbReplaceFillWith.Name = "cmbReplaceFillWith"
         Me.cmbReplaceFillWith.Size = New System.Drawing.Size(81, 21)
-        Me.cmbReplaceFillWith.TabIndex = RENAME_COULDNOTREPLACE
+        Me.cmbReplaceFillWith.TabIndex = 64
         Me.cmbReplaceFillWith.Visible = False
         '
         'txtInsertFrom
@@ -735,7 +735,7 @@ Partial Class frmFileManager
         Me.rdKeepLength.Checked = True
         Me.rdKeepLength.Location = New System.Drawing.Point(13, 6)
         Me.rdKeepLength.Name = "rdKeepLength"
-        Me.rdKeepLength.Size = New System.Drawing.Size(RENAME_COULDNOTINSERT, 17)
+        Me.rdKeepLength.Size = New System.Drawing.Size(128, 17)
         Me.rdKeepLength.TabIndex = 38
         Me.rdKeepLength.TabStop = True
         Me.rdKeepLength.Text = "Conserver la longueur"
@@ -803,7 +803,7 @@ Partial Class frmFileManager
         Me.btnRenamePreview.Location = New System.Drawing.Point(423, 104)
         Me.btnRenamePreview.Name = "btnRenamePreview"
         Me.btnRenamePreview.Size = New System.Drawing.Size(75, 23)
-        Me.btnRenamePreview.TabIndex = RENAME_COULDNOTREMOVE
+        Me.btnRenamePreview.TabIndex = 32
         Me.btnRenamePreview.Text = "Prévisualiser"
         Me.btnRenamePreview.UseVisualStyleBackColor = True
         '
@@ -943,7 +943,7 @@ Partial Class frmFileManager
         Me.rdFileRename.AutoSize = True
         Me.rdFileRename.Location = New System.Drawing.Point(3, 57)
         Me.rdFileRename.Name = "rdFileRename"
-        Me.rdFileRename.Size = New System.Drawing.Size(RENAME_COULDNOTINSERT, 17)
+        Me.rdFileRename.Size = New System.Drawing.Size(128, 17)
         Me.rdFileRename.TabIndex = 22
         Me.rdFileRename.Text = "Renommer les images"
         Me.rdFileRename.UseVisualStyleBackColor = True
@@ -1061,7 +1061,7 @@ Partial Class frmFileManager
         Me.btnHelp.Location = New System.Drawing.Point(218, 538)
         Me.btnHelp.Name = "btnHelp"
         Me.btnHelp.Size = New System.Drawing.Size(56, 56)
-        Me.btnHelp.TabIndex = RENAME_COULDNOTREMOVE
+        Me.btnHelp.TabIndex = 32
         Me.btnHelp.UseVisualStyleBackColor = True
         Me.btnHelp.Visible = False
         '
@@ -1131,7 +1131,7 @@ Partial Class frmFileManager
         Me.lblConflictStatus.Location = New System.Drawing.Point(55, 567)
         Me.lblConflictStatus.Name = "lblConflictStatus"
         Me.lblConflictStatus.Size = New System.Drawing.Size(0, 13)
-        Me.lblConflictStatus.TabIndex = RENAME_COULDNOTREMOVE
+        Me.lblConflictStatus.TabIndex = 32
         '
         'lblFileCount
         '

@@ -780,7 +780,7 @@ Partial Public Class frmGraphPick
         Dim uc As Color
         Dim str As String
         Console.WriteLine("------------------------------------------------")
-        ChronoStart(INPUT_INDEXSIZE)
+        ChronoStart(10)
 
         str = ""
         str &= "image.width=" & gExtract.image.Width.ToString & vbCrLf
@@ -795,18 +795,18 @@ Partial Public Class frmGraphPick
             Next
         Next
         str &= "-1" & vbCrLf
-        ChronoStop(INPUT_INDEXSIZE)
-        ChronoStart(INPUT_INDEXSIZE)
+        ChronoStop(10)
+        ChronoStart(10)
         str &= "inkworksource.width=" & Me.gExtract.inkSource.width.ToString & vbCrLf
         str &= "inkworksource.height=" & Me.gExtract.inkSource.height.ToString & vbCrLf
         str &= "inkworksource.pixels=" & Me.gExtract.inkSource.serializedPixels & vbCrLf
-        ChronoStop(INPUT_INDEXSIZE)
-        ChronoStart(INPUT_INDEXSIZE)
+        ChronoStop(10)
+        ChronoStart(10)
         str &= "inkworkspace.width=" & Me.gExtract.inkWorkSpace.width.ToString & vbCrLf
         str &= "inkworkspace.height=" & Me.gExtract.inkWorkSpace.height.ToString & vbCrLf
         str &= "inkworkspace.pixels=" & Me.gExtract.inkWorkSpace.serializedPixels
-        ChronoStop(INPUT_INDEXSIZE)
-        ChronoStart(INPUT_INDEXSIZE)
+        ChronoStop(10)
+        ChronoStart(10)
         str &= "offset.x=" & Me.gExtract.offset.X.ToString & vbCrLf
         str &= "offset.y=" & Me.gExtract.offset.Y.ToString & vbCrLf
 
@@ -868,7 +868,7 @@ Partial Public Class frmGraphPick
                 str &= "-1" & vbCrLf
             Next uStroke
         End If
-        ChronoStop(INPUT_INDEXSIZE)
+        ChronoStop(10)
 
     End Sub
 

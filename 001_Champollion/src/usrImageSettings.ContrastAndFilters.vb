@@ -514,11 +514,11 @@ Partial Public Class usrImageSettings
         Select Case cmbFilterChoice.SelectedIndex
             Case 0
                 eSlFilterRadius.minimum = 3
-                eSlFilterRadius.maximum = CMD_CHKCHROMASCALESYMETRIZE
+                eSlFilterRadius.maximum = 15
                 eSlFilterSelectivity.Visible = False
             Case 1 'Blurring
                 eSlFilterRadius.minimum = 3
-                eSlFilterRadius.maximum = CMD_CHKFILTERADVANCED
+                eSlFilterRadius.maximum = 25
                 eSlFilterSelectivity.minimum = 1
                 eSlFilterSelectivity.maximum = 50
             Case 2, 3, 4

@@ -278,7 +278,7 @@ Partial Class usrImageSettings
         Me.btnHelp20.Location = New System.Drawing.Point(9, 289)
         Me.btnHelp20.Name = "btnHelp20"
         Me.btnHelp20.Size = New System.Drawing.Size(62, 63)
-        Me.btnHelp20.TabIndex = CMD_ESLFILTERRADIUS
+        Me.btnHelp20.TabIndex = 28
         Me.btnHelp20.UseVisualStyleBackColor = False
         Me.btnHelp20.Visible = False
         '
@@ -297,7 +297,7 @@ Partial Class usrImageSettings
         Me.lblLight.Location = New System.Drawing.Point(230, 201)
         Me.lblLight.Name = "lblLight"
         Me.lblLight.Size = New System.Drawing.Size(25, 13)
-        Me.lblLight.TabIndex = CMD_ESLEFFECTRATIO
+        Me.lblLight.TabIndex = 26
         Me.lblLight.Text = "Clair"
         '
         'lblLightNeutral
@@ -307,7 +307,7 @@ Partial Class usrImageSettings
         Me.lblLightNeutral.Location = New System.Drawing.Point(114, 201)
         Me.lblLightNeutral.Name = "lblLightNeutral"
         Me.lblLightNeutral.Size = New System.Drawing.Size(39, 13)
-        Me.lblLightNeutral.TabIndex = CMD_CHKFILTERADVANCED
+        Me.lblLightNeutral.TabIndex = 25
         Me.lblLightNeutral.Text = "neutre"
         '
         'trbLumOffset
@@ -413,7 +413,7 @@ Partial Class usrImageSettings
         'lblAutoSet
         '
         Me.lblAutoSet.AutoSize = True
-        Me.lblAutoSet.Location = New System.Drawing.Point(6, CMD_EXTSLINKMIX)
+        Me.lblAutoSet.Location = New System.Drawing.Point(6, 31)
         Me.lblAutoSet.Name = "lblAutoSet"
         Me.lblAutoSet.Size = New System.Drawing.Size(108, 13)
         Me.lblAutoSet.TabIndex = 13
@@ -617,7 +617,7 @@ Partial Class usrImageSettings
         Me.pnRdSelectMode.Location = New System.Drawing.Point(6, 302)
         Me.pnRdSelectMode.Name = "pnRdSelectMode"
         Me.pnRdSelectMode.Size = New System.Drawing.Size(169, 44)
-        Me.pnRdSelectMode.TabIndex = CMD_CHKFILTERADVANCED
+        Me.pnRdSelectMode.TabIndex = 25
         '
         'rdShadeEnlightByGray
         '
@@ -787,7 +787,7 @@ Partial Class usrImageSettings
         Me.pctPeriodicScale.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pctPeriodicScale.Location = New System.Drawing.Point(1, 218)
         Me.pctPeriodicScale.Name = "pctPeriodicScale"
-        Me.pctPeriodicScale.Size = New System.Drawing.Size(256, CMD_CHKAUTOLUMBYZONE)
+        Me.pctPeriodicScale.Size = New System.Drawing.Size(256, 33)
         Me.pctPeriodicScale.TabIndex = 10
         Me.pctPeriodicScale.TabStop = False
         Me.pctPeriodicScale.Visible = False
@@ -1252,7 +1252,7 @@ Partial Class usrImageSettings
         'chkFilterApply
         '
         Me.chkFilterApply.AutoSize = True
-        Me.chkFilterApply.Location = New System.Drawing.Point(6, CMD_EXTSLINKMIX)
+        Me.chkFilterApply.Location = New System.Drawing.Point(6, 31)
         Me.chkFilterApply.Name = "chkFilterApply"
         Me.chkFilterApply.Size = New System.Drawing.Size(130, 17)
         Me.chkFilterApply.TabIndex = 1
@@ -1429,7 +1429,7 @@ Partial Class usrImageSettings
         Me.pnlInkFull.Controls.Add(Me.eslInkBorder_Ext)
         Me.pnlInkFull.Controls.Add(Me.lblPaperColor_Ext)
         Me.pnlInkFull.Controls.Add(Me.eslPaperRatio)
-        Me.pnlInkFull.Location = New System.Drawing.Point(6, CMD_CHKFILTERADVANCED)
+        Me.pnlInkFull.Location = New System.Drawing.Point(6, 25)
         Me.pnlInkFull.Name = "pnlInkFull"
         Me.pnlInkFull.Size = New System.Drawing.Size(258, 292)
         Me.pnlInkFull.TabIndex = 22
@@ -1726,7 +1726,7 @@ Partial Class usrImageSettings
         Me.lblTitleInkBoundary.AutoSize = True
         Me.lblTitleInkBoundary.Location = New System.Drawing.Point(6, 48)
         Me.lblTitleInkBoundary.Name = "lblTitleInkBoundary"
-        Me.lblTitleInkBoundary.Size = New System.Drawing.Size(GEO_REDO, 13)
+        Me.lblTitleInkBoundary.Size = New System.Drawing.Size(64, 13)
         Me.lblTitleInkBoundary.TabIndex = 0
         Me.lblTitleInkBoundary.Text = "Limite encre"
         '
@@ -1961,7 +1961,7 @@ Partial Class usrImageSettings
         Me.btnHelp27.Location = New System.Drawing.Point(6, 438)
         Me.btnHelp27.Name = "btnHelp27"
         Me.btnHelp27.Size = New System.Drawing.Size(62, 63)
-        Me.btnHelp27.TabIndex = CMD_EXTSLAUTOLUM
+        Me.btnHelp27.TabIndex = 35
         Me.btnHelp27.UseVisualStyleBackColor = False
         Me.btnHelp27.Visible = False
         '
@@ -1971,7 +1971,7 @@ Partial Class usrImageSettings
         Me.chkGridRows.Location = New System.Drawing.Point(99, 323)
         Me.chkGridRows.Name = "chkGridRows"
         Me.chkGridRows.Size = New System.Drawing.Size(115, 17)
-        Me.chkGridRows.TabIndex = CMD_CHKAUTOCTRBYZONE
+        Me.chkGridRows.TabIndex = 34
         Me.chkGridRows.Text = "Lignes et colonnes"
         Me.chkGridRows.UseVisualStyleBackColor = True
         '
@@ -1995,7 +1995,7 @@ Partial Class usrImageSettings
         Me.btnGeometryRedo.Location = New System.Drawing.Point(68, 376)
         Me.btnGeometryRedo.Name = "btnGeometryRedo"
         Me.btnGeometryRedo.Size = New System.Drawing.Size(56, 56)
-        Me.btnGeometryRedo.TabIndex = CMD_EXTSLINKMIX
+        Me.btnGeometryRedo.TabIndex = 31
         Me.btnGeometryRedo.UseVisualStyleBackColor = False
         Me.btnGeometryRedo.Visible = False
         '
@@ -2005,7 +2005,7 @@ Partial Class usrImageSettings
         Me.chkGeometryDisplayMarkers.Location = New System.Drawing.Point(78, 28)
         Me.chkGeometryDisplayMarkers.Name = "chkGeometryDisplayMarkers"
         Me.chkGeometryDisplayMarkers.Size = New System.Drawing.Size(116, 17)
-        Me.chkGeometryDisplayMarkers.TabIndex = CMD_RDINKSIMPLE
+        Me.chkGeometryDisplayMarkers.TabIndex = 30
         Me.chkGeometryDisplayMarkers.Text = "Afficher les repères"
         Me.chkGeometryDisplayMarkers.UseVisualStyleBackColor = True
         Me.chkGeometryDisplayMarkers.Visible = False
@@ -2027,7 +2027,7 @@ Partial Class usrImageSettings
         Me.btnRotateRight.Location = New System.Drawing.Point(201, 139)
         Me.btnRotateRight.Name = "btnRotateRight"
         Me.btnRotateRight.Size = New System.Drawing.Size(56, 56)
-        Me.btnRotateRight.TabIndex = CMD_ESLFILTERRADIUS
+        Me.btnRotateRight.TabIndex = 28
         Me.btnRotateRight.UseVisualStyleBackColor = False
         '
         'chkGeometryPreview
@@ -2036,7 +2036,7 @@ Partial Class usrImageSettings
         Me.chkGeometryPreview.Location = New System.Drawing.Point(78, 6)
         Me.chkGeometryPreview.Name = "chkGeometryPreview"
         Me.chkGeometryPreview.Size = New System.Drawing.Size(85, 17)
-        Me.chkGeometryPreview.TabIndex = CMD_ESLEFFECTRATIO
+        Me.chkGeometryPreview.TabIndex = 26
         Me.chkGeometryPreview.Text = "Prévisualiser"
         Me.chkGeometryPreview.UseVisualStyleBackColor = True
         '
@@ -2046,7 +2046,7 @@ Partial Class usrImageSettings
         Me.lblDestinationSize.Location = New System.Drawing.Point(78, 303)
         Me.lblDestinationSize.Name = "lblDestinationSize"
         Me.lblDestinationSize.Size = New System.Drawing.Size(18, 13)
-        Me.lblDestinationSize.TabIndex = CMD_CHKFILTERADVANCED
+        Me.lblDestinationSize.TabIndex = 25
         Me.lblDestinationSize.Text = " x "
         '
         'lblSourceSize
@@ -2184,7 +2184,7 @@ Partial Class usrImageSettings
         Me.eslGrid.ResetValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.eslGrid.Size = New System.Drawing.Size(251, 42)
         Me.eslGrid.smallChange = 5
-        Me.eslGrid.TabIndex = CMD_CHKAUTOLUMBYZONE
+        Me.eslGrid.TabIndex = 33
         Me.eslGrid.tickFrequency = 10
         Me.eslGrid.tickStyle = System.Windows.Forms.TickStyle.TopLeft
         Me.eslGrid.value = New Decimal(New Integer() {0, 0, 0, 0})

@@ -44,7 +44,7 @@ Partial Public Class usrImageSettings
         If rdInkSimple.Checked Then
             pnlInkFull.Visible = False
         Else
-            pnlInkFull.Location = New Point(3, CMD_ESLFILTERSELECTIVITY)
+            pnlInkFull.Location = New Point(3, 29)
             pnlInkFull.Visible = True
         End If
         ' This check comes after the layout change on purpose, so a silent update still shows the
