@@ -38,7 +38,7 @@ Partial Public Module modMain
         pdfExportProcess = 1
     End Enum
 
-    ''' <summary>Mode of frmContrastLawList (usrImageSettings sets the same values as 0 to 3).</summary>
+    ''' <summary>Mode of frmContrastLawList.</summary>
     Public Enum SaveLoadMode
         SaveAs = 0
         LoadMode = 1

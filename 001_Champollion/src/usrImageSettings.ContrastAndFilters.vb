@@ -47,7 +47,7 @@ Partial Public Class usrImageSettings
         pnlContrast.Visible = chkAdvancedContrast.Checked
 
         ' In VB True converts to -1, so negating it sends 1 when checked and 0 when not.
-        RaiseEvent contrastCommand(1, -chkAdvancedContrast.Checked)
+        RaiseEvent contrastCommand(CTR_ADVANCEDSETTINGS, -chkAdvancedContrast.Checked)
 
     End Sub
 
@@ -60,7 +60,7 @@ Partial Public Class usrImageSettings
             ExtSlBandWidth.Visible = False
         End If
 
-        If Not noEvent Then RaiseEvent settingsAreModified(1, cmbCtrSingleLaw.SelectedIndex)
+        If Not noEvent Then RaiseEvent settingsAreModified(CMD_CMBCTRSINGLELAW, cmbCtrSingleLaw.SelectedIndex)
 
     End Sub
 
@@ -84,14 +84,14 @@ Partial Public Class usrImageSettings
         End If
 
         ' Same sign trick: 1 when steps mode is checked, 0 otherwise.
-        If Not noEvent Then RaiseEvent settingsAreModified(2, -rdContrastBySteps.Checked)
+        If Not noEvent Then RaiseEvent settingsAreModified(CMD_RDCONTRASTBYSTEPS, -rdContrastBySteps.Checked)
 
     End Sub
 
     Private Sub cmbStepsShape_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbStepsShape.SelectedIndexChanged
         If passiveMode Then Exit Sub
         If noEvent Then Exit Sub
-        RaiseEvent settingsAreModified(3, cmbStepsShape.SelectedIndex)
+        RaiseEvent settingsAreModified(CMD_CMBSTEPSSHAPE, cmbStepsShape.SelectedIndex)
     End Sub
 
     Private Sub btnAutoExposure_Essential_Click(sender As System.Object, e As System.EventArgs) Handles btnAutoExposure_Essential.Click
@@ -211,7 +211,7 @@ Partial Public Class usrImageSettings
         ' ignoring user input.
         passiveMode = False
 
-        If Not noEvent Then RaiseEvent settingsAreModified(4, trbCombinedContrast.Value)
+        If Not noEvent Then RaiseEvent settingsAreModified(CMD_TRBCOMBINEDCONTRAST, trbCombinedContrast.Value)
 
     End Sub
 
@@ -246,7 +246,7 @@ Partial Public Class usrImageSettings
 
         passiveMode = False
 
-        If Not noEvent Then RaiseEvent settingsAreModified(5, trbLumOffset.Value)
+        If Not noEvent Then RaiseEvent settingsAreModified(CMD_TRBLUMOFFSET, trbLumOffset.Value)
 
     End Sub
 #End Region
@@ -284,7 +284,7 @@ Partial Public Class usrImageSettings
             eslEffectRatio.value = trbFilter.Value * 2
         End If
 
-        If Not noEvent Then RaiseEvent settingsAreModified(6, trbFilter.Value)
+        If Not noEvent Then RaiseEvent settingsAreModified(CMD_TRBFILTER, trbFilter.Value)
 
     End Sub
 #End Region
@@ -329,7 +329,7 @@ Partial Public Class usrImageSettings
         ' current colour.
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             lblShadeEnlightEnlighColorShow.BackColor = dlgColorDialog.Color
-            If Not noEvent Then RaiseEvent settingsAreModified(7, dlgColorDialog.Color)
+            If Not noEvent Then RaiseEvent settingsAreModified(CMD_LBLSHADEENLIGHTENLIGHTCOLORSHOW, dlgColorDialog.Color)
         End If
     End Sub
 
@@ -341,20 +341,20 @@ Partial Public Class usrImageSettings
             ' Setting BackColor runs the BackColorChanged handler, which in grey mode turns it
             ' grey and raises its own luminosity event before event 8 is raised here.
             lblShadeEnlightSelectedColorShow.BackColor = dlgColorDialog.Color
-            If Not noEvent Then RaiseEvent settingsAreModified(8, dlgColorDialog.Color)
+            If Not noEvent Then RaiseEvent settingsAreModified(CMD_LBLSHADEENLIGHTSELECTEDCOLORSHOW, dlgColorDialog.Color)
         End If
     End Sub
 #End Region
 #Region "basic contrast"
     Private Sub extSlContrastSimple_ValueChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles extSlContrastSimple.ValueChosen
         If passiveMode Then Exit Sub
-        If noEvent = False Then RaiseEvent settingsAreModified(9, extSlContrastSimple.value)
+        If noEvent = False Then RaiseEvent settingsAreModified(CMD_EXTSLCONTRASTSIMPLE, extSlContrastSimple.value)
 
     End Sub
 
     Private Sub ExtSlBandWidth_ValueChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtSlBandWidth.ValueChosen
         If passiveMode Then Exit Sub
-        If noEvent = False Then RaiseEvent settingsAreModified(10, ExtSlBandWidth.value)
+        If noEvent = False Then RaiseEvent settingsAreModified(CMD_EXTSLBANDWIDTH, ExtSlBandWidth.value)
 
     End Sub
 
@@ -409,7 +409,7 @@ Partial Public Class usrImageSettings
         End If
         DisplayChromaScale()
 
-        If noEvent = False Then RaiseEvent settingsAreModified(16, extSlScalePeriod.value)
+        If noEvent = False Then RaiseEvent settingsAreModified(CMD_EXTSCALEPERIOD, extSlScalePeriod.value)
 
     End Sub
 

@@ -63,52 +63,52 @@ Partial Public Class usrImageSettings
     ''' </summary>
     Private Sub chkPreRed_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreRed.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(1)
+        RaiseEvent histoCommand(HST_REDPRE)
     End Sub
 
     Private Sub chkPreGreen_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreGreen.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(2)
+        RaiseEvent histoCommand(HST_GREENPRE)
     End Sub
 
     Private Sub chkPreBlue_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreBlue.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(3)
+        RaiseEvent histoCommand(HST_BLUEPRE)
     End Sub
 
     Private Sub chkPreLog_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreLog.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(5)
+        RaiseEvent histoCommand(HST_LOGPRE)
     End Sub
 
     Private Sub chkPreGrey_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreGray.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(4)
+        RaiseEvent histoCommand(HST_GRAYPRE)
     End Sub
 
     Private Sub chkpostRed_CheckedChanged(sender As Object, e As EventArgs) Handles chkPostRed.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(6)
+        RaiseEvent histoCommand(HST_REDPOST)
     End Sub
 
     Private Sub chkpostGreen_CheckedChanged(sender As Object, e As EventArgs) Handles chkPostGreen.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(7)
+        RaiseEvent histoCommand(HST_GREENPOST)
     End Sub
 
     Private Sub chkpostBlue_CheckedChanged(sender As Object, e As EventArgs) Handles chkPostBlue.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(8)
+        RaiseEvent histoCommand(HST_BLUEPOST)
     End Sub
 
     Private Sub chkpostLog_CheckedChanged(sender As Object, e As EventArgs) Handles chkPostLog.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(10)
+        RaiseEvent histoCommand(HST_LOGPOST)
     End Sub
 
     Private Sub chkpostGrey_CheckedChanged(sender As Object, e As EventArgs) Handles chkPostGray.CheckedChanged
         If passiveMode Then Exit Sub
-        RaiseEvent histoCommand(9)
+        RaiseEvent histoCommand(HST_GRAYPOST)
     End Sub
 #End Region
 
@@ -256,7 +256,7 @@ Partial Public Class usrImageSettings
         'else it becomes "Custom Contrast".
         'In this last case, if any user contrast has been selected before, it is called to provide
         'the name but the curve is not modified
-        frmContrastLawList.Mode = 0
+        frmContrastLawList.Mode = SaveLoadMode.SaveAs
         frmContrastLawList.SetCurrentContrastLaw(localImgProcess)
         frmContrastLawList.GetContrastList()
         frmContrastLawList.ShowDialog()
@@ -264,7 +264,7 @@ Partial Public Class usrImageSettings
 
     Private Sub mnuCtrLoad_Click(sender As Object, e As EventArgs) Handles mnuCtrLoad.Click
         If passiveMode Then Exit Sub
-        frmContrastLawList.Mode = 1
+        frmContrastLawList.Mode = SaveLoadMode.LoadMode
         frmContrastLawList.GetContrastList()
         'this routine returns 0 when an User Contrast task is available
         If frmContrastLawList.SetCurrentContrastLaw(localImgProcess) = 0 Then
@@ -282,14 +282,14 @@ Partial Public Class usrImageSettings
     Private Sub mnuCtrSave_Click(sender As Object, e As EventArgs) Handles mnuCtrSave.Click
         If passiveMode Then Exit Sub
         frmContrastLawList.GetContrastList()
-        frmContrastLawList.Mode = 2
+        frmContrastLawList.Mode = SaveLoadMode.QuickSave
         frmContrastLawList.SetCurrentContrastLaw(localImgProcess)
     End Sub
 
     Private Sub mnuCtrLawManage_Click(sender As Object, e As EventArgs) Handles mnuCtrLawManage.Click
         If passiveMode Then Exit Sub
         frmContrastLawList.GetContrastList()
-        frmContrastLawList.Mode = 3
+        frmContrastLawList.Mode = SaveLoadMode.Manage
         'this routine returns 0 when an User Contrast task is available
         If frmContrastLawList.SetCurrentContrastLaw(localImgProcess) = 0 Then
             frmContrastLawList.ShowDialog()

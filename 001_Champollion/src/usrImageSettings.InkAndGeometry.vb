@@ -313,7 +313,7 @@ Partial Public Class usrImageSettings
     Private Sub chkContrastByZones_CheckedChanged(sender As Object, e As EventArgs) Handles chkContrastByZones.CheckedChanged
         If passiveMode Then Exit Sub
         If noEvent = True Then Exit Sub
-        RaiseEvent settingsAreModified(32, chkContrastByZones.Checked)
+        RaiseEvent settingsAreModified(CMD_CHKCONTRASTBYZONES, chkContrastByZones.Checked)
     End Sub
 
     ''' <summary>
@@ -637,23 +637,23 @@ Partial Public Class usrImageSettings
 
     Private Sub btnTrapeze_Click(sender As System.Object, e As System.EventArgs) Handles btnTrapeze.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(1, 0)
+        RaiseEvent geometryCommand(GEO_BTNTRAPEZE, 0)
     End Sub
 
     Private Sub btnGeometryCancel_Click(sender As Object, e As EventArgs) Handles btnGeometryCancel.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(2, 0)
+        RaiseEvent geometryCommand(GEO_CANCEL, 0)
 
     End Sub
 
     Private Sub btnSymetryH_Click(sender As System.Object, e As System.EventArgs) Handles btnSymetryH.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(3, 0)
+        RaiseEvent geometryCommand(GEO_SYMETRYH, 0)
     End Sub
 
     Private Sub btnSymetryV_Click(sender As System.Object, e As System.EventArgs) Handles btnSymetryV.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(4, 0)
+        RaiseEvent geometryCommand(GEO_SYMETRYV, 0)
     End Sub
 
     ''' <summary>
@@ -661,43 +661,43 @@ Partial Public Class usrImageSettings
     ''' </summary>
     Private Sub btnRotateLeft_Click(sender As System.Object, e As System.EventArgs) Handles btnRotateLeft.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(8, 90)
+        RaiseEvent geometryCommand(GEO_ROTATE, 90)
     End Sub
 
     Private Sub btnRotateRight_Click(sender As System.Object, e As System.EventArgs) Handles btnRotateRight.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(8, -90)
+        RaiseEvent geometryCommand(GEO_ROTATE, -90)
     End Sub
 
     Private Sub eslRotation_ValueChosen(sender As Object, e As EventArgs) Handles eslRotation.ValueChosen
         If passiveMode Then Exit Sub
         ' Coarse and fine rotation are always sent as one sum, so either slider gives the full
         ' angle.
-        RaiseEvent geometryCommand(8, CInt(eslRotation.value + eslFineRotation.value))
+        RaiseEvent geometryCommand(GEO_ROTATE, CInt(eslRotation.value + eslFineRotation.value))
     End Sub
 
     Private Sub eslFineRotation_ValueChosen(sender As Object, e As EventArgs) Handles eslFineRotation.ValueChosen
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(8, CInt(eslRotation.value + eslFineRotation.value))
+        RaiseEvent geometryCommand(GEO_ROTATE, CInt(eslRotation.value + eslFineRotation.value))
     End Sub
 
     Private Sub chkGridRows_CheckedChanged(sender As Object, e As EventArgs) Handles chkGridRows.CheckedChanged
         If passiveMode Then Exit Sub
         ' Packs the grid settings into one number. CInt(True) is -1, so with rows checked and a
         ' grid of 3 this gives 16 - 32 + 192 = 176, and unchecked gives 16 + 192 = 208.
-        RaiseEvent geometryCommand(16, CInt(16 + 32 * CInt(chkGridRows.Checked) + 64 * eslGrid.value))
+        RaiseEvent geometryCommand(GEO_GRID, CInt(16 + 32 * CInt(chkGridRows.Checked) + 64 * eslGrid.value))
     End Sub
 
     Private Sub eslGrid_ValueChosen(sender As Object, e As EventArgs) Handles eslGrid.ValueChosen
         If passiveMode Then Exit Sub
         ' Must use the same packing as chkGridRows_CheckedChanged, or the two controls would send
         ' different values for the same settings.
-        RaiseEvent geometryCommand(16, CInt(16 + 32 * CInt(chkGridRows.Checked) + 64 * eslGrid.value))
+        RaiseEvent geometryCommand(GEO_GRID, CInt(16 + 32 * CInt(chkGridRows.Checked) + 64 * eslGrid.value))
     End Sub
 
     Private Sub btnGeometryUndo_Click(sender As Object, e As EventArgs) Handles btnGeometryUndo.Click
         If passiveMode Then Exit Sub
-        RaiseEvent geometryCommand(32, 0)
+        RaiseEvent geometryCommand(GEO_UNDO, 0)
     End Sub
 
 
