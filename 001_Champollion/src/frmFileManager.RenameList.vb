@@ -442,7 +442,7 @@ Partial Public Class frmFileManager
                 If pArgs.maskNumber Then
                     'Numbering integrated in the new filename must be recalculated after ordering, as it depends upon the rank in the final sort order
                     currentBase = CInt(pArgs.numNumberFrom)
-                    For Each myb As RenameItem In pArgs.renameList
+                    For Each renameEntry As RenameItem In pArgs.renameList
                         'Proceeds to cancel if it is asked
                         If e.Cancel Then Exit Sub
                         If abortProcess Then Exit Sub
@@ -488,8 +488,8 @@ Partial Public Class frmFileManager
 
                         ' Every "*" in the path takes the number. The number prefix and suffix are
                         ' included here, as in the unmasked branch.
-                        myb.virtualNewFile = myb.virtualNewFile.Replace("*", numberText)
-                        myb.newFile = New FileInfo(myb.virtualNewFile)
+                        renameEntry.virtualNewFile = renameEntry.virtualNewFile.Replace("*", numberText)
+                        renameEntry.newFile = New FileInfo(renameEntry.virtualNewFile)
                     Next
                 End If
             End If
@@ -518,11 +518,11 @@ Partial Public Class frmFileManager
         Dim newNameDrop As String
         Dim oldNameDrop As String
         Dim detailledStatus As String
-        Dim nihm As List(Of String)
+        Dim seenNewPaths As List(Of String)
 
         If e.Cancelled = False And abortProcess = False Then
 
-            nihm = New List(Of String)
+            seenNewPaths = New List(Of String)
 
             lProcessedOK = 0
             'Add new items to file system list
@@ -532,37 +532,37 @@ Partial Public Class frmFileManager
             ' Row numbers start at the number chosen for the first file, whatever the item type.
             previewNumber = CInt(numNumberFrom.Value)
 
-            For Each myb As RenameItem In pArgs.renameList
+            For Each renameEntry As RenameItem In pArgs.renameList
                 If abortProcess Then
                     abortProcess = False
                     Exit Sub
                 End If
-                lStatus = myb.renameStatus
+                lStatus = renameEntry.renameStatus
                 lvRenamePreview.Items.Add(Format(previewNumber, "### ### ### ### ##0"))
                 lvRenamePreview.Items.Item(lvRenamePreview.Items.Count - 1).UseItemStyleForSubItems = False
                 previewNumber += 1
-                oldName = myb.oldFile.Name
-                oldPath = myb.oldFile.FullName
-                If IsNothing(myb.newFile) Then
+                oldName = renameEntry.oldFile.Name
+                oldPath = renameEntry.oldFile.FullName
+                If IsNothing(renameEntry.newFile) Then
                     newPath = ""
                     newName = ""
                 Else
-                    newPath = myb.newFile.FullName
-                    newName = myb.newFile.Name
+                    newPath = renameEntry.newFile.FullName
+                    newName = renameEntry.newFile.Name
                 End If
-                If IsNothing(myb.newFile) Then
+                If IsNothing(renameEntry.newFile) Then
                     newNameDrop = ""
                 Else
                     'Removes extension if any
-                    newNameDrop = myb.newFile.Name
-                    If Len(myb.newFile.Extension) Then
-                        newNameDrop = Mid(newNameDrop, 1, Len(newNameDrop) - Len(myb.newFile.Extension))
+                    newNameDrop = renameEntry.newFile.Name
+                    If Len(renameEntry.newFile.Extension) Then
+                        newNameDrop = Mid(newNameDrop, 1, Len(newNameDrop) - Len(renameEntry.newFile.Extension))
                     End If
                 End If
                 'Removes extension if any
-                oldNameDrop = myb.oldFile.Name
-                If Len(myb.oldFile.Extension) Then
-                    oldNameDrop = Mid(oldNameDrop, 1, Len(oldNameDrop) - Len(myb.oldFile.Extension))
+                oldNameDrop = renameEntry.oldFile.Name
+                If Len(renameEntry.oldFile.Extension) Then
+                    oldNameDrop = Mid(oldNameDrop, 1, Len(oldNameDrop) - Len(renameEntry.oldFile.Extension))
                 End If
                 detailledStatus = ""
                 ' Flags a new name that ends in "_" and three digits when its last four characters
@@ -585,10 +585,10 @@ Partial Public Class frmFileManager
                     'New filename is empty !
                     lvRenamePreview.Items.Item(lvRenamePreview.Items.Count - 1).SubItems.Add(apiMessages_405)
                 End If
-                If IsNothing(myb.newFile) Then
+                If IsNothing(renameEntry.newFile) Then
                     lvRenamePreview.Items.Item(lvRenamePreview.Items.Count - 1).SubItems.Add(" ")
                 Else
-                    lvRenamePreview.Items.Item(lvRenamePreview.Items.Count - 1).SubItems.Add(myb.newFile.DirectoryName)
+                    lvRenamePreview.Items.Item(lvRenamePreview.Items.Count - 1).SubItems.Add(renameEntry.newFile.DirectoryName)
                 End If
                 ' The length counts the whole path, directory included.
                 If Len(newPath) > 260 Then
@@ -608,11 +608,11 @@ Partial Public Class frmFileManager
                 ' source name as stored on disk, so bit 2 is set when the target has the source's
                 ' name apart from case. This covers a case-only rename or a move onto a file with
                 ' the same name.
-                If IsNothing(myb.newFile) = False AndAlso
-                   myb.newFile.Exists And
+                If IsNothing(renameEntry.newFile) = False AndAlso
+                   renameEntry.newFile.Exists And
                    (lStatus And 16) = 0 Then
                     'Duplicate test is successive rename cases A > B, B > A
-                    If Dir(myb.oldFile.FullName, FileAttribute.Normal).ToUpper = myb.newFile.Name.ToUpper Then
+                    If Dir(renameEntry.oldFile.FullName, FileAttribute.Normal).ToUpper = renameEntry.newFile.Name.ToUpper Then
                         lStatus = lStatus Or 2
                         detailledStatus &= apiMessages_408
                     End If
@@ -620,16 +620,16 @@ Partial Public Class frmFileManager
                 ' Every path after its first occurrence gets bit 4, while the first occurrence
                 ' keeps its status. Items with no new file, such as deletions, are skipped.
                 If Len(newPath) Then
-                    If nihm.IndexOf(newPath) > -1 Then
+                    If seenNewPaths.IndexOf(newPath) > -1 Then
                         lStatus = lStatus Or 4
                         detailledStatus &= apiMessages_409
                     End If
-                    nihm.Add(newPath)
+                    seenNewPaths.Add(newPath)
                 End If
 
                 ' Stored back so the item carries the bits found here along with those set while
                 ' the list was built.
-                myb.renameStatus = lStatus
+                renameEntry.renameStatus = lStatus
 
                 ' The blocks below run in this order, so a later colour replaces an earlier one on
                 ' the same cell: red for bits 4 and 8 wins over orange, yellow and green. lDouble

@@ -276,7 +276,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
             ' extract original path story
             Dim oldRtfFile As String = ""
             Dim importReport As String = ""
-            Dim importOnPalm As String = ""
+            Dim importedRtfFullPath As String = ""
 
             ' open files
             Dim myFile As String = dlgOpenProject.FileName
@@ -379,9 +379,9 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 End If
                 If Mid(thisParam, 1, 11) = "textLength=" Then
                     itemLen = Val(Mid(thisParam, 12))
-                    importOnPalm = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedRtf
-                    ExtractFileFromStream(projectFile, itemLen, importOnPalm)
-                    importReport = apiMessages_946 + importOnPalm + vbCrLf
+                    importedRtfFullPath = dlgProjectDestination.SelectedPath + Path.DirectorySeparatorChar + importedRtf
+                    ExtractFileFromStream(projectFile, itemLen, importedRtfFullPath)
+                    importReport = apiMessages_946 + importedRtfFullPath + vbCrLf
                 End If
                 If Mid(thisParam, 1, 6) = "image=" Then
                     importedImage = Path.GetFileName(Mid(thisParam, 7))
@@ -571,7 +571,7 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
                 ' Opens the first image listed in the header.
                 OpenGivenMedia(importedImageFullPath)
                 If Not revertRtfTable Then
-                    OpenFileTextHandle(importOnPalm, False)
+                    OpenFileTextHandle(importedRtfFullPath, False)
                 End If
             End If
         End If

@@ -1283,7 +1283,7 @@ Module modDatabase
     ''' </summary>
     Private Function FindMatchingDepartementAndRegion(ByRef thisDeptDatabase As dataBaseChunk, depCode As String, refCountry As String) As String()
         Dim thisDep(1) As String
-        Dim tibDep As String
+        Dim rowCountry As String
         Dim vilPtr As Integer
         Dim bKey As Boolean
 
@@ -1300,9 +1300,9 @@ Module modDatabase
         vilPtr = 0
         Do While (Not bKey)
             'Define the country name
-            tibDep = Trim(StrConv(thisDeptDatabase.lines.Item(vilPtr).Item(3), VbStrConv.Uppercase))
+            rowCountry = Trim(StrConv(thisDeptDatabase.lines.Item(vilPtr).Item(3), VbStrConv.Uppercase))
 
-            If Trim(StrConv(thisDeptDatabase.lines.Item(vilPtr).Item(0), VbStrConv.Uppercase)) = compDepCode And tibDep = compCountry Then
+            If Trim(StrConv(thisDeptDatabase.lines.Item(vilPtr).Item(0), VbStrConv.Uppercase)) = compDepCode And rowCountry = compCountry Then
                 thisDep(0) = thisDeptDatabase.lines.Item(vilPtr).Item(1)    'dept
                 thisDep(1) = thisDeptDatabase.lines.Item(vilPtr).Item(2)   'region
                 bKey = True
