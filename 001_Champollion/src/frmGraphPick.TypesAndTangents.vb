@@ -112,13 +112,10 @@ Partial Public Class frmGraphPick
         End Sub
 
         Public Overrides Function ToString() As String
-            Dim result As String
-
             ' Prints a quarter of width and height, the semi-axes the tangent code uses.
             Dim w1 As Double = width / 4
             Dim h1 As Double = height / 4
-            result = x.ToString & vbTab & y.ToString & vbCrLf & w1.ToString & vbCrLf & h1.ToString & vbCrLf & angle.ToString
-            Return result
+            Return x.ToString & vbTab & y.ToString & vbCrLf & w1.ToString & vbCrLf & h1.ToString & vbCrLf & angle.ToString
         End Function
 
         ''' <summary>
@@ -543,7 +540,6 @@ Partial Public Class frmGraphPick
     ''' <returns>A list of the segment adjacent to E1 first, then segment adjacent to E2, so each segment goes from E1 to E2</returns>
     Private Function GetEllipseTangent(e1 As inkPathItem, e2 As inkPathItem) As List(Of PointF)
         Dim ppBprox As PointF
-        Dim result As List(Of PointF)
 
         ' ppA is the first point on E1
         Dim ppA As PointF = New PointF(e1.x, e1.y)
@@ -680,18 +676,12 @@ Partial Public Class frmGraphPick
         tangent.Add(New PointF(ppBprox.X, ppBprox.Y))
         tangent.Add(New PointF(ppAprox.X, ppAprox.Y))
 
-        result = tangent
-
-        Return result
+        Return tangent
     End Function
 
 
     Private Function SegmentSquaredLength(p1 As PointF, p2 As PointF) As Single
-        Dim result As Single
-
-        result = (p1.X - p2.X) * (p1.X - p2.X) + (p1.Y - p2.Y) * (p1.Y - p2.Y)
-
-        Return result
+        Return (p1.X - p2.X) * (p1.X - p2.X) + (p1.Y - p2.Y) * (p1.Y - p2.Y)
     End Function
 
     ''' <summary>
@@ -700,8 +690,6 @@ Partial Public Class frmGraphPick
     ''' ellipse's own x axis and height/4 along its y axis.
     ''' </summary>
     Private Function GetEllipsePointTangent(e1 As inkPathItem, p1 As PointF) As List(Of PointF)
-        Dim result As List(Of PointF)
-
         Dim x1, y1, x2, y2 As Single
 
         Dim cos1 As Single = Math.Cos(e1.angle / 180.0 * Math.PI)
@@ -766,8 +754,7 @@ Partial Public Class frmGraphPick
         y1 += y0
         x2 += x0
         y2 += y0
-        result = New List(Of PointF) From {New PointF(x1, y1), New PointF(x2, y2)}
-        Return result
+        Return New List(Of PointF) From {New PointF(x1, y1), New PointF(x2, y2)}
 
     End Function
 

@@ -1591,12 +1591,9 @@ Module modDatabase
     ''' </summary>
     Public Function MarkerDeserialize(serializedcontent As String) As markerItem
         Dim thisSerializer As System.Web.Script.Serialization.JavaScriptSerializer
-        Dim thisNewMarker As markerItem
 
         thisSerializer = New System.Web.Script.Serialization.JavaScriptSerializer()
-        thisNewMarker = thisSerializer.Deserialize(Of markerItem)(serializedcontent)
-
-        Return thisNewMarker
+        Return thisSerializer.Deserialize(Of markerItem)(serializedcontent)
 
     End Function
 
@@ -1605,12 +1602,9 @@ Module modDatabase
     ''' </summary>
     Public Function MarkerSerialize(thisMarker As markerItem) As String
         Dim thisSerializer As System.Web.Script.Serialization.JavaScriptSerializer
-        Dim serializedcontent As String
 
         thisSerializer = New System.Web.Script.Serialization.JavaScriptSerializer()
-        serializedcontent = thisSerializer.Serialize(thisMarker)
-
-        Return serializedcontent
+        Return thisSerializer.Serialize(thisMarker)
 
     End Function
 
