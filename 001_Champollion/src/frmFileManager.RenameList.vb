@@ -63,7 +63,7 @@ Partial Public Class frmFileManager
         newBase = StrDup(pArgs.numMinDigits, "0")
         holderSeparatorNumeric = "0"
 
-        currentBase = CInt(pArgs.numNumberFrom)
+        currentBase = pArgs.numNumberFrom
 
         separatorDigit = pArgs.cmbThousandSeparator
 
@@ -129,7 +129,7 @@ Partial Public Class frmFileManager
                     numberText = pArgs.txtNumberPrefix & numberText & pArgs.txtNumberSuffix
 
                     'Increment file counter
-                    currentBase = CInt(currentBase) + 1
+                    currentBase = currentBase + 1
 
                 End If
 
@@ -441,7 +441,7 @@ Partial Public Class frmFileManager
 
                 If pArgs.maskNumber Then
                     'Numbering integrated in the new filename must be recalculated after ordering, as it depends upon the rank in the final sort order
-                    currentBase = CInt(pArgs.numNumberFrom)
+                    currentBase = pArgs.numNumberFrom
                     For Each renameEntry As RenameItem In pArgs.renameList
                         'Proceeds to cancel if it is asked
                         If e.Cancel Then Exit Sub
@@ -484,7 +484,7 @@ Partial Public Class frmFileManager
                         numberText = pArgs.txtNumberPrefix & numberText & pArgs.txtNumberSuffix
 
                         'Increment file counter
-                        currentBase = CInt(currentBase) + 1
+                        currentBase = currentBase + 1
 
                         ' Every "*" in the path takes the number. The number prefix and suffix are
                         ' included here, as in the unmasked branch.

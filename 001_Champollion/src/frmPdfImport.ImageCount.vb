@@ -185,7 +185,7 @@ Partial Public Class frmPdfImport
                 photoILevel.Checked = True
                 photoILevel.Name = "?I1"
                 photoILevel.ImageIndex = 1
-                photoILevel.SelectedImageIndex = CInt(1)
+                photoILevel.SelectedImageIndex = 1
                 nodX.Nodes.Add(photoILevel)
 
                 For Each pic As imageShortMetrics In photoList

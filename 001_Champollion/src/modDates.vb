@@ -719,7 +719,7 @@ Module modDates
     Public Function DecimalToRoman(i As Integer) As String
         ' 0 returns "0" and a negative value returns "". There is no upper limit; 5000 gives
         ' "MMMMM".
-        DecimalToRoman = CStr(0) : If i = 0 Then Exit Function
+        DecimalToRoman = "0" : If i = 0 Then Exit Function
 
         Dim n, nval As Integer
         Dim r As String = ""
