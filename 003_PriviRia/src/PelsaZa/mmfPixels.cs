@@ -127,12 +127,12 @@ namespace PelsaZa {
 
             // The file is pre-filled with zeros and sized for height + 1 rows of 4-byte pixels, so
             // pixels never written read back as 0.
-            byte[] crap = new byte[(w * (h+1)) << 2];
+            byte[] zeros = new byte[(w * (h+1)) << 2];
 
             fileName = Path.Combine(baseName, "raltafenMmf-" + Guid.NewGuid().ToString() + ".bin");
 
             File.Create(fileName).Close();
-            File.WriteAllBytes(fileName, crap);
+            File.WriteAllBytes(fileName, zeros);
 
             this.cacheIsDirty = false;
             this.cacheIsRead = false;
