@@ -883,22 +883,22 @@ namespace PriviRia
                             {
                                 format %= n;
                             }
-                            int base_Renamed = vector.Length - n;
+                            int first = vector.Length - n;
                             float[] temproll = new float[n];
                             while (format != 0)
                             {
                                 if (format > 0)
                                 {
-                                    Array.Copy(vector, base_Renamed, temproll, 1, n - 1);
-                                    temproll[0] = vector[base_Renamed + n - 1];
-                                    Array.Copy(temproll, 0, vector, base_Renamed, n);
+                                    Array.Copy(vector, first, temproll, 1, n - 1);
+                                    temproll[0] = vector[first + n - 1];
+                                    Array.Copy(temproll, 0, vector, first, n);
                                     format--;
                                 }
                                 else
                                 {
-                                    Array.Copy(vector, base_Renamed + 1, temproll, 0, n - 1);
-                                    temproll[temproll.Length - 1] = vector[base_Renamed];
-                                    Array.Copy(temproll, 0, vector, base_Renamed, n);
+                                    Array.Copy(vector, first + 1, temproll, 0, n - 1);
+                                    temproll[temproll.Length - 1] = vector[first];
+                                    Array.Copy(temproll, 0, vector, first, n);
                                     format++;
                                 }
                             }
