@@ -19,7 +19,7 @@ namespace PriviRia
             {
                 return float.NaN;
             }
-            return (float)(yMin + (x - xMin) * (yMax - yMin) / (xMax - xMin));
+            return yMin + (x - xMin) * (yMax - yMin) / (xMax - xMin);
         }
 
         public void SamplesRead(byte[] rawStream)
