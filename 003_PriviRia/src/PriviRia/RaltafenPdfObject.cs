@@ -117,10 +117,10 @@ namespace PriviRia
                                 endPos = key.IndexOf(' ');
                                 if (endPos > -1)
                                 {
-                                    string nleaky = key.Substring(0, endPos).Trim();
-                                    lengthPrevKey = nleaky.Length;
+                                    string keyName = key.Substring(0, endPos).Trim();
+                                    lengthPrevKey = keyName.Length;
 
-                                    this.keys.Add(nleaky);
+                                    this.keys.Add(keyName);
                                     values.Add(value.Trim());
                                 }
 
@@ -145,9 +145,9 @@ namespace PriviRia
                                 endPos = key.IndexOf(' ');
                                 if (endPos > -1)
                                 {
-                                    string nleak = key.Substring(0, endPos).Trim();
-                                    lengthPrevKey = nleak.Length;
-                                    keys.Add(nleak);
+                                    string keyName = key.Substring(0, endPos).Trim();
+                                    lengthPrevKey = keyName.Length;
+                                    keys.Add(keyName);
                                     key = key.Substring(endPos + 1);
                                     if (key.EndsWith(">>") && key.Length > ">>".Length)
                                     {
@@ -170,9 +170,9 @@ namespace PriviRia
                                 }
                                 else
                                 {
-                                    string nleak = key.Trim();
-                                    lengthPrevKey = nleak.Length;
-                                    this.keys.Add(nleak);
+                                    string keyName = key.Trim();
+                                    lengthPrevKey = keyName.Length;
+                                    this.keys.Add(keyName);
                                     nextWasValue = true;
                                 }
                             }
