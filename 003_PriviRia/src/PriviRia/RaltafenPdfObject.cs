@@ -37,8 +37,7 @@ namespace PriviRia
             values = new List<string>();
             position = -1;
             xRefWasRead = false;
-            RegexOptions options = RegexOptions.None;
-            regex = new Regex("[ ]{2,}", options);
+            regex = new Regex("[ ]{2,}", RegexOptions.None);
 
             ChpPdfDiagnostics.Pop();
         }
@@ -369,8 +368,7 @@ namespace PriviRia
             values = new List<string>();
             type = PdfObjectTypes.PdfGeneric;
             xRefWasRead = false;
-            RegexOptions options = RegexOptions.None;
-            regex = new Regex("[ ]{2,}", options);
+            regex = new Regex("[ ]{2,}", RegexOptions.None);
 
             string data; long fSavePos;
 
