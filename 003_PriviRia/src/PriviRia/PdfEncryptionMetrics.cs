@@ -497,8 +497,8 @@ namespace PriviRia
 
             // On an owner match the file key is OE decrypted with a hash over the owner key salt;
             // otherwise the user hash must match and UE is decrypted.
-            bool E = RaltafenPdfParser.ByteArrayCompare(hash, oValue, VALIDATION_SALT_OFFSET);
-            if (E)
+            bool ownerPasswordMatched = RaltafenPdfParser.ByteArrayCompare(hash, oValue, VALIDATION_SALT_OFFSET);
+            if (ownerPasswordMatched)
             {
                 // Extract key salt of owner
                 dg.BlockUpdate(password, 0, Math.Min(password.Length, 127));
@@ -536,7 +536,7 @@ namespace PriviRia
             permissions = (decPerms[0] & 0xff) | (decPerms[1] & 0xff) << 8 | (decPerms[2] & 0xff) << 16 | (decPerms[3] & 0xff) << 24;
             encryptMetadata = decPerms[8] == (byte)'T';
 
-            return E;
+            return ownerPasswordMatched;
             
         }
 
