@@ -380,10 +380,9 @@ namespace PriviRia
                         keyLength = 128;
                     revision = STANDARD_ENCRYPTION_128;
                     break;
-                case 2:
-                    //ENCRYPTION_AES_128
+                case ENCRYPTION_AES_128:
                     keyLength = 128;
-                    revision = 4;
+                    revision = AES_128;
                     break;
                 case ENCRYPTION_AES_256:
                     // AES 256
@@ -391,7 +390,7 @@ namespace PriviRia
                     // SetHashKey returns early at revision 5, so the 32-byte file key from ReadKey
                     // decrypts every object.
                     keySize = VALIDATION_SALT_OFFSET;
-                    revision = 5;
+                    revision = AES_256;
                     break;
                 default:
                     throw new Exception("Invalid encryption mode");
@@ -402,7 +401,7 @@ namespace PriviRia
         {
             // digest is 16 bytes, so this relies on mkey being at most 16 bytes, which a Length of
             // at most 128 gives. Bytes 16..31 of userKey stay zero.
-            if (revision == STANDARD_ENCRYPTION_128 || revision == 4)
+            if (revision == STANDARD_ENCRYPTION_128 || revision == AES_128)
             {
                 
                 thisMd5.BlockUpdate(pad, 0, pad.Length);
@@ -450,7 +449,7 @@ namespace PriviRia
             thisMd5.BlockUpdate(extra, 0, extra.Length);
 
 
-            if (revision == 4)
+            if (revision == AES_128)
                 thisMd5.BlockUpdate(salt, 0, salt.Length);
             // key holds the full digest; keySize limits what GetDecryptor passes on.
             key = new byte[thisMd5.GetDigestSize()];
