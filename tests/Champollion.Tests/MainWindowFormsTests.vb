@@ -1,8 +1,8 @@
 Imports Microsoft.Win32
 Imports Champollion
 
-' The forms that the main window creates and opens (issue W1), each through the members its callers use.
-Public Class W1FormTests
+' The forms that the main window creates and opens, each through the members its callers use.
+Public Class MainWindowFormsTests
     Implements IClassFixture(Of PrinterFixture)
 
     Private Shared Function NewTempFolder(ParamArray images() As String) As String
