@@ -1,7 +1,7 @@
 Imports Champollion
 Imports Champollion.modMain
 
-' The windows of the image tools (issue W1), made and driven as frmMain and usrImageSettings do.
+' The windows of the image tools, made and driven as frmMain and usrImageSettings do.
 Public Class ImageFormsTests
 
     <UIFact>

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Champollion
 Imports Champollion.modMain
 
-' The main window's own events (issue 14), on the window as the program creates it.
+' The main window's own events, on the window as the program creates it.
 Public Class MainWindowEventsTests
     Implements IDisposable
 

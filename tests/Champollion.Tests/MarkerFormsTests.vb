@@ -2,7 +2,7 @@ Imports Champollion
 Imports Champollion.modMain
 Imports Champollion.modDatabase
 
-' The marker windows (issue W1), made and driven as frmMain does.
+' The marker windows, made and driven as frmMain does.
 Public Class MarkerFormsTests
 
     <UIFact>

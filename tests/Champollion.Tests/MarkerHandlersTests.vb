@@ -1,7 +1,7 @@
 Imports Champollion
 Imports Champollion.modMain
 
-' The marker tabs of the main window (issue HD), clicked as a user would, on images the tests write.
+' The marker tabs of the main window, clicked as a user would, on images the tests write.
 Public Class MarkerHandlersTests
     Implements IDisposable
 

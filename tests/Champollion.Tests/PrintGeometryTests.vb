@@ -2,7 +2,7 @@ Imports System.Drawing.Printing
 Imports System.Reflection
 Imports Champollion
 
-' Printing (issue 15) and geometry (issue 19) of the main window, through its buttons and menus.
+' Printing and geometry of the main window, through its buttons and menus.
 Public Class PrintGeometryTests
     Implements IClassFixture(Of PrinterFixture)
 
