@@ -66,7 +66,7 @@ Public Class DatabaseTests
     ' The first start moves the media slots of the registry into the database copied from Resources.
     <UIFact>
     Public Sub MarkersOfTheMediaSlotsAreStoredInTheNewDatabase()
-        Dim media As String = Path.Combine(Path.GetTempPath(), "chp-d1-" & Guid.NewGuid.ToString("N") & ".png")
+        Dim media As String = Path.Combine(Path.GetTempPath(), "chp-database-" & Guid.NewGuid.ToString("N") & ".png")
         Dim marker As New markerItem("Acte n°12, l'église")
         marker.location = New Point(120, 45)
         marker.fontColor = Color.Red

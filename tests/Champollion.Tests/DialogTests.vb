@@ -3,7 +3,7 @@ Imports Champollion.modMain
 
 ''' <summary>The dialogs that the other forms open, through the members their callers use.</summary>
 Public Class DialogTests
-    Private Shared ReadOnly openedList As String = Path.Combine(Path.GetTempPath(), "chp-w2-" & Guid.NewGuid.ToString("N"), "opened.txt")
+    Private Shared ReadOnly openedList As String = Path.Combine(Path.GetTempPath(), "chp-dialogs-" & Guid.NewGuid.ToString("N"), "opened.txt")
 
     ''' <summary>An xdg-open of the test's own, first in PATH, that writes down what it was asked to open.</summary>
     Shared Sub New()

@@ -11,7 +11,7 @@ Public Class DocumentInfoTests
     <UIFact>
     Public Sub DocInfoMenuShowsTheTranscriptionsInformationAndKeepsWhatIsSavedInItsMetadata()
         Dim author As New authorInformations
-        Dim textFile As String = Path.Combine(Path.GetTempPath(), "f1-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "docinfo-" & Guid.NewGuid().ToString("N") & ".rtf")
         Dim shown As String = ""
         author.fields(0) = "Champ"
         author.fields(1) = "Jeanne"

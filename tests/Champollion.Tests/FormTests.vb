@@ -5,7 +5,7 @@ Imports Champollion.modMain
 Public Class FormTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-m1b-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-forms-" & Guid.NewGuid.ToString("N"))
     WithEvents answerTimer As New Timer With {.Interval = 100}
 
     Public Sub New()

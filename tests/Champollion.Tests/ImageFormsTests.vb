@@ -114,7 +114,7 @@ Public Class ImageFormsTests
 
     <UIFact>
     Public Sub ThePreviewStepsThroughItsListOfMedias()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-imageforms-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Dim medias As New List(Of String)
         For Each width As Integer In {30, 50}

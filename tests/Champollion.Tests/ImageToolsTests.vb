@@ -5,7 +5,7 @@ Imports Champollion
 Public Class ImageToolsTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-hc-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-imagetools-" & Guid.NewGuid.ToString("N"))
     ReadOnly imageFile As String = Path.Combine(folder, "page.png")
 
     Public Sub New()

@@ -162,7 +162,7 @@ Partial Public Class LicenceTests
     ''' </summary>
     <UIFact>
     Public Sub ALicenceRequestIsMailedAndTheUserToldOfTheOutcome()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-mail-" & Guid.NewGuid().ToString("N"))
         Dim host As String = "127.31." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
         Dim savedSmtp As String = Global.Champollion.My.MySettings.Default.LicenceServerSmtp
         SetLanguages(languages.english)
@@ -206,7 +206,7 @@ Partial Public Class LicenceTests
 
     <UIFact>
     Public Sub ASupportReportReachesTheMailServerWithItsAttachment()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-f1-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-mail-" & Guid.NewGuid().ToString("N"))
         Dim host As String = "127.32." & New Random().Next(1, 250) & "." & New Random().Next(1, 250)
         Dim savedSmtp As String = Global.Champollion.My.MySettings.Default.LicenceServerSmtp
         Dim attached As String = Path.Combine(Path.GetTempPath(), "capture-" & Guid.NewGuid().ToString("N") & ".txt")

@@ -6,7 +6,7 @@ Imports Champollion.modMain
 Public Class MainWindowEventsTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-ha-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-events-" & Guid.NewGuid.ToString("N"))
     WithEvents answerTimer As New Timer With {.Interval = 50}
     Dim answer As DialogResult = DialogResult.No
     ReadOnly asked As New HashSet(Of Form)

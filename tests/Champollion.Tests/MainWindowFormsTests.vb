@@ -6,7 +6,7 @@ Public Class MainWindowFormsTests
     Implements IClassFixture(Of PrinterFixture)
 
     Private Shared Function NewTempFolder(ParamArray images() As String) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1a-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-forms-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         For Each image As String In images
             Using page As New Bitmap(4, 4)
@@ -51,8 +51,8 @@ Public Class MainWindowFormsTests
     <UIFact>
     Public Sub OlderInstallsAreFoundAndTheCheckedOnesUninstalled()
         Dim id As String = Guid.NewGuid.ToString("N")
-        Dim uninstallKey As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall\chp-w1a-" & id
-        Dim removed As String = Path.Combine(Path.GetTempPath(), "chp-w1a-" & id & ".removed")
+        Dim uninstallKey As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall\chp-older-" & id
+        Dim removed As String = Path.Combine(Path.GetTempPath(), "chp-older-" & id & ".removed")
         Dim entries = {({"Champollion 2.0", "0.9." & id, "touch " & removed}),
                        ({"champollion", "0.8." & id, Nothing}),
                        ({"Other program", "0.7." & id, "touch " & removed & "x"})}

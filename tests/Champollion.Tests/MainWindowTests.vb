@@ -51,7 +51,7 @@ Public Class MainWindowTests
 
     <UIFact>
     Public Sub ImageOpenedThroughLoadNewImageShowsInPnlMainWithItsMarkers()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "m1a-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "mainwindow-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim imageFile As String = Path.Combine(folder, "page.png")
         Using page As New Bitmap(300, 200)
@@ -93,7 +93,7 @@ Public Class MainWindowTests
 
     <UIFact>
     Public Sub TranscriptionHandedOverIsOpenedThenSavedWithItsMetadata()
-        Dim textFile As String = Path.Combine(Path.GetTempPath(), "m1a-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "mainwindow-" & Guid.NewGuid().ToString("N") & ".rtf")
         File.WriteAllText(textFile, "{\rtf1{\*\chpmetadata 31084142}\ansi premiere ligne\par}")
         Dim main As frmMain = MainWindow()
         PumpUntil(Function() main.mainLoadSequence = 0)

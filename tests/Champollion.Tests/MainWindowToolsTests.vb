@@ -7,7 +7,7 @@ Imports Champollion.modMain
 Public Class MainWindowToolsTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-f23-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-tools-" & Guid.NewGuid.ToString("N"))
     Shared answerTimer As Timer
     ''' <summary>What the test does in the next modal window that opens (a dialog of the program).</summary>
     Shared dialogAction As Action

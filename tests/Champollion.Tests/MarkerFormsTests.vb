@@ -9,7 +9,7 @@ Public Class MarkerFormsTests
     Public Sub TheMarkersListShowsTheMarkersStoredInTheDatabase()
         ' A copy of the shipped main database, as the main connection (DatabaseUpgrade's) opens it.
         Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(MarkerFormsTests).Assembly.Location), "Resources", "chp20162.mdb")
-        Dim copy As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N") & ".mdb")
+        Dim copy As String = Path.Combine(Path.GetTempPath(), "chp-markerforms-" & Guid.NewGuid.ToString("N") & ".mdb")
         File.Copy(shipped, copy)
         Dim dbConnection As Object = Activator.CreateInstance(GetType(modDatabase).Assembly.GetType("System.Data.OleDb.OleDbConnection"))
         dbConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & copy & ";"
@@ -39,7 +39,7 @@ Public Class MarkerFormsTests
 
     <UIFact>
     Public Sub TheRestoreWindowGivesTheChosenMarkerSetOrNone()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-w1b-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-markerforms-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Dim media As String = Path.Combine(folder, "page.png")
         Using page As New Bitmap(200, 100)

@@ -5,7 +5,7 @@ Imports Champollion.modMain
 Public Class MarkerHandlersTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-hd-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-markers-" & Guid.NewGuid.ToString("N"))
     ReadOnly main As frmMain
     WithEvents answerTimer As New Timer With {.Interval = 100}
 

@@ -5,7 +5,7 @@ Imports Champollion
 Public Class MediaViewTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-hg-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-mediaview-" & Guid.NewGuid.ToString("N"))
     ReadOnly answers As New Queue(Of String)
     ReadOnly media As New List(Of String)
     WithEvents answerTimer As New Timer With {.Interval = 100}

@@ -3,7 +3,7 @@ Imports Champollion.modMain
 
 Public Class ModMainTests
     Private Shared Function NewTempFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-c1-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-modmain-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Return folder
     End Function

@@ -34,7 +34,7 @@ Public Class PdfImportTests
 
     <UIFact>
     Public Sub PDFImagesExtractCountsAndWritesTheImages()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-p1-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chp-pdfimport-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Dim jpeg() As Byte
         Using bmp As New Bitmap(24, 16), ms As New MemoryStream

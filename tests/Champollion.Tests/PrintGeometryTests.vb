@@ -83,7 +83,7 @@ Public Class PrintGeometryTests
     End Function
 
     Private Shared Function NewImage(width As Integer, height As Integer, draw As Action(Of Graphics)) As String
-        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".png")
+        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "print-" & Guid.NewGuid().ToString("N") & ".png")
         Using picture As New Bitmap(width, height)
             Using g As Graphics = Graphics.FromImage(picture)
                 g.Clear(Color.White)
@@ -97,7 +97,7 @@ Public Class PrintGeometryTests
     <UIFact>
     Public Sub TranscriptionPrintsOnTwoPagesUnderTheDocumentHeader()
         ' 70 blue lines of 14 points: more than a page
-        Dim textFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "print-" & Guid.NewGuid().ToString("N") & ".rtf")
         Dim lines As String = String.Join("", Enumerable.Range(1, 70).Select(Function(i) "ligne " & i & "\par "))
         File.WriteAllText(textFile, "{\rtf1\ansi{\colortbl;\red0\green0\blue255;}\cf1\fs28 " & lines & "}")
         Dim main As frmMain = MainWindow()
@@ -128,7 +128,7 @@ Public Class PrintGeometryTests
     <UIFact>
     Public Sub TranscriptionPrintsItsCentringHighlightsAndRunsSideBySide()
         ' A centred blue title; a line of runs of other colours, a bold one and a highlighted one
-        Dim textFile As String = Path.Combine(Path.GetTempPath(), "hbf-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "print-" & Guid.NewGuid().ToString("N") & ".rtf")
         File.WriteAllText(textFile, "{\rtf1\ansi{\fonttbl{\f0 Times New Roman;}}{\colortbl;\red0\green0\blue255;\red255\green0\blue0;\red255\green255\blue0;}\f0\fs24\pard\qc\cf1 Titre centre\par\pard\cf0 Jean, fils de \cf2 Marie\cf0  Martin. \b Bapt\'e8me\b0  de l'enfant, \highlight3 parrain\highlight0  Pierre.}")
         Dim main As frmMain = MainWindow()
         PrinterReady()

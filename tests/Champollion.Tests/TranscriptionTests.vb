@@ -4,7 +4,7 @@ Imports Champollion
 Public Class TranscriptionTests
     Implements IDisposable
 
-    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "he-" & Guid.NewGuid.ToString("N"))
+    ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "chp-transcription-" & Guid.NewGuid.ToString("N"))
     ReadOnly main As frmMain
     ReadOnly box As RichTextBoxExtended
 
