@@ -74,7 +74,7 @@ Public Class DatabaseTests
         ' The user's databases are set aside for the first start, then put back.
         Dim dbFiles() As String = {Path.Combine(GetDataBasePath(), "chp20162.mdb"), Path.Combine(GetDataBasePath(), "chpVocabulary.mdb")}
         For Each dbFile In dbFiles.Where(Function(f) File.Exists(f))
-            File.Move(dbFile, dbFile & ".d1-test")
+            File.Move(dbFile, dbFile & ".set-aside")
         Next
         Try
             DatabaseUpgrade()
@@ -87,9 +87,9 @@ Public Class DatabaseTests
         Finally
             dbCitiesConnection.Close()
             RegistrySlotRewrite(media, True)
-            For Each dbFile In dbFiles.Where(Function(f) File.Exists(f & ".d1-test"))
+            For Each dbFile In dbFiles.Where(Function(f) File.Exists(f & ".set-aside"))
                 File.Delete(dbFile)
-                File.Move(dbFile & ".d1-test", dbFile)
+                File.Move(dbFile & ".set-aside", dbFile)
             Next
         End Try
     End Sub

@@ -87,7 +87,7 @@ Partial Public Class FormTests
     <UIFact>
     Public Sub SettingsPresetIsListedThenShownWithItsDescription()
         Dim settingsFolder As String = Path.Combine(GetDataPath(), "settings")
-        Dim preset As String = "m1b-" & Guid.NewGuid.ToString("N")
+        Dim preset As String = "preset-" & Guid.NewGuid.ToString("N")
         Directory.CreateDirectory(settingsFolder)
         File.WriteAllText(Path.Combine(settingsFolder, preset & ".set"), "Lumière du soir" & Chr(8) & New ImgProcessParameters().Serialize(), Text.Encoding.Default)
         Try

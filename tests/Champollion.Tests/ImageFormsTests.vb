@@ -6,7 +6,7 @@ Public Class ImageFormsTests
 
     <UIFact>
     Public Sub AContrastLawSavedUnderItsNameIsListedAndLoadsBack()
-        Dim lawName As String = "w1b-" & Guid.NewGuid.ToString("N")
+        Dim lawName As String = "law-" & Guid.NewGuid.ToString("N")
         Dim current As New ImgProcessParameters
         current.contrastMode = 1
         current.contrastStepMode = 1

@@ -199,7 +199,7 @@ Public Class MainWindowToolsTests
     <UIFact>
     Public Sub APresetSavedFromTheImageToolsLoadsBackOntoThem()
         Dim main As frmMain = MainWindowWithImage("page.png")
-        Dim preset As String = "f23-" & Guid.NewGuid.ToString("N")
+        Dim preset As String = "preset-" & Guid.NewGuid.ToString("N")
         Dim presetFile As String = Path.Combine(GetDataPath(), "settings", preset & ".set")
         Dim manager As frmSettingsManager = Global.Champollion.My.MyProject.Forms.frmSettingsManager
         main.extSlLuminosity.value = 20
@@ -328,7 +328,7 @@ Partial Public Class LicenceTests
         ' A licence requested, in its trial: the dictionary adds entries
         Request(Date.Now)
         mainLicence_V2015 = LicenceCheck_V2015()
-        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), kept As String = database & ".f23"
+        Dim database As String = Path.Combine(GetDataBasePath(), "chpVocabulary.mdb"), kept As String = database & ".kept"
         File.Copy(database, kept, True)
         Dim dictionary As frmLanguagesDictionnary = Global.Champollion.My.MyProject.Forms.frmLanguagesDictionnary
         Try

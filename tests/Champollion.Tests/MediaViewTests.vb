@@ -109,7 +109,7 @@ Public Class MediaViewTests
         Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t image/png -i " & copied) With {.UseShellExecute = False}).WaitForExit()
         Assert.True(MainWindowTests.PumpUntil(Function() main.btnImageFromClipboard_All.Enabled))
         main.btnImageFromClipboard_All.PerformClick()
-        Clipboard.SetText("hg")
+        Clipboard.SetText("text")
         Assert.Equal(New Point(30, 20), main.pnlMain.GetImageSize())
         Assert.Equal(Color.Green.ToArgb, Shown(main).ToArgb)
         Dim pasted() As String = Directory.GetFiles(Path.Combine(folder, "c"), "clipboard_*.png")
