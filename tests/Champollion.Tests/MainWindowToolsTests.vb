@@ -247,12 +247,12 @@ Public Class MainWindowToolsTests
 
         Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png")}
         Assert.Equal(renamed, Directory.GetFiles(folder).OrderBy(Function(f) f))
-        For Each name As Integer In {0, 1}
+        For Each index As Integer In {0, 1}
             Dim slot As String = ""
-            Dim markers As String = File.ReadAllText(RetrieveMarkerFile(renamed(name), slot))
-            Assert.Contains("picture=" & renamed(name), markers)
-            Assert.Contains("repère " & {"a.png", "b.png"}(name), markers)
-            RegistrySlotRewrite(renamed(name), True)
+            Dim markers As String = File.ReadAllText(RetrieveMarkerFile(renamed(index), slot))
+            Assert.Contains("picture=" & renamed(index), markers)
+            Assert.Contains("repère " & {"a.png", "b.png"}(index), markers)
+            RegistrySlotRewrite(renamed(index), True)
         Next
         ' The list and the main window show the new names, the media shown too
         Assert.Equal({"acte_1.png", "acte_2.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
