@@ -66,7 +66,7 @@ Public Class ControlTests
             End Using
 
             ' By hand at 200 %, scrolled to (380, 60): view point (40, 40) shows image point (210, 50).
-            view.SetZoomMode(1)
+            view.SetZoomMode(mediaView.ZoomAreaMethod.absolute)
             view.SetZoomRatio(2)
             view.SetViewArea(New Point(380, 60))
             Assert.Equal(New Point(210, 50), view.GetActualPosition(New Point(40, 40)))

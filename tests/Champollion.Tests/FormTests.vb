@@ -133,7 +133,7 @@ Partial Public Class FormTests
             settings.passiveMode = True
             settings.chkGeometryPreview.Checked = False
         End Using
-        Assert.Equal({New Integer() {512, -1}}, commands)
+        Assert.Equal({New Integer() {usrImageSettings.GEO_PREVIEW, -1}}, commands)
     End Sub
 
 End Class
