@@ -7,5 +7,5 @@ python3 stubs/smtp_sink.py --port 587 --dir stubs/mail & sink=$!
 python3 stubs/licence_server.py --port 18087 & licence=$!
 trap 'kill $sink $licence 2>/dev/null || true' EXIT
 export MONO_IOMAP=all
-exe=001_Champollion/src/bin/Debug/net48/Champollion.exe
+exe=Champollion/src/bin/Debug/net48/Champollion.exe
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi
