@@ -119,8 +119,7 @@ namespace PriviRia
             V = cObj.GetIntKeyValue("V");
 
             lengthValue = cObj.GetIntKeyValue("Length");
-            // A negative Length becomes 0, which SetupGlobalEncryptionKey later replaces with 40
-            // bits.
+            // A negative Length becomes 0, as a missing one: R 3 refuses it, R 4 gets 128 bits (SetCryptoMode).
             if (lengthValue < 0)
                 lengthValue = 0;
 
@@ -615,9 +614,7 @@ namespace PriviRia
 
             this.permissions = permissions;
 
-            // 0 is replaced here for good; mkey takes keyLength / 8 bytes, so 128 bits gives 16.
-            if (lengthValue == 0)
-                lengthValue = KEY_SALT_OFFSET;
+            // keyLength comes from SetCryptoMode: 40 bits for R 2, Length or 128 for R 3 and 4.
             mkey = new byte[keyLength / 8];
 
             // init md5 object
