@@ -94,7 +94,7 @@ Partial Public Class frmPdfImport
                     allImages(ix) = pdfFileReader.GetPDFImage(item.X, item.Y)
                     ' Cancellation is checked after each fetch. Callers get Nothing and must treat
                     ' it as "no page".
-                    If cancelProcess Then Return Nothing
+                    If cancelProcess Then DisposeBitmaps(allImages) : Return Nothing
                     currentImageIndex = item.X
                     ' DoEvents lets a cancel click set cancelProcess while the loop runs. Other UI
                     ' events can also run here.
@@ -253,6 +253,7 @@ Partial Public Class frmPdfImport
                 End Using
                 ix += 1
             Next
+            DisposeBitmaps(allImages)
             Return returnValue
         Catch ex As Exception
             Return Nothing
@@ -315,12 +316,19 @@ Partial Public Class frmPdfImport
                 lastOpenedPdf = fileName
             End If
         Catch
+            pdfReader = Nothing
+            lastOpenedPdf = ""
+            ' The preview is emptied, and the page is composed again at its next selection.
+            pnlMedia.EraseImage()
+            lastSeenPage = ""
+            Exit Sub
         End Try
         ' Some code manipulates and issues an internal array of images, clean up the whole for speed and size.
         Dim ix As Integer
         Dim max As Integer = pageMetrics.imagesList.Count
         ' These form-level arrays are resized for every page and their old contents are dropped. A
         ' page with no images gives empty arrays.
+        DisposeBitmaps(partialImages)
         ReDim partialImages(max - 1), bmpLocation(max - 1)
         ix = 0
         Console.WriteLine(pageMetrics.ToString)
@@ -421,6 +429,7 @@ Partial Public Class frmPdfImport
             End If
             ' Group all partial images to form a single image. If not invoked for the full coverage,
             ' we won't have to set the pnlMedia and balloon event need not to be set.
+            Dim previousImage As Bitmap = mainImage
             mainImage = New Bitmap(maxx - minx, maxy - miny, PixelFormat.Format24bppRgb)
             ix = 0
             For Each item In pageMetrics.imagesList
@@ -457,6 +466,7 @@ Partial Public Class frmPdfImport
 
             Next
             pnlMedia.SetImageFromBitmap(mainImage)
+            If Not IsNothing(previousImage) Then previousImage.Dispose()
             pnlMedia.Refresh()
             ' Tab 1 shows pnlMedia. The zoom panel is only meaningful for bitmap previews.
             tabPreview.SelectedIndex = 1
@@ -471,6 +481,14 @@ Cleaner:
         v2 = v1
         v1 = sab
     End Sub ' IntegerExchange
+
+    ' Dispose every bitmap held in an array
+    Private Sub DisposeBitmaps(ByVal bitmaps() As Bitmap)
+        If IsNothing(bitmaps) Then Exit Sub
+        For Each bmp As Bitmap In bitmaps
+            If Not IsNothing(bmp) Then bmp.Dispose()
+        Next
+    End Sub ' DisposeBitmaps
 
 #End Region
 
