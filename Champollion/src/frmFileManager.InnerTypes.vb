@@ -48,6 +48,7 @@ Partial Public Class frmFileManager
         Public numNumberFrom As Integer
         Public txtNumberSuffix As String
         Public txtPrefix As String
+        Public txtSuffix As String
         Public chkUseFileName As Boolean
         Public chkReplace As Boolean
         Public chkToUpperCase As Boolean

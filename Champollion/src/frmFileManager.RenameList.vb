@@ -150,7 +150,7 @@ Partial Public Class frmFileManager
                     virtualNewFile = virtualNewFile & numberText
                 End If
                 'Add prefix
-                virtualNewFile = virtualNewFile & txtPrefix.Text
+                virtualNewFile = virtualNewFile & pArgs.txtPrefix
                 'Number after prefix if ser
                 If pArgs.rdNumberAfterPrefix Then
                     virtualNewFile = virtualNewFile & numberText
@@ -217,7 +217,7 @@ Partial Public Class frmFileManager
                                 End If
                             End If
                         Else
-                            renameStatus = RENAME_COULDNOTREMOVE
+                            renameStatus = renameStatus Or RENAME_COULDNOTREMOVE
                         End If
                     End If
 
@@ -302,7 +302,7 @@ Partial Public Class frmFileManager
                     End If
 
                     'Makes replace
-                    If chkReplace.Checked AndAlso IsNothing(pArgs.replaceFrom) = False Then
+                    If pArgs.chkReplace AndAlso IsNothing(pArgs.replaceFrom) = False Then
                         ' replaceFrom and replaceBy are paired by index and applied in order, so a
                         ' later pair sees the output of earlier ones.
                         x = 0
@@ -337,7 +337,7 @@ Partial Public Class frmFileManager
                 End If
 
                 'Add suffix
-                virtualNewFile = virtualNewFile & txtSuffix.Text
+                virtualNewFile = virtualNewFile & pArgs.txtSuffix
 
                 'Number after suffix if ser
                 If pArgs.rdNumberAfterSuffix Then
@@ -520,7 +520,7 @@ Partial Public Class frmFileManager
         Dim detailledStatus As String
         Dim seenNewPaths As List(Of String)
 
-        If e.Cancelled = False And abortProcess = False Then
+        If IsNothing(e.Error) AndAlso e.Cancelled = False And abortProcess = False Then
 
             seenNewPaths = New List(Of String)
 
@@ -695,6 +695,10 @@ Partial Public Class frmFileManager
             lblFileCount.Visible = True
             lblConflictStatus.Visible = True
             btnPreviewExport.Visible = True
+        End If
+
+        If IsNothing(e.Error) = False Then
+            pgbUpdating.Visible = False
         End If
 
         ' This is cleared even after a cancel, so the next build does not start aborted.

@@ -414,6 +414,7 @@ Partial Public Class frmFileManager
         pArgs.txtNumberPrefix = txtNumberPrefix.Text
         pArgs.txtNumberSuffix = txtNumberSuffix.Text
         pArgs.txtPrefix = txtPrefix.Text
+        pArgs.txtSuffix = txtSuffix.Text
         pArgs.txtReplaceBy = txtReplaceBy.Text
         pArgs.cmbSortOrder = cmbSortOrder.SelectedIndex
         pArgs.maskNumber = False
