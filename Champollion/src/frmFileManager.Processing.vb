@@ -410,10 +410,9 @@ nextItem:
                     If dlgListExport.ShowDialog() = DialogResult.OK Then
 
 
-                        ' A VB array bound is the upper index, so lines has one element more than
-                        ' slst. The last element stays Nothing, and WriteAllLines writes it as an
-                        ' empty line.
-                        Dim lines(slst.Count) As String
+                        ' A VB array bound is the upper index, so lines holds one element per
+                        ' slst line.
+                        Dim lines(slst.Count - 1) As String
                         For i As Integer = 0 To slst.Count - 1
                             lines(i) = slst(i)
                         Next
@@ -436,9 +435,8 @@ nextItem:
         apiMessages_600,
                 vbQuestion + vbYesNo, apiMessages_642) = MsgBoxResult.Yes Then
 
-                ' Index 0 holds the header and the items fill 1 to Count. The array bound leaves
-                ' one more Nothing element, which is written as an empty final line.
-                Dim titres(pArgs.renameList.Count + 1) As String
+                ' Index 0 holds the header and the items fill 1 to Count.
+                Dim titres(pArgs.renameList.Count) As String
 
                 titres(0) = apiMessages_643
 

@@ -145,9 +145,9 @@ Partial Public Class frmFileManager
         txtReplaceBy.Visible = chkReplaceFrom.Checked
         chkReplaceFillWith.Visible = chkReplaceFrom.Checked
         chkReplaceKeepSameLength.Visible = chkReplaceFrom.Checked
-        ' The fill character combo is shown only when both replace-from and keep-same-length are
+        ' The fill character combo is shown only when both replace-from and fill-with are
         ' checked.
-        cmbReplaceFillWith.Visible = chkReplaceFrom.Checked And chkReplaceKeepSameLength.Checked
+        cmbReplaceFillWith.Visible = chkReplaceFrom.Checked And chkReplaceFillWith.Checked
         Call ProcessPreview()
     End Sub
 
@@ -725,8 +725,8 @@ Partial Public Class frmFileManager
 
         If dlgListExport.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The header takes slots 0 and 1 and the items start at slot 2, so the array holds
-            ' Count + 3 strings; with 3 items that is slots 0 to 5.
-            ReDim exportList(lvRenamePreview.Items.Count + 2)
+            ' Count + 2 strings; with 3 items that is slots 0 to 4.
+            ReDim exportList(lvRenamePreview.Items.Count + 1)
             currentLine = 2
             'Build export file header
             exportList(0) = apiMessages_399
