@@ -217,6 +217,7 @@ DBExit:
     Private Sub rtbNotes_SelectionChanged(sender As Object, e As EventArgs) Handles rtbNotes.SelectionChanged
         Dim curFont As String
         Dim fsize As String
+        If IsNothing(rtbNotes.SelectionFont) Then Exit Sub
         curFont = rtbNotes.SelectionFont.FontFamily.GetName(0)
         fsize = rtbNotes.SelectionFont.SizeInPoints.ToString()
         ' The lock stays set through DoEvents, so combo events queued by these assignments are
