@@ -137,13 +137,14 @@ Partial Public Class frmGraphPick
         Next
 
 
-        ' Needs a flagged node before the last one, or the second list stays empty and indexing it
-        ' below throws.
+        ' Needs a flagged node before the last one, or the second list stays empty and nothing
+        ' is cut.
         iPos = firstErroredNode + 1
         While iPos <= inkTrajectory(selectedInkNode.inkStrokeIndex).Count - 1
             myInkStroke2.Add(inkTrajectory(selectedInkNode.inkStrokeIndex).Item(iPos))
             iPos += 1
         End While
+        If myInkStroke2.Count = 0 Then Exit Sub
 
         ' set first and last point as start and finish
         myInkStroke1(0).status = inkPathItem.pointStatus.start
@@ -184,20 +185,21 @@ Partial Public Class frmGraphPick
 
             ' search for a node
             If nStroke <> selStrokeIdx Then
-                ' And -1 keeps every bit, so this is a non-zero test. A match on a first node ends
+                ' And 8 tests the flag bit. A match on a first node ends
                 ' the search. A match only on a last node is recorded and can be replaced by a
                 ' later stroke.
-                If (myStroke.Item(0).status And -1) <> 0 Then
+                If (myStroke.Item(0).status And 8) <> 0 Then
                     noIdx = nStroke
                     noDir = 0
                     Exit For
-                ElseIf (myStroke.Item(myStroke.Count - 1).status And -1) <> 0 Then
+                ElseIf (myStroke.Item(myStroke.Count - 1).status And 8) <> 0 Then
                     noIdx = nStroke
                     noDir = myStroke.Count - 1
                 End If
             End If
             nStroke += 1
         Next
+        If noIdx < 0 Then Exit Sub
 
         ' link strokes
         If selStrokeDir = 0 Then
@@ -598,9 +600,9 @@ Partial Public Class frmGraphPick
         If Not chkCalculatedInk.Checked And Not chkInkTrajectory.Checked Then
             chkCalculatedInk.Checked = True
         End If
-        ' Refresh paints synchronously, so the flag set after it applies to the next paint.
-        pnlExtractView.Refresh()
+        ' Refresh paints synchronously, so the flag is set before it.
         inkPathMustRefresh = True
+        pnlExtractView.Refresh()
     End Sub
 
     ' draw an ellipse on the picture box from slider values
@@ -687,6 +689,7 @@ Partial Public Class frmGraphPick
             gridy = C.Y Mod CInt(eScale)
 
             If chkGrid.Checked Then
+                MyPen.Dispose()
                 MyPen = New Pen(Color.LightPink, 1)
                 For gDiv = gridx To pctEllipse.Width Step CInt(eScale)
                     g.DrawLine(MyPen, gDiv, 0, gDiv, pctEllipse.Height)
@@ -730,6 +733,7 @@ Partial Public Class frmGraphPick
             g.DrawLine(MyRedPen, box4x + C.X, box4y + C.Y, box1x + C.X, box1y + C.Y)
 
             ' draw ellipse Value
+            MyRedPen.Dispose()
             If elStatus = ellipseStatus.resizing Then
                 MyRedPen = New Pen(Color.Aqua, 3)
             Else
@@ -738,6 +742,7 @@ Partial Public Class frmGraphPick
             ' The 6×6 square matches the ±3 hit box in pctEllipse_MouseDown.
             g.DrawRectangle(MyRedPen, box3x + C.X - 3, box3y + C.Y - 3, 6, 6)
 
+            MyRedPen.Dispose()
             If elStatus = ellipseStatus.rotating Then
                 MyRedPen = New Pen(Color.Aqua, 3)
             Else
@@ -747,6 +752,7 @@ Partial Public Class frmGraphPick
                           (box1x + box2x) / 2 + C.X,
                           (box1y + box2y) / 2 + C.Y, 10, 10)
 
+            MyRedPen.Dispose()
             If elStatus = ellipseStatus.stretching Then
                 MyRedPen = New Pen(Color.Aqua, 3)
             Else
@@ -756,6 +762,8 @@ Partial Public Class frmGraphPick
                     (box2x + box3x) / 2 + C.X - 3,
                     (box2y + box3y) / 2 + C.Y - 3, 6, 6)
 
+            MyRedPen.Dispose()
+            MyPen.Dispose()
         End Using
 
     End Sub
