@@ -296,7 +296,7 @@ Partial Public Class frmGraphPick
     End Sub
 
 
-    Private Sub pctEllipse_Leave(sender As Object, e As EventArgs) Handles pctEllipse.Leave
+    Private Sub pctEllipse_Leave(sender As Object, e As EventArgs) Handles pctEllipse.MouseLeave
         elStatus = ellipseStatus.noAction
         elMustUpdate = True
     End Sub
@@ -791,7 +791,7 @@ Partial Public Class frmGraphPick
         ChronoStart(10)
         str &= "inkworkspace.width=" & Me.gExtract.inkWorkSpace.width.ToString & vbCrLf
         str &= "inkworkspace.height=" & Me.gExtract.inkWorkSpace.height.ToString & vbCrLf
-        str &= "inkworkspace.pixels=" & Me.gExtract.inkWorkSpace.serializedPixels
+        str &= "inkworkspace.pixels=" & Me.gExtract.inkWorkSpace.serializedPixels & vbCrLf
         ChronoStop(10)
         ChronoStart(10)
         str &= "offset.x=" & Me.gExtract.offset.X.ToString & vbCrLf
@@ -803,7 +803,7 @@ Partial Public Class frmGraphPick
         If Not IsNothing(Me.gExtract.boundaries) Then
             str &= "boundaries="
             For Each uPoint As PointF In Me.gExtract.boundaries
-                str &= uPoint.X.ToString & "," & uPoint.Y.ToString & ","
+                str &= uPoint.X.ToString.Replace(",", ".") & "," & uPoint.Y.ToString.Replace(",", ".") & ","
             Next
             str &= "-1" & vbCrLf
         End If
