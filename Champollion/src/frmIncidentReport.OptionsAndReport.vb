@@ -109,6 +109,10 @@ Partial Public Class frmIncidentReport
             frmMain.tabTextButtons.Visible = False
         End If
 
+        ' What Cancel and the closing box put back from now on
+        oldLanguage = mainLanguage
+        lastColorTheme = currentBackColor
+
         '-----------------------------------------
         Hide()
         ' Every exit path (Apply, Cancel, Closing) turns the main timer back on.
@@ -205,6 +209,11 @@ Partial Public Class frmIncidentReport
     Private Sub frmIncidentReport_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         ' Annulation de la fermeture
         e.Cancel = True
+
+        ' Closing the window while it is shown undoes pending changes, as Cancel does (not Apply's own closing)
+        If Me.Visible AndAlso DialogResult <> DialogResult.OK Then
+            btnMainCancel_Click(sender, EventArgs.Empty)
+        End If
 
         ' Sous Mono, le DialogResult qu'Appliquer donne (IconSelectionApply) ferme aussitôt : la langue reste à enregistrer
         If DialogResult <> DialogResult.OK Then mustApplyLanguage = False
@@ -344,7 +353,9 @@ Partial Public Class frmIncidentReport
         For Each fileItem In lstAttachedFiles.Items
             fileInf = New FileInfo(fileItem.Tag)
 
-            fileLen = fileLen + fileInf.Length
+            If fileInf.Exists Then
+                fileLen = fileLen + fileInf.Length
+            End If
         Next
 
         ' The limit is 5,242,880 bytes; a total exactly at the limit is accepted. Sizes are read
