@@ -1017,7 +1017,6 @@ Partial Class frmIncidentReport
         '
         'frmIncidentReport
         '
-        Me.AcceptButton = Me.btnMainCancel
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
