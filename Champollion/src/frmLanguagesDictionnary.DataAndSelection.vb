@@ -290,6 +290,7 @@ Partial Public Class frmLanguagesDictionnary
                         End If
                     End If
                 End While
+                unser.Dispose()
             End If
             ReturnVal.Close()
         End If
@@ -639,9 +640,9 @@ Partial Public Class frmLanguagesDictionnary
         Dim ReturnVal As OleDbDataReader
         lstCousins.BeginUpdate()
         lstCousins.Items.Clear()
-        ' Related languages share the family code but have a different ID and a different code.
-        Dim thisQuery As String = "SELECT languageName,ID FROM dbLanguages WHERE languageFamily = '" & thisEntry.Replace("'", "''") & "' AND ID <> " & thisID & " AND languageID <>'" & excludeThisCode.Replace("'", "''") & "' AND languageEntryVersion=0"
-        ReturnVal = SQL_ExecuteQuery(thisQuery, dbConnection)
+        ' Related languages share the family code but have a different ID and a different code, in the dictionary shown.
+        Dim thisQuery As String = "SELECT languageName,ID FROM dbLanguages WHERE languageFamily = '" & thisEntry.Replace("'", "''") & "' AND languageFamily <> '' AND ID <> " & thisID & " AND languageID <>'" & excludeThisCode.Replace("'", "''") & "' AND languageEntryVersion=0 AND languagelanguageID = ?"
+        ReturnVal = SQL_ExecuteQuery(thisQuery, dbConnection, currentLanguageCode)
         If IsNothing(ReturnVal) = False Then
             If ReturnVal.HasRows Then
                 While ReturnVal.Read

@@ -5,11 +5,16 @@ Partial Module modDatabase
 
     ''' <summary>
     ''' Runs a SELECT on the connection, opened here when it is not yet. Returns Nothing when the
-    ''' query fails, which the callers test.
+    ''' query fails, which the callers test. The values given after the connection go to the
+    ''' query's ? marks, in order.
     ''' </summary>
-    Public Function SQL_ExecuteQuery(thisQuery As String, ByRef dbConnection As OleDbConnection) As OleDbDataReader
+    Public Function SQL_ExecuteQuery(thisQuery As String, ByRef dbConnection As OleDbConnection, ParamArray values() As Object) As OleDbDataReader
         Try
-            Return SQL_CommandMake(thisQuery, dbConnection).ExecuteReader()
+            Dim thisCommand As OleDbCommand = SQL_CommandMake(thisQuery, dbConnection)
+            For Each thisValue As Object In values
+                thisCommand.Parameters.AddWithValue("?", thisValue)
+            Next
+            Return thisCommand.ExecuteReader()
         Catch ex As Exception
             ChpExtUtils.LogAddEntry("SQL_ExecuteQuery::ERROR " & ex.Message & " <" & thisQuery & ">", 1)
             Return Nothing
