@@ -136,6 +136,7 @@ Partial Public Class frmLanguagesDictionnary
             If thisReader.HasRows Then
                 If thisReader.Read Then
                     If Val(thisReader.Item(0).ToString) <> 0 Then
+                        thisReader.Close()
                         codeIndex = 2
                         While True
                             qSQLCommand = "SELECT COUNT(*) FROM dbLanguages WHERE languageID='" & suggestedCode & codeIndex.ToString & "'"
@@ -150,6 +151,9 @@ Partial Public Class frmLanguagesDictionnary
                                 Else
                                     Exit While
                                 End If
+                                thisReader.Close()
+                            Else
+                                Exit While
                             End If
                             codeIndex += 1
                         End While
@@ -157,7 +161,7 @@ Partial Public Class frmLanguagesDictionnary
                     End If
                 End If
             End If
-            thisReader.Close()
+            If IsNothing(thisReader) = False Then thisReader.Close()
         End If
         Return suggestedCode
     End Function
@@ -367,7 +371,10 @@ Partial Public Class frmLanguagesDictionnary
         thisReader = SQL_ExecuteQuery(qSQLCommand, dbConnection)
         If IsNothing(thisReader) = False Then
             If thisReader.HasRows Then
+                thisReader.Close()
                 If MsgBox(apiMessages_1990, vbYesNo + vbQuestion, apiMessages_1991) = vbNo Then Exit Sub
+            Else
+                thisReader.Close()
             End If
         End If
         thisEntry = lastSelectedItem.Tag
@@ -438,6 +445,7 @@ Partial Public Class frmLanguagesDictionnary
         If IsNothing(thisReader) = False Then
             thisReader.Read()
             thisEntry = ReaderToStrings(thisReader)
+            thisReader.Close()
             ' Deletion is soft: the row stays, with version -1 and a new timestamp, and drops out
             ' of queries that filter on version 0.
             qSQLCommand = "UPDATE dbLanguages SET languageModificationDate = '" & DateTimeSerialize(Now) & "', languageEntryVersion = -1 WHERE ID=" & thisEntry.Item(0)
