@@ -29,6 +29,7 @@ Partial Public Class frmLanguagesDictionnary
             displayForm.ShowDialog()
             errBox = False
         End If
+        If Not IsNothing(readerEntries) Then readerEntries.Close()
         ' When the query fails or returns no rows, a message is shown and the list is not
         ' reloaded.
         If errBox Then
@@ -201,6 +202,7 @@ Partial Public Class frmLanguagesDictionnary
                 End If
             End While
         End If
+        If Not IsNothing(readerLanguage) Then readerLanguage.Close()
         If rowCount <> 0 Then
             contents = contents.Replace("$familyTitle$", apiMessages_2046)
         Else
@@ -232,6 +234,7 @@ Partial Public Class frmLanguagesDictionnary
                 End If
             End While
         End If
+        If Not IsNothing(readerLanguage) Then readerLanguage.Close()
         contents = contents.Replace("$mainSynonyms$", lFamily)
         If rowCount <> 0 Then
             contents = contents.Replace("$mainTitle$", apiMessages_2050)
@@ -243,7 +246,7 @@ Partial Public Class frmLanguagesDictionnary
         sqlReq = "SELECT languageName,languageID,ID FROM dbLanguages WHERE languageFamily='" &
             Replace(lvLanguages.SelectedItems(0).Tag(5), "'", "''") & "' AND languageEntryVersion=0 " &
             " AND languagelanguageID = '" & Replace(currentLanguageCode, "'", "''") & "'" &
-            " ORDER BY languageName, languageID"
+            " ORDER BY languageID, languageName"
         readerLanguage = SQL_ExecuteQuery(sqlReq, dbConnection)
         If Not IsNothing(readerLanguage) AndAlso readerLanguage.HasRows Then
             'Language variant grouping, similar to resume records
@@ -251,7 +254,7 @@ Partial Public Class frmLanguagesDictionnary
             While readerLanguage.Read
                 lName = CapitalizeFirstLetter(DBFieldFormat(readerLanguage(0).ToString, ", "), True)
                 If lName <> lvLanguages.SelectedItems(0).Text Then
-                    ' Rows are sorted by name and then by code. A new line starts whenever the
+                    ' Rows are sorted by code and then by name. A new line starts whenever the
                     ' code differs from the previous row's code, and consecutive rows with the
                     ' same code are joined with ", ".
                     If curlangcode <> readerLanguage(1).ToString Then
@@ -267,6 +270,7 @@ Partial Public Class frmLanguagesDictionnary
                 End If
             End While
         End If
+        If Not IsNothing(readerLanguage) Then readerLanguage.Close()
         contents = contents.Replace("$descendantsList$", lFamily)
         ' With no descendants, the block title is left empty.
         If lFamily.Length <> 0 Then
@@ -412,6 +416,7 @@ Partial Public Class frmLanguagesDictionnary
             lItm.Selected = True
             lItm.Focused = True
             lItm.EnsureVisible()
+            rtbTmp.Dispose()
         End If
         readerLanguage.Close()
     End Sub
