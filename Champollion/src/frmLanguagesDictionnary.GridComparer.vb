@@ -22,6 +22,7 @@ Partial Class frmLanguagesDictionnary
                         If IsNothing(l1) Or IsNothing(l2) Then Return 0
                         ' Column 0 sorts by the seventh tag value rather than the shown text,
                         ' compared as strings under the file's Option Compare setting.
+                        If l1(6) = l2(6) Then Return 0
                         If l1(6) > l2(6) Then
                             ' True sorts ascending, False descending.
                             If sortOrder Then
@@ -37,6 +38,7 @@ Partial Class frmLanguagesDictionnary
                             End If
                         End If
                     Case 1 To 6
+                        If lvi1.SubItems(colNumber).Text = lvi2.SubItems(colNumber).Text Then Return 0
                         If lvi1.SubItems(colNumber).Text > lvi2.SubItems(colNumber).Text Then
                             If sortOrder Then
                                 Return 1
