@@ -189,6 +189,7 @@ Partial Public Class frmMain
         ' mapping above still reads index 3.
         ReDim Preserve destCoordinates(2)
         gReBuffer.DrawImage(refRotate, destCoordinates)
+        gReBuffer.Dispose()
 
         'Sauvegarder les données images
         tmpFile = GetImageBufferName()
@@ -202,6 +203,7 @@ Partial Public Class frmMain
         ' Préparation de l'image d'aperçu 
         bmpPreview = New Bitmap(pnlCompare.GetImage(), GetPreviewSize(pnlCompare.GetImage()))
         lblDestinationSize.Text = Format(reBuffer.Width, "## ##0") & " x " & Format(reBuffer.Height, "## ##0")
+        reBuffer.Dispose()
         PctPreviewDraw()
         refreshMarkersTimer = 0
 
@@ -238,10 +240,12 @@ Partial Public Class frmMain
         reBuffer.RotateFlip(RotateFlipType.Rotate270FlipNone)
         tmpFile = GetImageBufferName()
         reBuffer.Save(tmpFile, Imaging.ImageFormat.Png)
+        reBuffer.Dispose()
         pnlCompare.SecuredSetImageFromFileName(tmpFile)
         pnlCompare.Refresh()
 
         'Memorisations
+        If Not IsNothing(refRotate) Then refRotate.Dispose()
         refRotate = New Bitmap(tmpFile)
         geometryModified = True
 
@@ -288,10 +292,12 @@ Partial Public Class frmMain
         reBuffer.RotateFlip(RotateFlipType.Rotate90FlipNone)
         tmpFile = GetImageBufferName()
         reBuffer.Save(tmpFile, Imaging.ImageFormat.Png)
+        reBuffer.Dispose()
         pnlCompare.SecuredSetImageFromFileName(tmpFile)
         pnlCompare.Refresh()
 
         'Memorisations
+        If Not IsNothing(refRotate) Then refRotate.Dispose()
         refRotate = New Bitmap(tmpFile)
         geometryModified = True
 
