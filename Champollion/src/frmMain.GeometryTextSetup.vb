@@ -493,7 +493,7 @@ Partial Public Class frmMain
         Me.btnShowLinks_Essential.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.btnShowLinks_Essential.Name = "btnShowLinks_Essential"
         Me.btnShowLinks_Essential.Size = New System.Drawing.Size(52, 52)
-        Me.btnShowLinks_Essential.Text = "Ne plus suivre les repères"
+        Me.btnShowLinks_Essential.Text = "Visualiser les liens avec les repères"
         Me.btnShowLinks_Essential.Visible = False
         '
         'btnHideLinks_Essential
@@ -503,7 +503,7 @@ Partial Public Class frmMain
         Me.btnHideLinks_Essential.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.btnHideLinks_Essential.Name = "btnHideLinks_Essential"
         Me.btnHideLinks_Essential.Size = New System.Drawing.Size(52, 52)
-        Me.btnHideLinks_Essential.Text = "Visualiser les liens avec les repères"
+        Me.btnHideLinks_Essential.Text = "Ne plus suivre les repères"
         Me.btnHideLinks_Essential.Visible = False
         '
         'btnTextSave_Essential
