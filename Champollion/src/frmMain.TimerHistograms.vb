@@ -177,9 +177,12 @@ Partial Public Class frmMain
         If appIsLocked Then
             ' While locked, any image or text on the clipboard is cleared on every tick, including
             ' data placed there by other applications.
-            If Clipboard.ContainsImage() Or Clipboard.ContainsText() Then
-                Clipboard.Clear()
-            End If
+            Try
+                If Clipboard.ContainsImage() Or Clipboard.ContainsText() Then
+                    Clipboard.Clear()
+                End If
+            Catch
+            End Try
         End If
 
         ' Notices are handled only while mainLoadSequence is 100, that is during the fade-in. A
@@ -197,7 +200,7 @@ Partial Public Class frmMain
                     For Each installed In olv.appList
                         ' Uninstall entries equal to "@" are left out, and older versions are
                         ' added already checked.
-                        If installed.version < My.Application.Info.Version.ToString And installed.unInstallString <> "@" Then
+                        If IsOlderVersion(installed.version) And installed.unInstallString <> "@" Then
                             frmOlderVersions.lstOlderVersions.Items.Add(New itemTag("Version " & installed.version, installed.unInstallString), True)
                             itemCount += 1
                         End If
@@ -320,6 +323,12 @@ Partial Public Class frmMain
 
 
     End Sub
+
+    Private Function IsOlderVersion(v As String) As Boolean
+        Dim parsed As System.Version = Nothing
+        If System.Version.TryParse(v, parsed) Then Return parsed < My.Application.Info.Version
+        Return v < My.Application.Info.Version.ToString
+    End Function
 
     Private Sub extSlBandWidth_ValueChosen(sender As Object, e As EventArgs) Handles extSlBandWidth.ValueChosen
         ProcessImageHandle()
