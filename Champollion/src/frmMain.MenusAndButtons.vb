@@ -610,7 +610,7 @@ Partial Public Class frmMain
         mnuEnlightYellow_All_Click(sender, e)
     End Sub
     Private Sub mnuEnlightText_MarkersShow_Click(sender As Object, e As EventArgs) Handles mnuEnlightText_MarkersShow.Click
-        mnuEnlightMarker_All_Click(sender, e)
+        mnuEnlightText_All_Click(sender, e)
     End Sub
     Private Sub mnuEnlightMarker_MarkersShow_Click(sender As Object, e As EventArgs) Handles mnuEnlightMarker_MarkersShow.Click
         mnuEnlightMarker_All_Click(sender, e)
