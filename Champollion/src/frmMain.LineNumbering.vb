@@ -264,7 +264,12 @@ Partial Public Class frmMain
         End Using
         ' The bitmap is assigned after the Using block has disposed the Graphics, so the image is
         ' complete.
+        Dim oldImage As Image = thisPanel.BackgroundImage
         thisPanel.BackgroundImage = thisBitmap
+        If Not IsNothing(oldImage) Then oldImage.Dispose()
+        graphPen.Dispose()
+        longPen.Dispose()
+        textPen.Dispose()
     End Sub
 
 #End Region
@@ -467,10 +472,11 @@ Partial Public Class frmMain
         bmHeight = pnlMain.GetImageSize().Y
         stride = pnlMain.stride
 
-        ' Assigning the Double results to Integer rounds them. A width of 1000 gives hSlice 25,
+        ' hSlice is truncated so 40 strips fit in the width; the other Double results are rounded
+        ' when assigned to Integer. A width of 1000 gives hSlice 25,
         ' posMax 5, and posMin 2.5 rounded to even, which is 2. Because a band starts above posMax
         ' but ends only below posMin, a value between the two does not toggle it.
-        hSlice = bmWidth / 40
+        hSlice = bmWidth \ 40
         posMax = hSlice * 20 / 100
         posMin = hSlice * 10 / 100
         islice = 0
@@ -483,6 +489,8 @@ Partial Public Class frmMain
                 clonedCache = pnlMain.originalImageCache.Clone()
             Catch ex As Exception
                 Console.WriteLine("Stop")
+                subSlices = Nothing
+                Return
             End Try
         End If
 
@@ -490,6 +498,7 @@ Partial Public Class frmMain
 
         ' File number 1 is opened for output, which truncates any earlier content. It is closed at
         ' the end of this method.
+        FileClose(1)
         FileOpen(1, "C:\temp\fltInk.txt", OpenMode.Output)
 
         ' There is one entry per pixel column, from index 0 to bmWidth.
