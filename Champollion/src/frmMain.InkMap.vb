@@ -160,16 +160,21 @@ Partial Public Class frmMain
         Dim myTempo(16) As Integer
         ChronoStop(9)
         Console.WriteLine("bgwInkLocator::End")
-        ' Only a run that was not aborted hides the busy panels and enables the peek controls.
+        ' Only a run that was not aborted hides the busy panels, and only one that also ended
+        ' without error enables the peek controls.
         If inkLocatorProcess.abort = False Then
             pnlInkIsBusy.Visible = False
             frmSettingsExt.usrsettings.pnlInkIsBusy.Visible = False
             btnNumberMedia_All.Visible = False
-            btnGraphicPeek_All.Enabled = True
-            btnGraphicPeek_Essential.Enabled = True
-            mnuGraphicPeek.Enabled = True
-            ' The display is re-mixed with the new ink map.
-            Me.extSlInkMix_ValueChosen(sender, e) 'to refresh status
+            If e.Error Is Nothing Then
+                btnGraphicPeek_All.Enabled = True
+                btnGraphicPeek_Essential.Enabled = True
+                mnuGraphicPeek.Enabled = True
+                ' The display is re-mixed with the new ink map.
+                Me.extSlInkMix_ValueChosen(sender, e) 'to refresh status
+            Else
+                ChpExtUtils.LogAddEntry("Exception in bgwInkLocator: " & e.Error.Message, 1)
+            End If
         End If
 
 
