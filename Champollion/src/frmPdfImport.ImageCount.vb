@@ -237,6 +237,7 @@ Partial Public Class frmPdfImport
         Const CACHE_SIZE As Integer = 10000
 
         If IsNothing(bgWorker.lastAnalyzedPDF) Then
+            bgWorker.lastAnalyzedPDF = New List(Of pdfAnalysisItem)
             bgWorker.positionInCache = New List(Of Integer)
         End If
 
