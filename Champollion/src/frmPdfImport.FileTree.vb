@@ -84,7 +84,7 @@ Partial Public Class frmPdfImport
                 ' Only text coloured black by txtDestinationPath_TextChanged passes this test,
                 ' since red has brightness 0.5.
                 If RequiredRed.GetBrightness() = 0 And txtDestinationPath.Text.Length > 0 Then 'text is black: the path is valid
-                    sDestPath = Me.txtDestinationPath.Text & fInfo.Name.Substring(0, Len(fInfo.Name) - Len(fInfo.Extension))
+                    sDestPath = Path.Combine(Me.txtDestinationPath.Text, fInfo.Name.Substring(0, Len(fInfo.Name) - Len(fInfo.Extension)))
                     bDestinationChoiceMade = True
                 Else
                     ' An empty destination leaves bDestinationChoiceMade False, which keeps import
@@ -199,6 +199,7 @@ Partial Public Class frmPdfImport
                                         nodPageContent.ImageIndex = 2
                                         nodPageContent.ToolTipText = apiMessages_1249
                                         SelectedPages += 1
+                                        OverwritesImage += 1
                                     ElseIf fInfo.Exists And rdDoNotOverWrite.Checked Then
                                         nodPageContent.ForeColor = colorUnselected
                                         nodPageContent.ImageIndex = 3
@@ -253,13 +254,13 @@ Partial Public Class frmPdfImport
                         nodItem.ToolTipText = apiMessages_1259
                         For Each nodPageContent As TreeNode In nodItem.Nodes
                             nodPageContent.ForeColor = colorUnselected
-                            nodPageContent.ImageKey = 3
+                            nodPageContent.ImageIndex = 3
                             nodPageContent.ToolTipText = apiMessages_1260
                             'Disable all child nodes
                             For Each nodPagethumbnail As TreeNode In nodPageContent.Nodes
 
                                 nodPagethumbnail.ForeColor = colorUnselected
-                                nodPagethumbnail.ImageKey = 3
+                                nodPagethumbnail.ImageIndex = 3
                                 nodPagethumbnail.ToolTipText = apiMessages_1230
                             Next
                         Next
@@ -267,7 +268,7 @@ Partial Public Class frmPdfImport
                         nodItem.ToolTipText = apiMessages_1261
                         For Each nodThumbnail As TreeNode In nodItem.Nodes
                             nodThumbnail.ForeColor = colorUnselected
-                            nodThumbnail.ImageKey = 3
+                            nodThumbnail.ImageIndex = 3
                             nodThumbnail.ToolTipText = apiMessages_1090
                         Next
                     End If
