@@ -145,7 +145,7 @@ Partial Public Class frmPdfImport
 
                             ' Example: baseName "C:\out\a" gives the prefix "C:\out\a_". The
                             ' three-digit image number and ".jpg" are appended to it below.
-                            Dim saveFileName As String = source.DirectoryName & "\" & source.Name.Substring(0, Len(source.Name) - Len(source.Extension)) & "_"
+                            Dim saveFileName As String = source.DirectoryName & "\" & source.Name & "_"
 
                             Dim counter As Integer = 0
                             Dim pageList As New List(Of Integer)
@@ -652,57 +652,61 @@ Partial Public Class frmPdfImport
 
         Dim idx As Integer = 0
 
-        For Each extractItem As ExtractItem In extractionList.extractions
-            ' The queue is built document by document, so items from one PDF are consecutive and
-            ' each file is opened once.
-            If currentName <> extractItem.fileLoad Then
+        Try
+            For Each extractItem As ExtractItem In extractionList.extractions
+                ' The queue is built document by document, so items from one PDF are consecutive
+                ' and each file is opened once.
+                If currentName <> extractItem.fileLoad Then
 
-                Console.WriteLine("Processing file:{0}", extractItem.fileLoad)
-                If Not IsNothing(currentPdf) Then
+                    Console.WriteLine("Processing file:{0}", extractItem.fileLoad)
+                    If Not IsNothing(currentPdf) Then
 
-                    currentPdf.PdfClose()
-                    GC.Collect()
+                        currentPdf.PdfClose()
+                        GC.Collect()
+
+                    End If
+                    currentPdf = New PriviRia.ChpPdfParser
+
+                    currentPdf.PdfOpen(extractItem.fileLoad)
+                    currentName = extractItem.fileLoad
 
                 End If
-                currentPdf = New PriviRia.ChpPdfParser
 
-                currentPdf.PdfOpen(extractItem.fileLoad)
-                currentName = extractItem.fileLoad
+                If extractItem.pageMode Then
 
-            End If
+                    Dim bmp As Bitmap
+                    bmp = GetPDFPage(currentPdf, extractItem.page, extractItem.imageList)
+                    ' A page that yields no bitmap writes no file and is not counted.
+                    If Not IsNothing(bmp) Then
+                        Dim iu As New PriviRia.ChpImageUtils
+                        iu.JpgSave(bmp, extractItem.fileSave)
+                        bmp.Dispose()
+                        extractedCount += 1
+                    End If
 
-            If extractItem.pageMode Then
+                Else
 
-                Dim bmp As Bitmap
-                bmp = GetPDFPage(currentPdf, extractItem.page, extractItem.imageList)
-                ' A page that yields no bitmap writes no file and is not counted.
-                If Not IsNothing(bmp) Then
-                    Dim iu As New PriviRia.ChpImageUtils
-                    iu.JpgSave(bmp, extractItem.fileSave)
-                    extractedCount += 1
+                    extractedCount += extractItem.imageList.Count
+                    currentPdf.ImageExtract(extractItem.fileSave, extractItem.imageList)
+
                 End If
 
-            Else
+                ' Cancellation is seen only after the current item has been fully processed.
+                If bgwImageExtract.CancellationPending Then
+                    e.Cancel = True
+                    Exit For
+                End If
 
-                extractedCount += extractItem.imageList.Count
-                currentPdf.ImageExtract(extractItem.fileSave, extractItem.imageList)
+                idx += 1
 
+            Next
+
+        Finally
+            If Not IsNothing(currentPdf) Then
+                currentPdf.PdfClose()
+                GC.Collect()
             End If
-
-            ' Cancellation is seen only after the current item has been fully processed.
-            If bgwImageExtract.CancellationPending Then
-                e.Cancel = True
-                Exit For
-            End If
-
-            idx += 1
-
-        Next
-
-        If Not IsNothing(currentPdf) Then
-            currentPdf.PdfClose()
-            GC.Collect()
-        End If
+        End Try
 
     End Sub
 
