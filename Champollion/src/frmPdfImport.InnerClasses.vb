@@ -130,11 +130,10 @@ Partial Public Class frmPdfImport
                     yval = Val(CType(y, ListViewItem).SubItems(colNumber).Text)
 
                     If sortOrder Then
-                        ' Equal counts give -1 when ascending and 1 when descending; 0 is never
-                        ' returned for this column.
-                        If xval > yval Then retVal = 1 Else retVal = -1
+                        ' Equal counts give 0 in either order.
+                        retVal = xval.CompareTo(yval)
                     Else
-                        If xval > yval Then retVal = -1 Else retVal = 1
+                        retVal = yval.CompareTo(xval)
                     End If
 
                 Case 2 'date
@@ -176,9 +175,9 @@ Partial Public Class frmPdfImport
                     xval = CType(CType(x, ListViewItem).SubItems(colNumber).Tag, Integer)
                     yval = CType(CType(y, ListViewItem).SubItems(colNumber).Tag, Integer)
                     If sortOrder Then
-                        If xval > yval Then retVal = 1 Else retVal = -1
+                        retVal = xval.CompareTo(yval)
                     Else
-                        If xval > yval Then retVal = -1 Else retVal = 1
+                        retVal = yval.CompareTo(xval)
                     End If
 
                 ' Any other column makes all items compare equal.
