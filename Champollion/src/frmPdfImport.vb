@@ -183,7 +183,7 @@ Partial Public Class frmPdfImport
         lblPDFPreview.Width = splSub.Panel2.Width - 8
         tabPreview.Width = splSub.Panel2.Width - 8
         tabPreview.Height = splSub.Panel2.Height - 47
-        pnlMedia.Height = tabImage.Height - 8
+        pnlMedia.Height = tabImage.Height - pnlZoom.Height - 8
         pnlMedia.Width = tabImage.Width - 8
         pnlDestinationPath.Width = Me.Width - 8
         pnlZoom.Width = pnlMedia.Width
@@ -199,7 +199,7 @@ Partial Public Class frmPdfImport
         lblPDFPreview.Width = splSub.Panel2.Width - 8
         tabPreview.Width = splSub.Panel2.Width - 8
         tabPreview.Height = splSub.Panel2.Height - 47
-        pnlMedia.Height = tabImage.Height - 8
+        pnlMedia.Height = tabImage.Height - pnlZoom.Height - 8
         pnlMedia.Width = tabImage.Width - 8
         pnlDestinationPath.Width = Me.Width - 8
         pnlZoom.Width = pnlMedia.Width
@@ -291,7 +291,9 @@ Partial Public Class frmPdfImport
         btnDirectoryRefresh.Text = apiMessages_1910
         ' SetLanguage runs on every show, so a fresh ImageList is built each time. The order of
         ' the additions fixes the image indices 0 to 4.
+        Dim oldImageList As ImageList = trvFilesToBeExtracted.ImageList
         trvFilesToBeExtracted.ImageList = New ImageList
+        If oldImageList IsNot Nothing Then oldImageList.Dispose()
         'We add an icon
         trvFilesToBeExtracted.ImageList.Images.Add(My.Resources.icn16_pdfDocument)
         trvFilesToBeExtracted.ImageList.Images.Add(My.Resources.icn16_jpgImage)
