@@ -639,9 +639,9 @@ Module modDatabase
             While Not departementTextParser.EndOfData
 
                 Try
+                    Dim currentRow As String() = departementTextParser.ReadFields()
                     departements.lineAdd()
 
-                    Dim currentRow As String() = departementTextParser.ReadFields()
                     i = 0
                     For Each currentField As String In currentRow
                         i = i + 1
@@ -713,15 +713,15 @@ Module modDatabase
 
             While Not f2.EndOfData
                 Try
+                    Dim currentRow As String() = f2.ReadFields()
                     cities.lineAdd()
 
-                    Dim currentRow As String() = f2.ReadFields()
                     i = 0
+                    cities.lines.Item(totalLines).Item(10) = DEFAULTCONTRY
 
                     For Each currentField As String In currentRow
                         ' Rows are in the place layout: 5 name, 6 zip, 7 code, 8 departement, 9
                         ' region, 10 country, 11 latitude, 12 longitude, 14 normalized name.
-                        cities.lines.Item(totalLines).Item(10) = DEFAULTCONTRY
                         i = i + 1
 
                         If (totalLines = 0) Then 'if this is the first line
@@ -818,13 +818,13 @@ Module modDatabase
 
                 While Not f2.EndOfData
                     Try
+                        Dim currentRow As String() = f2.ReadFields()
                         userCities.lineAdd()
 
-                        Dim currentRow As String() = f2.ReadFields()
                         i = 0
+                        userCities.lines.Item(totalLines).Item(10) = DEFAULTCONTRY
 
                         For Each currentField As String In currentRow
-                            userCities.lines.Item(totalLines).Item(10) = DEFAULTCONTRY
                             i = i + 1
 
                             If (totalLines = 0) Then 'if this is the first line
@@ -858,6 +858,9 @@ Module modDatabase
                                         headerLine = True
                                     Case DATATAG_COUNTRYNAME
                                         idxCityCountryName = i
+                                        headerLine = True
+                                    Case DATATAG_GPSLAT
+                                        idxGPSLat = i
                                         headerLine = True
                                 End Select
                             End If
