@@ -1306,7 +1306,7 @@ Partial Module modLanguages
         apiMessages_1247 = "Tableur compatible Excell (*.csv)|*.csv"
         apiMessages_1248 = "Exporter la liste des transcriptions"
         apiMessages_1249 = "Cette page sera traitée et remplacera un fichier existant."
-        apiMessages_1250 = "Fichiers de texte avec mise en forme (*.RTF)|*.rtf|Fichier de texte brut (*.TXT)|"
+        apiMessages_1250 = "Fichiers de texte avec mise en forme (*.RTF)|*.rtf|Fichier de texte brut (*.TXT)|*.txt"
         apiMessages_1251 = "Cette page sera ignorée car un fichier portant le même nom existe déjà."
         apiMessages_1252 = "Liste des transcriptions disponibles"
         apiMessages_1253 = "textes"
