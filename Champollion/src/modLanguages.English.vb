@@ -1315,7 +1315,7 @@ Partial Module modLanguages
         apiMessages_1247 = "Excell spreadsheet compatible (*.csv)|*.csv"
         apiMessages_1248 = "List of transcriptions export"
         apiMessages_1249 = "This page will be processed and will replace a file that already exists."
-        apiMessages_1250 = "Formatted text files (*.RTF)|*.rtf|Plain text file (*.TXT)|"
+        apiMessages_1250 = "Formatted text files (*.RTF)|*.rtf|Plain text file (*.TXT)|*.txt"
         apiMessages_1251 = "This page will be ignored because a file with the same name already exists."
         apiMessages_1252 = "Available transcriptions list"
         apiMessages_1253 = "texts"
