@@ -9,6 +9,7 @@ Module modPDF
     Friend Function PDFImagesExtract(ByRef pages As List(Of PriviRia.ChpPdfParser.PdfPage), pdfName As String, countOnly As Boolean, basePath As String, imageList As List(Of Integer), Optional ByRef sizeList As List(Of PriviRia.ChpPdfParser.imageShortMetrics) = Nothing) As Integer
         Dim imageCount As Integer
         Dim bml As Boolean
+        Dim openPdf As PriviRia.ChpPdfParser = Nothing
         Try
 
             bml = False
@@ -26,6 +27,7 @@ Module modPDF
             PriviRia.ChpPdfParser.unSupportedFormatMessage = apiMessages_1022
 
             chpPdf.PdfOpen(pdfName)
+            openPdf = chpPdf
 
             chpPdf.ImageCount(sizeList)
             imageCount = sizeList.Count
@@ -42,6 +44,7 @@ Module modPDF
             End If
 
             chpPdf.PdfClose()
+            openPdf = Nothing
             chpPdf.ChpPdfParserClear()
             chpPdf = Nothing
             GC.Collect()
@@ -63,6 +66,13 @@ Module modPDF
             ChronoStop(2)
 
         Catch ex As Exception
+            If openPdf IsNot Nothing Then
+                Try
+                    openPdf.PdfClose()
+                Catch
+                End Try
+                openPdf = Nothing
+            End If
 
             Console.WriteLine("PDF file reader" & vbTab & "{0} caused an exception :" & vbTab & "{1}", pdfName, ex.Message)
             If IsNothing(pbFiles) Then
