@@ -223,9 +223,9 @@ Partial Public Class usrImageSettings
         Dim tempLumValue As Integer
         If trbCombinedContrast.Value < -3 Then
 
-            ' Here the combined value is added without the 4/5 scaling, e.g. -5 + 10 = 5, then
-            ' clamped to the luminosity slider range.
-            tempLumValue = trbCombinedContrast.Value + trbLumOffset.Value
+            ' Here the combined value is scaled by 4/5 as in the contrast handler, e.g. -5 gives -4
+            ' and -4 + 10 = 6, then clamped to the luminosity slider range.
+            tempLumValue = (trbCombinedContrast.Value / 5) * 4 + trbLumOffset.Value
             If tempLumValue > extSlLuminosity.maximum Then tempLumValue = extSlLuminosity.maximum
             If tempLumValue < extSlLuminosity.minimum Then tempLumValue = extSlLuminosity.minimum
             extSlLuminosity.value = tempLumValue
