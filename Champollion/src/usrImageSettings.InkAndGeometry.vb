@@ -615,6 +615,7 @@ Partial Public Class usrImageSettings
 
                 myPen = New Pen(PixelColor, 1)
                 g.DrawLine(myPen, i, 0, i, realBitmap.Height)
+                myPen.Dispose()
                 ' i1 advances by the period modulo 256. With a period of 3, i1 runs 0, 3, ...,
                 ' 255, then 2. A period of 0 repeats the first colour across the whole scale.
                 i1 = Convert.ToInt32((i1 + period) Mod 256)
