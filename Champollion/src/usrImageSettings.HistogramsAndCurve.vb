@@ -308,6 +308,7 @@ Partial Public Class usrImageSettings
     End Sub
 
     Private Sub lblLightNeutral_Click(sender As Object, e As EventArgs) Handles lblLightNeutral.Click
+        If passiveMode Then Exit Sub
         trbLumOffset.Value = 0
         trbLumOffset_MouseUp(sender, e)
     End Sub
