@@ -197,6 +197,36 @@ Public Class MainWindowToolsTests
     End Sub
 
     <UIFact>
+    Public Sub APdfWithADotInItsNameIsImportedAgainUnderItsWholeName()
+        Dim pdfFile As String = Path.Combine(folder, "registre.1890.pdf"), output As String = Path.Combine(folder, "out")
+        Dim jpeg() As Byte
+        Using bmp As New Bitmap(24, 16), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            jpeg = ms.ToArray()
+        End Using
+        PdfImportTests.PdfWrite(pdfFile, jpeg)
+        ' Its page from an earlier import
+        Directory.CreateDirectory(output)
+        File.WriteAllBytes(Path.Combine(output, "registre.1890_P001.jpg"), {0})
+        DialogsAnswered()
+        Dim main As frmMain = MainWindowTests.MainWindow()
+        main.dlgPdfImport.FileName = pdfFile
+        main.btnPdfImport_Essential.PerformClick()
+        Dim import As frmPdfImport = Global.Champollion.My.MyProject.Forms.frmPdfImport
+        Assert.True(PumpUntil(Function() import.trvFilesToBeExtracted.Nodes.Count = 1))
+
+        ' The folder as the folder dialog gives it, without a separator at its end: the page is told to replace a file
+        import.chkKeepDestinationPath.Checked = False
+        import.txtDestinationPath.Text = output
+        Assert.EndsWith(apiMessages_1302, import.lblTotalImages.Text)
+        import.btnImport.PerformClick()
+        Assert.True(PumpUntil(Function() Not import.bgwImageExtract.IsBusy AndAlso import.trvFilesToBeExtracted.Nodes.Count = 0))
+        Assert.Equal({"registre.1890_001.jpg", "registre.1890_P001.jpg"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.Equal(jpeg, File.ReadAllBytes(Path.Combine(output, "registre.1890_001.jpg")))
+        import.Close()
+    End Sub
+
+    <UIFact>
     Public Sub APresetSavedFromTheImageToolsLoadsBackOntoThem()
         Dim main As frmMain = MainWindowWithImage("page.png")
         Dim preset As String = "preset-" & Guid.NewGuid.ToString("N")
