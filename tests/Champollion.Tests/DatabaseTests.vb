@@ -63,6 +63,33 @@ Public Class DatabaseTests
         End Try
     End Sub
 
+    ' A user place of another country keeps its country at the next start.
+    <UIFact>
+    Public Sub AUserPlaceAbroadIsReadBackWithItsCountry()
+        CitiesDataBaseRead()
+        Try
+            Using dictionary As New frmCitiesDictionnary
+                dictionary.DataBaseSet(cities, userCities, "")
+                AddHandler dictionary.Shown, Sub()
+                                                 With dictionary.usrPlaceEdit
+                                                     .txtNewTown.Text = "Bouillon"
+                                                     .txtNewZipCode.Text = "6830"
+                                                     .txtNewDepartement.Text = "Luxembourg"
+                                                     .txtNewRegion.Text = "Wallonie"
+                                                     .txtNewCountry.Text = "BELGIQUE"
+                                                 End With
+                                                 dictionary.btnNewPlace.PerformClick()
+                                             End Sub
+                dictionary.ShowDialog()
+            End Using
+            CitiesDataBaseRead()
+
+            Assert.Equal("Bouillon, 6830, Luxembourg, Wallonie, BELGIQUE", CityFormatString(userCities, FindMatchingCities(userCities, "bouillon").Single()))
+        Finally
+            File.Delete(userCitiesDBFile)
+        End Try
+    End Sub
+
     ' The first start moves the media slots of the registry into the database copied from Resources.
     <UIFact>
     Public Sub MarkersOfTheMediaSlotsAreStoredInTheNewDatabase()
