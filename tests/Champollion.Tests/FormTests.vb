@@ -125,6 +125,29 @@ Partial Public Class FormTests
     End Sub
 
     <UIFact>
+    Public Sub GraphicExtractNotesSelectedOverTwoFontsKeepTheFontBoxes()
+        Using pick As New frmGraphPick
+            pick.Show()
+            ' Once an extract is memorized, its description tab
+            pick.btnGraphMemorize.PerformClick()
+            pick.tabInfo.SelectedTab = pick.TabPage2
+            pick.rtbNotes.Text = "abc def"
+            pick.rtbNotes.Select(0, 3)
+            pick.rtbNotes.SelectionFont = New Font(FontFamily.GenericSerif, 14)
+            pick.rtbNotes.Select(4, 3)
+            pick.rtbNotes.SelectionFont = New Font(FontFamily.GenericSansSerif, 9)
+            pick.rtbNotes.Select(5, 2)
+            Assert.Equal("9", pick.cmbFontSize.Text)
+
+            ' A selection stretched back over both fonts has no one font: the boxes keep the last one shown
+            pick.rtbNotes.Select(2, 5)
+            Assert.Null(pick.rtbNotes.SelectionFont)
+            Assert.Equal("9", pick.cmbFontSize.Text)
+            pick.Close()
+        End Using
+    End Sub
+
+    <UIFact>
     Public Sub ImageSettingsSendGeometryCommandsUnlessPassive()
         Dim commands As New List(Of Integer())
         Using settings As New usrImageSettings
