@@ -132,6 +132,30 @@ Public Class MainWindowEventsTests
         Assert.True(main.tmrMain.Enabled And main.Enabled)
     End Sub
 
+    ' The options closed by their closing box put back the language chosen in them, as Cancel does
+    <UIFact>
+    Public Sub ALanguageChosenInTheOptionsThenClosedIsPutBack()
+        Dim main As frmMain = MainWindow()
+        Dim report As frmIncidentReport = Global.Champollion.My.MyProject.Forms.frmIncidentReport
+        Dim labelBefore As String = main.mnuWebSite.Text
+        Dim labelChosen As String = Nothing
+        Using tick As New Timer With {.Interval = 50}
+            AddHandler tick.Tick, Sub()
+                                      If Not report.Visible Then Exit Sub
+                                      tick.Stop()
+                                      Dim other As Control = If(mainLanguage = languages.english, report.ubstFrench, report.ubstEnglish)
+                                      GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(other, {EventArgs.Empty})
+                                      labelChosen = main.mnuWebSite.Text
+                                      report.Close()
+                                  End Sub
+            tick.Start()
+            main.mnuLanguage.PerformClick()
+        End Using
+        Assert.False(report.Visible)
+        Assert.NotEqual(labelBefore, labelChosen)
+        Assert.Equal(labelBefore, main.mnuWebSite.Text)
+    End Sub
+
     ' Apply on a dialog that showed the Apparence page also applies its icons (IconSelectionApply, which closes it)
     <UIFact>
     Public Sub ALanguageChosenAfterTheApparencePageIsSavedByApply()
