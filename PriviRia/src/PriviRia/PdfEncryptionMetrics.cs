@@ -68,8 +68,7 @@ namespace PriviRia
         public const int AES_256 = 5;
         /// <summary>
         /// Within the 48-byte revision 5 O and U strings, bytes 0..31 are the hash, 32..39 the
-        /// validation salt and 40..47 the key salt. Elsewhere 32 is reused as a byte count and 40
-        /// as a key length in bits.
+        /// validation salt and 40..47 the key salt.
         /// </summary>
         private const int VALIDATION_SALT_OFFSET = 32;
         private const int KEY_SALT_OFFSET = 40;
@@ -322,14 +321,14 @@ namespace PriviRia
                             // Only the first 16 bytes are compared for R 3 and 4; all 32 are
                             // compared for R 2.
                             if (!(RaltafenPdfParser.ByteArrayCompare(uValue, userKey, rValue == STANDARD_ENCRYPTION_128 || rValue == 4 ?
-                                16 : VALIDATION_SALT_OFFSET)))
+                                16 : 32)))
                             {
                                 // Second attempt: the supplied password as user password. Both
                                 // attempts leave mkey set for SetHashKey.
                                 userPad = PadPassword(password);
                                 SetupGlobalEncryptionKey(documentID, userPad, ownerKey, permissions);
                                 SetupUserKey();
-                                if (!RaltafenPdfParser.ByteArrayCompare(uValue, userKey, rValue == STANDARD_ENCRYPTION_128 || rValue == 4 ? 16 : VALIDATION_SALT_OFFSET))
+                                if (!RaltafenPdfParser.ByteArrayCompare(uValue, userKey, rValue == STANDARD_ENCRYPTION_128 || rValue == 4 ? 16 : 32))
                                 {
                                     throw new Exception("Bad user password");
                                 }
@@ -367,7 +366,7 @@ namespace PriviRia
                     //STANDARD_ENCRYPTION_40
                     encryptMetadata = true;
                     embeddedFilesOnly = false;
-                    keyLength = KEY_SALT_OFFSET;
+                    keyLength = 40;
                     revision = STANDARD_ENCRYPTION_40;
                     break;
                 case 1:
@@ -388,7 +387,7 @@ namespace PriviRia
                     keyLength = 256;
                     // SetHashKey returns early at revision 5, so the 32-byte file key from ReadKey
                     // decrypts every object.
-                    keySize = VALIDATION_SALT_OFFSET;
+                    keySize = 32;
                     revision = AES_256;
                     break;
                 default:
@@ -410,7 +409,7 @@ namespace PriviRia
                 thisMd5.DoFinal(digest, 0);
                 thisMd5.Reset();
                 Array.Copy(digest, 0, userKey, 0, 16);
-                for (int k = 16; k < VALIDATION_SALT_OFFSET; ++k)
+                for (int k = 16; k < 32; ++k)
                     userKey[k] = 0;
                 for (int i = 0; i < 20; i++)
                 {
@@ -481,7 +480,7 @@ namespace PriviRia
                 throw new Exception("Invalid crypted metrics");
             if (oValue.Length < OU_LENGHT || uValue.Length < OU_LENGHT)
                 throw new Exception("Invalid crypted metrics");
-            if (OE_.Length < VALIDATION_SALT_OFFSET || UE_.Length < VALIDATION_SALT_OFFSET || perms_.Length < 16)
+            if (OE_.Length < 32 || UE_.Length < 32 || perms_.Length < 16)
                 throw new Exception("Invalid crypted metrics");
 
             byte[] hash;
@@ -495,7 +494,7 @@ namespace PriviRia
 
             // On an owner match the file key is OE decrypted with a hash over the owner key salt;
             // otherwise the user hash must match and UE is decrypted.
-            bool ownerPasswordMatched = RaltafenPdfParser.ByteArrayCompare(hash, oValue, VALIDATION_SALT_OFFSET);
+            bool ownerPasswordMatched = RaltafenPdfParser.ByteArrayCompare(hash, oValue, 32);
             if (ownerPasswordMatched)
             {
                 // Extract key salt of owner
@@ -511,7 +510,7 @@ namespace PriviRia
                 dg.BlockUpdate(password, 0, Math.Min(password.Length, 127));
                 dg.BlockUpdate(uValue, VALIDATION_SALT_OFFSET, SALT_LENGHT);
                 dg.DoFinal(hash, 0);
-                if (!RaltafenPdfParser.ByteArrayCompare(hash, uValue, VALIDATION_SALT_OFFSET))
+                if (!RaltafenPdfParser.ByteArrayCompare(hash, uValue, 32))
                     throw new Exception("Bas user password");
 
                 dg.BlockUpdate(password, 0, Math.Min(password.Length, 127));
@@ -551,7 +550,7 @@ namespace PriviRia
             else
             {
                 System.Array.Copy(userPassword, 0, userPad, 0, Math.Min(userPassword.Length, 32));
-                if (userPassword.Length < VALIDATION_SALT_OFFSET)
+                if (userPassword.Length < 32)
                     System.Array.Copy(pad, 0, userPad, userPassword.Length, 32 - userPassword.Length);
             }
             return userPad;
@@ -566,7 +565,7 @@ namespace PriviRia
         {
             MD5Digest digest = new MD5Digest();
 
-            byte[] ownerKey = new byte[VALIDATION_SALT_OFFSET];
+            byte[] ownerKey = new byte[32];
             digest.BlockUpdate(ownerPad, 0, ownerPad.Length);
 
             byte[] hash = new byte[digest.GetDigestSize()];
