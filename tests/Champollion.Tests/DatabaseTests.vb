@@ -35,59 +35,39 @@ Public Class DatabaseTests
         Assert.Empty(dbFindMatchingCities("NULLE PART"))
     End Sub
 
-    ' A place added in the cities dictionary is written to the user's places, then read at the next start in full.
+    ' A place added in the cities dictionary is written to the user's places, then read at the next start in full,
+    ' a place of another country with its country.
     <UIFact>
     Public Sub AUserPlaceIsReadBackWithItsDepartementAndRegion()
         CitiesDataBaseRead()
         Try
-            Using dictionary As New frmCitiesDictionnary
-                dictionary.DataBaseSet(cities, userCities, "")
-                AddHandler dictionary.Shown, Sub()
-                                                 With dictionary.usrPlaceEdit
-                                                     .txtNewTown.Text = "Quimperlé"
-                                                     .txtNewZipCode.Text = "29300"
-                                                     .txtNewDepartement.Text = "Finistère"
-                                                     .txtNewRegion.Text = "Bretagne"
-                                                     .txtNewCountry.Text = "FRANCE"
-                                                 End With
-                                                 dictionary.btnNewPlace.PerformClick()
-                                             End Sub
-                dictionary.ShowDialog()
-            End Using
+            UserPlaceAdd("Quimperlé", "29300", "Finistère", "Bretagne", "FRANCE")
+            UserPlaceAdd("Bouillon", "6830", "Luxembourg", "Wallonie", "BELGIQUE")
             CitiesDataBaseRead()
             Dim found As List(Of Integer) = FindMatchingCities(userCities, "quimperl")
 
             Assert.Equal("Quimperlé, 29300, Finistère, Bretagne, FRANCE", CityFormatString(userCities, found.Single()))
+            Assert.Equal("Bouillon, 6830, Luxembourg, Wallonie, BELGIQUE", CityFormatString(userCities, FindMatchingCities(userCities, "bouillon").Single()))
         Finally
             File.Delete(userCitiesDBFile)
         End Try
     End Sub
 
-    ' A user place of another country keeps its country at the next start.
-    <UIFact>
-    Public Sub AUserPlaceAbroadIsReadBackWithItsCountry()
-        CitiesDataBaseRead()
-        Try
-            Using dictionary As New frmCitiesDictionnary
-                dictionary.DataBaseSet(cities, userCities, "")
-                AddHandler dictionary.Shown, Sub()
-                                                 With dictionary.usrPlaceEdit
-                                                     .txtNewTown.Text = "Bouillon"
-                                                     .txtNewZipCode.Text = "6830"
-                                                     .txtNewDepartement.Text = "Luxembourg"
-                                                     .txtNewRegion.Text = "Wallonie"
-                                                     .txtNewCountry.Text = "BELGIQUE"
-                                                 End With
-                                                 dictionary.btnNewPlace.PerformClick()
-                                             End Sub
-                dictionary.ShowDialog()
-            End Using
-            CitiesDataBaseRead()
-
-            Assert.Equal("Bouillon, 6830, Luxembourg, Wallonie, BELGIQUE", CityFormatString(userCities, FindMatchingCities(userCities, "bouillon").Single()))
-        Finally
-            File.Delete(userCitiesDBFile)
-        End Try
+    Private Sub UserPlaceAdd(town As String, zipCode As String, departement As String, region As String, country As String)
+        Using dictionary As New frmCitiesDictionnary
+            dictionary.DataBaseSet(cities, userCities, "")
+            AddHandler dictionary.Shown, Sub()
+                                             With dictionary.usrPlaceEdit
+                                                 .txtNewTown.Text = town
+                                                 .txtNewZipCode.Text = zipCode
+                                                 .txtNewDepartement.Text = departement
+                                                 .txtNewRegion.Text = region
+                                                 .txtNewCountry.Text = country
+                                             End With
+                                             dictionary.btnNewPlace.PerformClick()
+                                         End Sub
+            dictionary.ShowDialog()
+        End Using
     End Sub
 
     ' The first start moves the media slots of the registry into the database copied from Resources.
