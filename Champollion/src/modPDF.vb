@@ -71,7 +71,6 @@ Module modPDF
                     openPdf.PdfClose()
                 Catch
                 End Try
-                openPdf = Nothing
             End If
 
             Console.WriteLine("PDF file reader" & vbTab & "{0} caused an exception :" & vbTab & "{1}", pdfName, ex.Message)
