@@ -291,12 +291,17 @@ Private Sub btnProjectImport_Click(sender As Object, e As EventArgs) Handles btn
 
             ' Read the header one byte at a time, turning each byte into one character. A line
             ' ends at byte 10, and the header ends with the line starting "<END>". limit counts
-            ' every header byte, including that last line's newline.
+            ' every header byte, including that last line's newline. A file that ends before that
+            ' newline is no project, and nothing is imported.
             While Not finished
                 eof = False
                 thisLine = ""
                 While Not eof
                     thisChr = projectFile.ReadByte
+                    If thisChr = -1 Then
+                        projectFile.Close()
+                        Exit Sub
+                    End If
                     limit += 1
                     thisLine += Chr(thisChr)
                     If thisChr = 10 Then eof = True

@@ -185,6 +185,12 @@ Public Class MediaViewTests
         Assert.Equal("ligne 1", main.markersList(0).text)
         Assert.Equal(New Point(10, 20), main.markersList(0).location)
         Assert.Equal(modMain.rtfFileName, main.markersList(0).linkedToTranscription)
+
+        ' A file that is no project (an image) is read to its end and nothing is imported
+        Dim extracted As Integer = Directory.GetFiles(destination).Length
+        answers.Enqueue(image)
+        main.mnuProjectImport.PerformClick()
+        Assert.Equal(extracted, Directory.GetFiles(destination).Length)
     End Sub
 
     <UIFact>
