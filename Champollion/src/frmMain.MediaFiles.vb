@@ -73,6 +73,7 @@ Partial Public Class frmMain
             currentHistoProcess.imgBuffer = currentHistoProcess.nextProcess.imgBuffer
             currentHistoProcess.stride = currentHistoProcess.nextProcess.stride
             currentHistoProcess.thisPanel = currentHistoProcess.nextProcess.thisPanel
+            currentHistoProcess.otherPanel = currentHistoProcess.nextProcess.otherPanel
             currentHistoProcess.dParam = currentHistoProcess.nextProcess.dParam
             currentHistoProcess.chanel = currentHistoProcess.nextProcess.chanel
             currentHistoProcess.nextProcess = Nothing

@@ -212,4 +212,23 @@ Public Class MainWindowEventsTests
         Assert.Contains("et la suite", File.ReadAllText(textFile))
     End Sub
 
+    <UIFact>
+    Public Sub HistogramAskedWhileAnotherIsDrawnIsDrawnOnItsOwnSecondPanel()
+        Dim imageFile As String = Path.Combine(folder, "page.png")
+        Using page As New Bitmap(120, 80)
+            page.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Try
+            Dim main As frmMain = MainWindow()
+            DropFile(main, imageFile)
+            ' The second request waits for the first, which has no second panel
+            Dim second As New PictureBox
+            main.BuildHistogram(main.pnlMain, main.pnlMain.originalImageCache, main.pnlHistPre, New histoParam, 0)
+            main.BuildHistogram(main.pnlMain, main.pnlMain.originalImageCache, main.pnlHistPost, New histoParam, 1, second)
+            Assert.True(PumpUntil(Function() second.Image IsNot Nothing))
+        Finally
+            RegistrySlotRewrite(imageFile, True)
+        End Try
+    End Sub
+
 End Class
