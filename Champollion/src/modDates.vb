@@ -627,7 +627,7 @@ Module modDates
             For i = 0 To 1
                 HebrewFindFirstTishri(year + i, mdays, halakim)
 
-                If (mdays Mod 7 = 3) And (halakim >= 9924) And IsHebrewLeapYear(year + i) Then
+                If (mdays Mod 7 = 3) And (halakim >= 9924) And IsHebrewLeapYear(year + i) = 0 Then
                     mdays += 2
                 ElseIf (mdays Mod 7 = 2) And (halakim >= 16789) And IsHebrewLeapYear(year - 1 + i) Then
                     mdays += 1

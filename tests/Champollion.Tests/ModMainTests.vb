@@ -112,7 +112,7 @@ Public Class ModMainTests
     End Sub
 
     <UIFact>
-    Public Sub HistoricDatesOfThreeCalendarsMeetOnTheirDay()
+    Public Sub HistoricDatesOfFourCalendarsMeetOnTheirDay()
         modLanguages.SetLanguages(modLanguages.languages.french)
 
         ' 12 thermidor an II is 30 July 1794.
@@ -127,6 +127,11 @@ Public Class ModMainTests
         Dim asGregorian As New modDates.historicDate()
         asGregorian.SetDateFromJulianDay(julian.ToJulianDay)
         Assert.Equal({14, 10, 1582}, {asGregorian.day, asGregorian.month, asGregorian.year})
+
+        ' 1 Tichri 5745 (a common year whose new moon is on a Tuesday morning) is put off to Thursday 27 September 1984.
+        Dim hebrew As New modDates.historicDate("1 tichri 5745")
+        Assert.Equal(modDates.calendar.jewish, hebrew.calendar)
+        Assert.Equal(New modDates.historicDate("27/09/1984").ToJulianDay, hebrew.ToJulianDay)
     End Sub
 
     <UIFact>
