@@ -227,10 +227,11 @@ nextItm:
                 Dim processOK As Boolean = False
 
                 Try
-                    If itm.newFile.Exists Then
+                    If itm.newFile.Exists AndAlso itm.newFile.FullName.ToUpper <> itm.oldFile.FullName.ToUpper Then
                         ' File.Move in .NET Framework throws when the destination exists, so an
-                        ' existing target is deleted first. File.Copy in the copy branch
-                        ' overwrites instead, through its True argument.
+                        ' existing target is deleted first, unless it is the source itself (a
+                        ' rename that changes only the case, which File.Move does in place).
+                        ' File.Copy in the copy branch overwrites instead, through its True argument.
                         Kill(itm.newFile.FullName)
                     End If
                     File.Move(itm.oldFile.FullName, itm.newFile.FullName)
