@@ -174,7 +174,7 @@ Partial Public Class frmIncidentReport
             Me.lstAttachedFiles.Items.Clear()
             For Each fLine As String In fileList
                 Dim fls As New IO.FileInfo(fLine)
-                Dim thisItem As ListViewItem = New ListViewItem("(" & Format(fls.Length / (1024 * 1024), "0.000") & apiMessages_1015 & fls.Name)
+                Dim thisItem As ListViewItem = New ListViewItem("(" & Format(If(fls.Exists, fls.Length, 0L) / (1024 * 1024), "0.000") & apiMessages_1015 & fls.Name)
                 thisItem.Tag = fls.FullName
                 thisItem.ToolTipText = fls.FullName
                 Me.lstAttachedFiles.Items.Add(thisItem)

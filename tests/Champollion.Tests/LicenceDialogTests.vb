@@ -241,6 +241,25 @@ Partial Public Class LicenceTests
         End Try
     End Sub
 
+    ' A file attached, then removed from the disk, stays listed: the comment typed and the dialog shown again go on
+    <UIFact>
+    Public Sub AnAttachedFileRemovedFromTheDiskLeavesTheReportWorking()
+        Dim attached As String = Path.Combine(Path.GetTempPath(), "capture-" & Guid.NewGuid().ToString("N") & ".txt")
+        SetLanguages(languages.english)
+        File.WriteAllText(attached, "ce que je vois")
+        Using report As frmIncidentReport = LicenceDialog()
+            report.SetTab(frmIncidentReport.tabList.tabReport)
+            report.lstAttachedFiles.Items.Add(New ListViewItem(Path.GetFileName(attached)) With {.Tag = attached})
+            File.Delete(attached)
+            report.txtUserComments.Text = "Le programme se ferme"
+            report.Hide()
+            report.Show()
+            Assert.Equal(attached, report.lstAttachedFiles.Items.Cast(Of ListViewItem).Single().Tag)
+            Assert.True(report.btnReportSend.Enabled)
+            report.Close()
+        End Using
+    End Sub
+
     ' An older install that frmOlderVersions removes (listed as frmMain.TimerHistograms.vb lists it) was replaced by this version: the
     ' main window's timer then mails the upgrade report, which names it.
     <UIFact>
