@@ -99,6 +99,8 @@ namespace PriviRia
 
             newBitmap.Save(filePath, jpgEncoder, myEncoderParameters);
 
+            // Release resources
+            newBitmap.Dispose();
             ChpPdfDiagnostics.Pop();
         }
 
