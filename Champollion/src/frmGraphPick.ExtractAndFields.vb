@@ -292,7 +292,8 @@ Partial Public Class frmGraphPick
         Dim pBlue As Integer
 
 
-        If Not (doNotUpate) Then
+        ' As in SetExtract, an extract without an image draws nothing.
+        If Not (doNotUpate) AndAlso Not (IsNothing(gExtract.image)) Then
 
             ' The slider value is read as a percentage, so 0 shows only the page and 100 shows
             ' only overlay colours.
@@ -303,9 +304,11 @@ Partial Public Class frmGraphPick
 
             boundaryPath.vertices = New List(Of Point)
 
-            For doPoint = 0 To gExtract.boundaries.Count - 1
-                boundaryPath.vertices.Add(New Point(gExtract.boundaries(doPoint).X - gExtract.offset.X, gExtract.boundaries(doPoint).Y - gExtract.offset.Y))
-            Next
+            If Not (IsNothing(gExtract.boundaries)) Then
+                For doPoint = 0 To gExtract.boundaries.Count - 1
+                    boundaryPath.vertices.Add(New Point(gExtract.boundaries(doPoint).X - gExtract.offset.X, gExtract.boundaries(doPoint).Y - gExtract.offset.Y))
+                Next
+            End If
 
 
             tmpImage = New Bitmap(gExtract.image.Width, gExtract.image.Height)

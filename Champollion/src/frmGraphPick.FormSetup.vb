@@ -224,18 +224,19 @@ Partial Public Class frmGraphPick
         RaiseEvent StartSelection()
     End Sub
     Private Sub btnGraphMemorize_Click(sender As Object, e As EventArgs) Handles btnGraphMemorize.Click
-        ' Memorize is raised before the editing controls are revealed and enabled.
+        ' Memorize is raised before the editing controls are revealed and enabled. The ink and crop
+        ' tools are enabled only when it brought an extract (none for a zone drawn beside the image).
         RaiseEvent Memorize()
         Me.hScrInkMix.Visible = True
         Me.rdAutoZoom.Visible = True
         Me.rdManualZoom.Visible = True
         Me.chkShowInkSkeleton.Visible = True
         Me.tabInfo.Visible = True
-        Me.btnInkErase.Enabled = True
-        Me.btnInkReset.Enabled = True
-        Me.btnInkAdd.Enabled = True
-        Me.btnInkTrajectory.Enabled = True
-        Me.btnCrop.Enabled = True
+        Me.btnInkErase.Enabled = HasExtract()
+        Me.btnInkReset.Enabled = HasExtract()
+        Me.btnInkAdd.Enabled = HasExtract()
+        Me.btnInkTrajectory.Enabled = HasExtract()
+        Me.btnCrop.Enabled = HasExtract()
         ' The zoom ratio slider is shown only in manual zoom mode.
         If rdManualZoom.Checked Then
             Me.hScrZoomRatio.Visible = True

@@ -102,6 +102,17 @@ Public Class MainWindowToolsTests
         Dim pick As frmGraphPick = main.graphPick
         Assert.True(pick.Visible)
 
+        ' A zone drawn beside the image picks nothing: the ink mix moved draws nothing, the crop stays off
+        pick.btnGraphPick.PerformClick()
+        For Each corner As Point In {New Point(-30, 10), New Point(-10, 10), New Point(-10, 30)}
+            Pointer(main.pnlMain, "MouseMove", MouseButtons.Left, corner)
+        Next
+        Pointer(main.pnlMain, "MouseMove", MouseButtons.None, New Point(-20, 20))
+        pick.btnGraphMemorize.PerformClick()
+        pick.hScrInkMix.trbValue.Value = 30
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pick.hScrInkMix.trbValue, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.False(pick.HasExtract() Or pick.btnCrop.Enabled)
+
         ' A zone drawn with the button held, closed by a move with the button up
         pick.btnGraphPick.PerformClick()
         For Each corner As Point In {New Point(100, 80), New Point(139, 80), New Point(139, 109), New Point(100, 109)}
