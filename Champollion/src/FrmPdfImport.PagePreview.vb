@@ -522,7 +522,17 @@ Cleaner:
                     GC.Collect()
                 End If
                 pdfReader = New ChpPdfParser
-                pdfReader.PdfOpen(fileName)
+                Try
+                    pdfReader.PdfOpen(fileName)
+                Catch
+                    ' As for a page, the preview is emptied, and the image is extracted again at
+                    ' its next selection.
+                    pdfReader = Nothing
+                    lastOpenedPdf = ""
+                    lastExtractedImages(imgNumber) = ""
+                    pnlMedia.EraseImage()
+                    Exit Sub
+                End Try
                 lastOpenedPdf = fileName
             End If
             ' The extraction is written under the N_ prefix in the data folder. The file is reused

@@ -194,6 +194,14 @@ Public Class MainWindowToolsTests
         Dim import As frmPdfImport = Global.Champollion.My.MyProject.Forms.frmPdfImport
         Assert.True(PumpUntil(Function() import.trvFilesToBeExtracted.Nodes.Count = 1))
         Assert.Equal({"registre.pdf", "1"}, {import.lvPdfList.Items(0).Text, Trim(import.lvPdfList.Items(0).SubItems(1).Text)})
+        ' Its image chosen in the queue while the file is away shows nothing, then shows once it is back
+        Dim imageNode As TreeNode = import.trvFilesToBeExtracted.Nodes(0).Nodes(1).Nodes(0)
+        File.Move(pdfFile, pdfFile & ".away")
+        import.trvFilesToBeExtracted.SelectedNode = imageNode
+        File.Move(pdfFile & ".away", pdfFile)
+        import.trvFilesToBeExtracted.SelectedNode = imageNode.Parent
+        import.trvFilesToBeExtracted.SelectedNode = imageNode
+        Assert.Equal(New Point(24, 16), import.pnlMedia.GetImageSize())
         ' Its preview: the first page, composed by the parser
         import.lvPdfList.Items(0).Selected = True
         Assert.Equal(New Point(24, 16), import.pnlMedia.GetImageSize())
