@@ -452,8 +452,8 @@ Partial Public Class frmLanguagesDictionnary
         End If
         fields(11) = Format(version, "0")
         If itemCreation = True Then
-            fields(1) = txtLanguageName.Text.ToLower.Replace("'", "''")
-            fields(3) = rtbNotes.Text.Replace("'", "''")
+            fields(1) = txtLanguageName.Text.ToLower
+            fields(3) = rtbNotes.Text
             fields(5) = txtLanguageCode.Text.ToLower
             fields(6) = CityNameNormalize(fields(1)).ToUpper
             If cmbLanguageParent.SelectedIndex > -1 Then

@@ -384,7 +384,7 @@ Partial Public Class LicenceTests
             main.btnVocabulary_Essential.PerformClick()
             Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvLanguages.Items.Count > 0))
 
-            Dim name As String = "zzf" & Guid.NewGuid.ToString("N").Substring(0, 6)
+            Dim name As String = "zzf" & Guid.NewGuid.ToString("N").Substring(0, 6) & " d'oc"
             dictionary.btnAdd.PerformClick()
             dictionary.txtLanguageName.Text = name
             dictionary.btnSaveEntry.PerformClick()
