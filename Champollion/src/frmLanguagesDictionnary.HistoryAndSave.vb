@@ -498,8 +498,8 @@ Partial Public Class frmLanguagesDictionnary
         ' This must stay after the INSERT, because reading the controls earlier would archive the
         ' new values instead of the old ones.
         If itemCreation = False Then
-            fields(1) = txtLanguageName.Text.ToLower.Replace("'", "''")
-            fields(3) = rtbNotes.Rtf.Replace("'", "''")
+            fields(1) = txtLanguageName.Text.ToLower
+            fields(3) = rtbNotes.Rtf
             fields(5) = txtLanguageCode.Text.ToLower
             ' The UCD name groups an entry's versions and is used to find a new entry again after
             ' the list is refilled.
@@ -524,12 +524,10 @@ Partial Public Class frmLanguagesDictionnary
             Else
                 fields(13) = ""
             End If
-            ' Fields 1 and 3 already had their quotes doubled when copied from the controls, and
-            ' field 6 is derived from field 1, so only the other text values are doubled here.
-            query = "UPDATE dbLanguages SET languageName = '" & fields(1) & _
-                "', languageNotes = '" & fields(3) & _
+            query = "UPDATE dbLanguages SET languageName = '" & fields(1).Replace("'", "''") & _
+                "', languageNotes = '" & fields(3).Replace("'", "''") & _
                 "', languageID = '" & fields(5).Replace("'", "''") & _
-                "', languageNameUCD = '" & fields(6) & _
+                "', languageNameUCD = '" & fields(6).Replace("'", "''") & _
                 "', languageFamily = '" & fields(7).Replace("'", "''") & _
                 "', languageLife = '" & fields(9).Replace("'", "''") & _
                 "', languageExtension = '" & fields(10).Replace("'", "''") & _

@@ -398,6 +398,21 @@ Partial Public Class LicenceTests
             dictionary.btnSaveEntry.PerformClick()
             Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvEntryHistory.Items.Count = 1))
             Assert.Equal({"1", name}, {dictionary.lvEntryHistory.Items(0).Text, dictionary.lvEntryHistory.Items(0).SubItems(2).Text.ToLower})
+
+            ' Its copy, of the same code, is its synonym: saved again with the synonyms, the entry gives it its notes as written
+            Dim entryID As String = dictionary.lvLanguages.Items(0).Tag(0)
+            dictionary.btnLanguageCopy.PerformClick()
+            dictionary.lvLanguages.SelectedItems.Clear()
+            dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) = entryID).Selected = True
+            MainWindowTests.PumpUntil(Function() dictionary.lstSynonyms.Items.Count = 1)
+            dictionary.rtbNotes.Text = "parlée en pays d'oc"
+            MainWindowToolsTests.DialogsLeft()
+            Using New MessageBoxAnswer
+                dictionary.btnSaveEntry.PerformClick()
+            End Using
+            dictionary.lvLanguages.SelectedItems.Clear()
+            dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) <> entryID).Selected = True
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.rtbNotes.Text = "parlée en pays d'oc"))
         Finally
             dictionary.Hide()
             File.Copy(kept, database, True)
