@@ -92,7 +92,7 @@ Partial Public Class frmLanguagesDictionnary
     ''' and "c" and no further levels gives " a  b   c  ", so a caller can test for a whole code
     ''' with " b ".
     ''' </summary>
-    Private Function GetDescendantsList(firstNodeID As String) As String
+    Private Function GetDescendantsList(firstNodeID As String, Optional ancestorsList As String = "") As String
         Dim descendantsList As String = " " & firstNodeID
         Dim dataReader As OleDbDataReader
         Dim query As String
@@ -107,10 +107,10 @@ Partial Public Class frmLanguagesDictionnary
             If dataReader.HasRows = True Then
                 While dataReader.Read = True
                     nodeChilds = dataReader.Item(0).ToString
-                    ' A code already in the list is not visited again, which stops the recursion
-                    ' if parent links form a loop.
-                    If InStr(descendantsList, nodeChilds) = 0 Then
-                        descendantsList = descendantsList & " " & GetDescendantsList(nodeChilds)
+                    ' A code already in the list or among the ancestors is not visited again, which
+                    ' stops the recursion if parent links form a loop.
+                    If InStr(ancestorsList & descendantsList, nodeChilds) = 0 Then
+                        descendantsList = descendantsList & " " & GetDescendantsList(nodeChilds, ancestorsList & descendantsList)
                     End If
                 End While
             End If

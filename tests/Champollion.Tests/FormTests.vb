@@ -170,7 +170,8 @@ Partial Public Class DatabaseTests
         SetLanguages(mainLanguage)
         Try
             Using dictionary As New frmLanguagesDictionnary
-                dictionary.SetDatabase("french", ShippedDatabaseOpen("chpVocabulary.mdb"))
+                Dim connection As Object = ShippedDatabaseOpen("chpVocabulary.mdb")
+                dictionary.SetDatabase("french", connection)
                 Dim timeLimit As Date = Now.AddSeconds(10)
                 While dictionary.lvLanguages.Items.Count = 0 And Now < timeLimit
                     Application.DoEvents()
@@ -185,6 +186,11 @@ Partial Public Class DatabaseTests
                     Application.DoEvents()
                 End While
                 Assert.Contains("Romance languages", dictionary.rtbInfoLanguage.Text)
+
+                ' Its group given French as parent, the two name each other: the parents offered for French leave the group out
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='fra' WHERE ID=7", connection)
+                dictionary.txtParentLanguageSearch.Text = "rom"
+                Assert.Equal({"?"}, dictionary.cmbLanguageParent.Items.Cast(Of Object).Select(Function(i) CStr(i.text)))
             End Using
         Finally
             mainLanguage = savedLanguage
