@@ -404,15 +404,17 @@ Partial Public Class LicenceTests
             dictionary.btnLanguageCopy.PerformClick()
             dictionary.lvLanguages.SelectedItems.Clear()
             dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) = entryID).Selected = True
-            MainWindowTests.PumpUntil(Function() dictionary.lstSynonyms.Items.Count = 1)
+            MainWindowTests.PumpUntil(Function() dictionary.lstSynonyms.Items.Count = 1 AndAlso dictionary.lstSynonyms.Items(0).tag <> entryID)
             dictionary.rtbNotes.Text = "parlée en pays d'oc"
             MainWindowToolsTests.DialogsLeft()
             Using New MessageBoxAnswer
                 dictionary.btnSaveEntry.PerformClick()
             End Using
             dictionary.lvLanguages.SelectedItems.Clear()
-            dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) <> entryID).Selected = True
-            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.rtbNotes.Text = "parlée en pays d'oc"))
+            Dim synonym As ListViewItem = dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) <> entryID)
+            synonym.Selected = True
+            MainWindowTests.PumpUntil(Function() dictionary.chosenIndex = synonym.Tag(0))
+            Assert.Equal("parlée en pays d'oc", dictionary.rtbNotes.Text.TrimEnd)
         Finally
             dictionary.Hide()
             File.Copy(kept, database, True)
