@@ -54,6 +54,14 @@ Public Class MainWindowEventsTests
         Return args.Effect
     End Function
 
+    Private Function NewImage(name As String) As String
+        Dim imageFile As String = Path.Combine(folder, name)
+        Using page As New Bitmap(120, 80)
+            page.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Return imageFile
+    End Function
+
     Private Function NewText(name As String) As String
         Dim textFile As String = Path.Combine(folder, name)
         File.WriteAllText(textFile, "{\rtf1\ansi premiere ligne\par}")
@@ -62,10 +70,7 @@ Public Class MainWindowEventsTests
 
     <UIFact>
     Public Sub DroppedImageAndTextOpenAndTheTextFindsItsLinkedImage()
-        Dim imageFile As String = Path.Combine(folder, "page.png")
-        Using page As New Bitmap(120, 80)
-            page.Save(imageFile, Imaging.ImageFormat.Png)
-        End Using
+        Dim imageFile As String = NewImage("page.png")
         Dim textFile As String = NewText("acte.rtf")
         Dim marker As New markerItem("ligne un")
         marker.linkedToTranscription = textFile
@@ -214,10 +219,7 @@ Public Class MainWindowEventsTests
 
     <UIFact>
     Public Sub HistogramAskedWhileAnotherIsDrawnIsDrawnOnItsOwnSecondPanel()
-        Dim imageFile As String = Path.Combine(folder, "page.png")
-        Using page As New Bitmap(120, 80)
-            page.Save(imageFile, Imaging.ImageFormat.Png)
-        End Using
+        Dim imageFile As String = NewImage("page.png")
         Try
             Dim main As frmMain = MainWindow()
             DropFile(main, imageFile)
