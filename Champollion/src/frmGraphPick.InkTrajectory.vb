@@ -592,14 +592,14 @@ Partial Public Class frmGraphPick
             Return selectedNode
         End If
         ' Nodes store full width and height, so a quarter of the diagonal matches half the radius
-        ' drawn on screen. This limit is compared against a squared distance: a node 8 by 6 gives
-        ' 2.5, so the click must lie within about 1.58 units of the centre.
+        ' drawn on screen. lastdistance is squared, so it is compared with this limit squared: a
+        ' node 8 by 6 gives 2.5, so the click must lie within 2.5 units of the centre.
         maxDistance = CSng(0.25 * Math.Sqrt(lastnode.width * lastnode.width + lastnode.height * lastnode.height))
 
         selectedNode.inkFirstNodeIndex = curNodeIndex
         selectedNode.inkStrokeIndex = selectedStrokeIndex
         selectedNode.distanceFromPoint = lastdistance
-        If lastdistance < maxDistance Then
+        If lastdistance < maxDistance * maxDistance Then
             selectedNode.firstNode = lastnode
             selectedNode.nodeIsSelected = True
         Else

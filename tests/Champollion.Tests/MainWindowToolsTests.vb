@@ -146,6 +146,23 @@ Public Class MainWindowToolsTests
         pick.btnRedo.PerformClick()
         Assert.Equal(erased.ToArgb(), PixelAt(pick.pnlExtractView, 16, 15).ToArgb())
 
+        ' A trajectory node set (right click), chosen (left click) and made 16 wide: a click 3 units from its centre,
+        ' inside the ellipse drawn, chooses it
+        pick.btnInkTrajectory.PerformClick()
+        Pointer(pick.pnlExtractView, "MouseDown", MouseButtons.Right, New Point(5, 5))
+        Pointer(pick.pnlExtractView, "MouseUp", MouseButtons.Right, New Point(5, 5))
+        For Each button As MouseButtons In {MouseButtons.Left, MouseButtons.Right}
+            Pointer(pick.pnlExtractView, "MouseDown", button, New Point(5, 5))
+            Pointer(pick.pnlExtractView, "MouseUp", button, New Point(5, 5))
+        Next
+        pick.mnuPointModify.PerformClick()
+        pick.eslEllipseSize.value = 16
+        Dim node As Object = GetType(frmGraphPick).GetField("inkTrajectory", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pick)(0)(0)
+        Assert.True(PumpUntil(Function() node.width = 16))
+        Pointer(pick.pnlExtractView, "MouseDown", MouseButtons.Left, New Point(8, 5))
+        Pointer(pick.pnlExtractView, "MouseUp", MouseButtons.Left, New Point(8, 5))
+        Assert.Equal(8, node.status And 8)
+
         ' Cancel drops the extract; the window hides and the main window's pointer is its own again
         pick.btnCancel.PerformClick()
         Assert.False(pick.Visible Or pick.HasExtract())
