@@ -264,8 +264,8 @@ Partial Public Class frmLanguagesDictionnary
         If compareCode.Length = 0 Then compareCode = txtLanguageCode.Text
         If compareCode.Length = 0 Then compareCode = SuggestLanguageCode()
         ' Descendants of the edited entry are left out of the parent list, so an entry cannot get
-        ' one of its own descendants as a parent. Matching is a substring test against the
-        ' returned list.
+        ' one of its own descendants as a parent. Each code is looked for whole, between spaces,
+        ' in the returned list.
         descendants = GetDescendantsList(compareCode)
         mustBeModified = entryIsModified
         ' The combo is rebuilt with entryIsLoading set, so its SelectedIndexChanged does not mark
@@ -286,7 +286,7 @@ Partial Public Class frmLanguagesDictionnary
             If CityNameNormalize(parentLanguageName).Contains(CityNameNormalize(txtParentLanguageSearch.Text)) Or txtParentLanguageSearch.Text.Length = 0 Then
                 parentLanguageName = CapitalizeFirstLetter(parentLanguageName, True)
                 If parentLanguageName.Length > 0 Then
-                    If InStr(descendants, thisLanguageCode) = 0 Then
+                    If InStr(descendants, " " & thisLanguageCode & " ") = 0 Then
                         cmbLanguageParent.Items.Add(New itemTag(parentLanguageName, thisLanguageCode))
                         If thisLanguageCode = parentSelected Then parentIndex = itemIndex
                         itemIndex += 1

@@ -107,9 +107,10 @@ Partial Public Class frmLanguagesDictionnary
             If dataReader.HasRows = True Then
                 While dataReader.Read = True
                     nodeChilds = dataReader.Item(0).ToString
-                    ' A code already in the list or among the ancestors is not visited again, which
-                    ' stops the recursion if parent links form a loop.
-                    If InStr(ancestorsList & descendantsList, nodeChilds) = 0 Then
+                    ' A code already in the list or among the ancestors, as a whole code between
+                    ' spaces, is not visited again, which stops the recursion if parent links form
+                    ' a loop.
+                    If InStr(ancestorsList & descendantsList & " ", " " & nodeChilds & " ") = 0 Then
                         descendantsList = descendantsList & " " & GetDescendantsList(nodeChilds, ancestorsList & descendantsList)
                     End If
                 End While

@@ -191,6 +191,21 @@ Partial Public Class DatabaseTests
                 SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='fra' WHERE ID=7", connection)
                 dictionary.txtParentLanguageSearch.Text = "rom"
                 Assert.Equal({"?"}, dictionary.cmbLanguageParent.Items.Cast(Of Object).Select(Function(i) CStr(i.text)))
+
+                ' Codes are matched whole: a child "fr" of French (a part of "fra") is a descendant, with its own child
+                ' Occitan, so Occitan is not offered; once "fr" is under the group, no descendant, it is offered
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageID='fr', languageFamily='fra' WHERE ID=9", connection)
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='fr' WHERE ID=10", connection)
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='oci' WHERE ID=11", connection)
+                dictionary.lvLanguages.Items(0).Selected = False
+                dictionary.lvLanguages.Items(0).Selected = True
+                Assert.True(MainWindowTests.PumpUntil(Function() dictionary.txtParentLanguageSearch.Text = ""))
+                dictionary.txtParentLanguageSearch.Text = "occ"
+                Assert.Equal({"?"}, dictionary.cmbLanguageParent.Items.Cast(Of Object).Select(Function(i) CStr(i.text)))
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='' WHERE ID=7", connection)
+                SQL_ExecuteCommand("UPDATE dbLanguages SET languageFamily='roa' WHERE ID=9", connection)
+                dictionary.txtParentLanguageSearch.Text = "old"
+                Assert.Equal({"?", "Old french"}, dictionary.cmbLanguageParent.Items.Cast(Of Object).Select(Function(i) CStr(i.text)))
             End Using
         Finally
             mainLanguage = savedLanguage
