@@ -280,6 +280,9 @@ nextItm:
                     If markerItNum <= listToProcess.Count Then
                         RegistryFileSlotWrite(markerItNum, "file", itm.newFile.FullName)
                         originalMarkerFile = RegistryFileSlotRead(markerItNum, "marker", "")
+                        ' A marker file named by the slot but gone from the disk is neither read nor
+                        ' rewritten, as when the slot names none.
+                        If Not File.Exists(originalMarkerFile) Then originalMarkerFile = ""
                         If originalMarkerFile <> "" And originalMarkerFile <> "*" Then
                             Console.WriteLine("Reading marker file")
                             markerLines = File.ReadAllLines(originalMarkerFile)

@@ -304,24 +304,28 @@ Public Class MainWindowToolsTests
 
     <UIFact>
     Public Sub FilesOfTheMediaListRenamedWithAPrefixAndNumbersKeepTheirMarkers()
-        Dim main As frmMain = MainWindowWithImage("a.png", "b.png")
-        For Each name As String In {"a.png", "b.png"}
+        Dim main As frmMain = MainWindowWithImage("a.png", "b.png", "c.png")
+        For Each name As String In {"a.png", "b.png", "c.png"}
             WriteMarkersForMediaFile(Path.Combine(folder, name), {New markerItem("repère " & name)}, False)
         Next
+        ' The first one's marker file is lost from the disk: the others are renamed all the same
+        Dim slot As String = ""
+        File.Delete(RetrieveMarkerFile(Path.Combine(folder, "a.png"), slot))
         FilesRenamed(main, "acte_", True)
         Dim list As frmMediaList = main.advancedMediaList
 
-        Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png")}
+        Dim renamed() As String = {Path.Combine(folder, "acte_1.png"), Path.Combine(folder, "acte_2.png"), Path.Combine(folder, "acte_3.png")}
         Assert.Equal(renamed, Directory.GetFiles(folder).OrderBy(Function(f) f))
-        For Each index As Integer In {0, 1}
-            Dim slot As String = ""
+        For Each index As Integer In {1, 2}
             Dim markers As String = File.ReadAllText(RetrieveMarkerFile(renamed(index), slot))
             Assert.Contains("picture=" & renamed(index), markers)
-            Assert.Contains("repère " & {"a.png", "b.png"}(index), markers)
-            RegistrySlotRewrite(renamed(index), True)
+            Assert.Contains("repère " & {"a.png", "b.png", "c.png"}(index), markers)
+        Next
+        For Each name As String In renamed
+            RegistrySlotRewrite(name, True)
         Next
         ' The list and the main window show the new names, the media shown too
-        Assert.Equal({"acte_1.png", "acte_2.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
+        Assert.Equal({"acte_1.png", "acte_2.png", "acte_3.png"}, list.lvMedia.Items.Cast(Of ListViewItem).Select(Function(row) row.Text))
         Assert.StartsWith("acte_1.png", main.lblMediaName.Text)
         list.Hide()
     End Sub
