@@ -296,6 +296,10 @@ Partial Public Class frmLanguagesDictionnary
         answer = MsgBox(apiMessages_2000, MsgBoxStyle.Question + MsgBoxStyle.YesNo, apiMessages_2001)
         If answer = MsgBoxResult.Yes Then
             entryID = CType(lvEntryHistory.SelectedItems(0).Tag, List(Of String)).Item(0)
+            ' The entry shown takes the restored row's version number, so it goes to the history in
+            ' its place and the entry keeps one current row.
+            SQL_ExecuteCommand("UPDATE dbLanguages SET languageEntryVersion=? WHERE ID=?", dbConnection, _
+                               CInt(lvEntryHistory.SelectedItems(0).Tag.Item(11)), CInt(lvLanguages.SelectedItems(0).Tag.Item(0)))
             ' The archived row becomes current in place and keeps its ID, which is used to select
             ' it again after the refill.
             query = "UPDATE dbLanguages SET languageEntryVersion=0 WHERE ID=" & entryID

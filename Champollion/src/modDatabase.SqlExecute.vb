@@ -10,11 +10,7 @@ Partial Module modDatabase
     ''' </summary>
     Public Function SQL_ExecuteQuery(thisQuery As String, ByRef dbConnection As OleDbConnection, ParamArray values() As Object) As OleDbDataReader
         Try
-            Dim thisCommand As OleDbCommand = SQL_CommandMake(thisQuery, dbConnection)
-            For Each thisValue As Object In values
-                thisCommand.Parameters.AddWithValue("?", thisValue)
-            Next
-            Return thisCommand.ExecuteReader()
+            Return SQL_CommandMake(thisQuery, dbConnection, values).ExecuteReader()
         Catch ex As Exception
             ChpExtUtils.LogAddEntry("SQL_ExecuteQuery::ERROR " & ex.Message & " <" & thisQuery & ">", 1)
             Return Nothing
@@ -22,17 +18,18 @@ Partial Module modDatabase
     End Function
 
     ''' <summary>
-    ''' Runs an INSERT, UPDATE or DELETE on the connection. A failure is logged.
+    ''' Runs an INSERT, UPDATE or DELETE on the connection, its values to the ? marks as
+    ''' SQL_ExecuteQuery does. A failure is logged.
     ''' </summary>
-    Public Sub SQL_ExecuteCommand(thisCommand As String, ByRef dbConnection As OleDbConnection)
+    Public Sub SQL_ExecuteCommand(thisCommand As String, ByRef dbConnection As OleDbConnection, ParamArray values() As Object)
         Try
-            SQL_CommandMake(thisCommand, dbConnection).ExecuteNonQuery()
+            SQL_CommandMake(thisCommand, dbConnection, values).ExecuteNonQuery()
         Catch ex As Exception
             ChpExtUtils.LogAddEntry("SQL_ExecuteCommand::ERROR " & ex.Message & " <" & thisCommand & ">", 1)
         End Try
     End Sub
 
-    Private Function SQL_CommandMake(thisSQL As String, ByRef dbConnection As OleDbConnection) As OleDbCommand
+    Private Function SQL_CommandMake(thisSQL As String, ByRef dbConnection As OleDbConnection, values() As Object) As OleDbCommand
         Dim thisCommand As New OleDbCommand()
 
         If dbConnection.State <> ConnectionState.Open Then
@@ -41,6 +38,9 @@ Partial Module modDatabase
         thisCommand.Connection = dbConnection
         thisCommand.CommandType = CommandType.Text
         thisCommand.CommandText = thisSQL
+        For Each thisValue As Object In values
+            thisCommand.Parameters.AddWithValue("?", thisValue)
+        Next
         Return thisCommand
     End Function
 

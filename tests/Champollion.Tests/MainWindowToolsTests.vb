@@ -436,6 +436,20 @@ Partial Public Class LicenceTests
             synonym.Selected = True
             MainWindowTests.PumpUntil(Function() dictionary.chosenIndex = synonym.Tag(0))
             Assert.Equal("parlée en pays d'oc", dictionary.rtbNotes.Text.TrimEnd)
+
+            ' The entry's version 1 restored is the entry again, beside its synonym; the entry it replaces goes to the history
+            Dim synonymID As String = synonym.Tag(0)
+            dictionary.lvLanguages.SelectedItems.Clear()
+            dictionary.lvLanguages.Items.Cast(Of ListViewItem).Single(Function(i) i.Tag(0) = entryID).Selected = True
+            MainWindowTests.PumpUntil(Function() dictionary.chosenIndex = entryID)
+            dictionary.tabSimilar.SelectedTab = dictionary.tabEntryHistory
+            Dim firstVersion As ListViewItem = dictionary.lvEntryHistory.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "1")
+            firstVersion.Selected = True
+            Using New MessageBoxAnswer
+                dictionary.btnRestoreEntry.PerformClick()
+            End Using
+            Assert.Equal({CStr(firstVersion.Tag(0)), synonymID}.OrderBy(Function(i) i), dictionary.lvLanguages.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag(0))).OrderBy(Function(i) i))
+            Assert.True(MainWindowTests.PumpUntil(Function() dictionary.lvEntryHistory.Items.Cast(Of ListViewItem).Any(Function(i) i.Tag(0) = entryID)))
         Finally
             dictionary.Hide()
             File.Copy(kept, database, True)
